@@ -1,0 +1,22 @@
+Partial Class CustomMonthlyCalendar
+    Inherits MonthCalendar
+
+    'dispose override for the component list
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then
+            If components IsNot Nothing Then components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        'nothing is needed here
+    End Sub
+
+End Class

@@ -1,0 +1,78 @@
+Imports System
+Imports System.Math
+
+
+Imports System.Reflection
+
+Imports EVRAZO.FUNCTIONS
+
+Imports EVRAZO.MAINDATABASE
+Imports EVRAZO.ENCRYPTION
+Imports EVRAZO.REGISTRY
+Imports EVRAZO.SUBDATABASE
+Imports EVRAZO.REPORTS
+
+Imports EVRAZO_CONNECTION
+
+Imports SQLite.NET
+
+Imports log4net
+
+Imports Microsoft.Office
+
+
+Partial Public Class Frm_AdvImpactAnalysisHiringStep7
+    Inherits MDIChild
+
+    ''' <summary>
+    ''' Field initializers run before this body, so Period_id, the adapter, _Const and AAPFunctions
+    ''' already hold the values frm_MDI had when the form was created. Later changes to frm_MDI's
+    ''' period or database location do not reach this form.
+    ''' </summary>
+    Public Sub New(ByVal Dtable As System.Data.DataTable)
+        ' This stores a reference to the caller's table, not a copy. Changes made to it here are
+        ' seen by the caller, and the reverse is also true.
+        ImportDTable = Dtable
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' Components are released only on an explicit Dispose. When disposing is False the call
+        ' comes from the finalizer, and other managed objects must not be touched then.
+        If disposing Then
+            If components IsNot Nothing Then components.Dispose()
+        End If
+        ' The base call runs in both cases so the form's own resources are always released.
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+
+    ''' <summary>
+    ''' Taken once when the form is created and held as Int16, so the value must fit that range.
+    ''' Reopening the form is the only way to pick up a new period.
+    ''' </summary>
+    Dim Period_id As Int16 = frm_MDI.Period_id
+
+    ''' <summary>
+    ''' The period is concatenated into the query text when the form is created. Rows come back
+    ''' sorted by JobGroupCode, so they stay in the same order on every load.
+    ''' </summary>
+    Dim Impact_HiringCon As New ADAPTER("Select * From tblImpactAnalysisHiring where PeriodID=" & Frm_MDI.Period_id & " ORDER BY JobGroupCode ", frm_MDI.DB_LOCATION)
+
+    ''' <summary>
+    ''' _Const and AAPFunctions are bound to the same period and database as the adapter above. Keep
+    ''' all three reading the same source or they could work on different data.
+    ''' </summary>
+    Dim _Const As New AAPCOMPONENTS(frm_MDI.Period_id, frm_MDI.DB_LOCATION)
+
+    Dim AAPFunctions As New FUNCTIONS.AAP_Functions(frm_MDI.Period_id, frm_MDI.DB_LOCATION)
+
+    ''' <summary>
+    ''' This initializer runs inside the constructor, so GetCurrentMethod's DeclaringType is this
+    ''' form and log entries are tagged with its type.
+    ''' </summary>
+    Dim log As ILog = LogManager.GetLogger(Reflection.MethodBase.GetCurrentMethod().DeclaringType)
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class Frm_EmployeeDatabase
+    Inherits EVRAZO.MDIChild
+
+    Friend WithEvents txtdateCurJob As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_Total_Count As System.Windows.Forms.Label
+    Friend WithEvents DGEmployee As System.Windows.Forms.DataGrid
+    Friend WithEvents CmbEthnicCode As System.Windows.Forms.ComboBox
+    Friend WithEvents txtJobTitle As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TxtDept As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtJobGroupCode As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbGender As System.Windows.Forms.ComboBox
+    Friend WithEvents txtSal As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtEmpID As System.Windows.Forms.TextBox
+    Friend WithEvents txtsalGrade As System.Windows.Forms.TextBox
+    Friend WithEvents chkCarporate As System.Windows.Forms.CheckBox
+    Friend WithEvents TabItem1 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents lbl_AAPName As System.Windows.Forms.Label
+    Friend WithEvents lbl_JobGroups As System.Windows.Forms.Label
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents MCal As EVRAZO.CustomMonthlyCalendar
+    Friend WithEvents PnlTopInfo As System.Windows.Forms.Panel
+    Friend WithEvents lblDataBaseName As System.Windows.Forms.Label
+    Friend WithEvents Pic_Help As System.Windows.Forms.PictureBox
+    Friend WithEvents B_Tip As DevComponents.DotNetBar.BalloonTip
+    Friend WithEvents btnNextYear As System.Windows.Forms.Button
+    Friend WithEvents btnNextMonth As System.Windows.Forms.Button
+    Friend WithEvents btnPrevMonth As System.Windows.Forms.Button
+    Friend WithEvents cmbYear As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbMonths As System.Windows.Forms.ComboBox
+    Friend WithEvents btnPrevYear As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents panelEmployeeDetails As System.Windows.Forms.Panel
+    Friend WithEvents panelBottom As System.Windows.Forms.Panel
+    Friend WithEvents lblLogo As System.Windows.Forms.Label
+    Friend WithEvents pictureBoxLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents pictureBoxIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents pictureBoxInformation As System.Windows.Forms.PictureBox
+    Friend WithEvents panelAction As System.Windows.Forms.Panel
+    Friend WithEvents pictureBoxSave As System.Windows.Forms.PictureBox
+    Friend WithEvents pictureBoxImport As System.Windows.Forms.PictureBox
+    Friend WithEvents pictureBoxViewReport As System.Windows.Forms.PictureBox
+    Friend WithEvents ContextMenuStripViewReports As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ViewEmployeeDatabaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,9 @@
+Imports EVRAZO.FUNCTIONS
+Imports EVRAZO_CONNECTION.DBCONNECTION
+Imports EVRAZO.MAINDATABASE
+
+Partial Public Class Frm_ImpactAnalysisTermination
+
+    Inherits MDIChild
+
+End Class

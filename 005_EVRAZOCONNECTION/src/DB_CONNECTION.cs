@@ -1,0 +1,368 @@
+using System;
+using System.Data;
+using System.Data.OleDb;
+using System.IO;
+using System.Windows.Forms;
+using ADOX;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace EVRAZO_CONNECTION
+{
+    /// <summary>
+    /// Holds one Jet connection and one reusable command. Call command_text before each execute
+    /// method, because the command's text, type and parameters are replaced each time.
+    /// </summary>
+    public class DB_CONNECTION : IDisposable
+    {
+        private OleDbConnection CONNECTION;
+        private OleDbCommand COMMAND;
+        private string DB_LOCATION;
+        private string CONNECTIONSTRING;
+        private OleDbDataAdapter Adapter;
+        private bool CREATENEW;
+        private bool CHKLOCATION;
+        private bool firstuse;
+
+        public DB_CONNECTION(string DBLOCATION)
+        {
+            Adapter = new OleDbDataAdapter();
+            CHKLOCATION = false;
+            firstuse = false;
+            // firstuse ends up true, so the first open failure that raises
+            // InvalidOperationException shows a message box and later ones are silent.
+            firstuse = true;
+            DB_LOCATION = DBLOCATION;
+            CREATENEW = false;
+            CHECK_DB_FILE_LOCATION();
+            // CHKLOCATION is never set true anywhere in this class, so this exit branch never
+            // runs.
+            if (CHKLOCATION)
+            {
+                Dispose();
+                Application.Exit();
+            }
+        }
+
+        public DB_CONNECTION(string DBLOCATION, bool NEWDB)
+        {
+            Adapter = new OleDbDataAdapter();
+            CHKLOCATION = false;
+            firstuse = false;
+            firstuse = true;
+            DB_LOCATION = DBLOCATION;
+            CREATENEW = NEWDB;
+            CHECK_DB_FILE_LOCATION();
+            if (CHKLOCATION)
+            {
+                Dispose();
+                Application.Exit();
+            }
+        }
+
+        public void CHECK_DB_FILE_LOCATION()
+        {
+            // A null path compared through the VB string rules also equals an empty string, so a
+            // null or empty path leaves CONNECTION unset.
+            if (Operators.CompareString(DB_LOCATION, null, TextCompare: false) != 0)
+            {
+                if (File.Exists(DB_LOCATION))
+                {
+                    CONNECTIONSTRING = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + DB_LOCATION + ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;";
+                    CONNECTION = new OleDbConnection(CONNECTIONSTRING);
+                    COMMAND = CONNECTION.CreateCommand();
+                }
+                else if (CREATENEW)
+                {
+                    Catalog catalog = new Catalog();
+                    CONNECTIONSTRING = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + DB_LOCATION + ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;";
+                    // ADOX writes the new file with the same password as the connection, so later
+                    // opens with this string succeed.
+                    catalog.Create(CONNECTIONSTRING);
+                    CONNECTION = new OleDbConnection(CONNECTIONSTRING);
+                    COMMAND = CONNECTION.CreateCommand();
+                }
+            }
+        }
+
+        private void Conn_Open()
+        {
+            try
+            {
+                // Open is skipped when the connection is already open. This lets a connection left
+                // open by an unclosed data reader be reused.
+                if (CONNECTION.State != ConnectionState.Open)
+                {
+                    CONNECTION.Open();
+                }
+            }
+            catch (InvalidOperationException ex)
+            {
+                ProjectData.SetProjectError(ex);
+                InvalidOperationException ex2 = ex;
+                if (firstuse)
+                {
+                    firstuse = false;
+                    Interaction.MsgBox(ex2.Message, MsgBoxStyle.OkOnly, null);
+                }
+                ProjectData.ClearProjectError();
+            }
+            catch (Exception ex3)
+            {
+                ProjectData.SetProjectError(ex3);
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        private void Conn_Close()
+        {
+            try
+            {
+                if (CONNECTION.State != ConnectionState.Closed)
+                {
+                    CONNECTION.Close();
+                }
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        public void command_text(string CmdText, bool CmdType = true)
+        {
+            // Parameters are cleared here, so add them after calling this method, never before.
+            COMMAND.Parameters.Clear();
+            // CmdType true means plain SQL text; false means a stored procedure or query name.
+            COMMAND.CommandText = "";
+            COMMAND.CommandText = CmdText;
+            if (CmdType)
+            {
+                COMMAND.CommandType = CommandType.Text;
+            }
+            else
+            {
+                COMMAND.CommandType = CommandType.StoredProcedure;
+            }
+        }
+
+        public OleDbDataReader execute_data_reader()
+        {
+            OleDbDataReader result = null;
+            try
+            {
+                Conn_Open();
+                // CloseConnection makes closing the reader close the connection. The caller must
+                // close the reader, and null is returned on failure.
+                OleDbDataReader reader = COMMAND.ExecuteReader(CommandBehavior.CloseConnection);
+                result = reader;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                Conn_Close();
+                ProjectData.ClearProjectError();
+            }
+            return result;
+        }
+
+        public DataSet execute_dataset(string tableName)
+        {
+            DataSet result = null;
+            DataSet dataset = new DataSet();
+            try
+            {
+                Adapter.SelectCommand = COMMAND;
+                Conn_Open();
+                Adapter.Fill(dataset, tableName);
+                result = dataset;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+            }
+            finally
+            {
+                Conn_Close();
+            }
+            return result;
+        }
+
+        /// <summary>
+        /// Adapter has no insert, update or delete commands set in this class, so Update only works
+        /// for tables with no pending changes. The return value is a fresh empty DataSet on success
+        /// and null on failure.
+        /// </summary>
+        public object execute_updatedataset(DataTable datatable)
+        {
+            object result = null;
+            DataSet value = new DataSet();
+            try
+            {
+                Conn_Open();
+                Adapter.Update(datatable);
+                result = value;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+            }
+            finally
+            {
+                Conn_Close();
+            }
+            return result;
+        }
+
+        public bool execute_non_query()
+        {
+            bool b = false;
+            try
+            {
+                Conn_Open();
+                // True when at least one row was affected. A statement that affects zero rows
+                // returns false, just like a failure.
+                b = COMMAND.ExecuteNonQuery() != 0;
+                bool result = b;
+                return result;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                bool result = b;
+                ProjectData.ClearProjectError();
+                return result;
+            }
+            finally
+            {
+                Conn_Close();
+            }
+        }
+
+        /// <summary>
+        /// Same as the overload above, but the exception message is passed back through strError.
+        /// strError is left unchanged on success.
+        /// </summary>
+        public bool execute_non_query(ref string strError)
+        {
+            bool b = false;
+            try
+            {
+                Conn_Open();
+                b = COMMAND.ExecuteNonQuery() != 0;
+                bool result = b;
+                return result;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                Exception ex2 = ex;
+                bool result = b;
+                strError = ex2.Message;
+                ProjectData.ClearProjectError();
+                return result;
+            }
+            finally
+            {
+                Conn_Close();
+            }
+        }
+
+        public string execute_scalar()
+        {
+            string result = null;
+            try
+            {
+                Conn_Open();
+                // A null result makes ToString throw, and that is caught, so no row and failure
+                // both return null.
+                string text = COMMAND.ExecuteScalar().ToString();
+                result = text;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                ProjectData.ClearProjectError();
+            }
+            finally
+            {
+                Conn_Close();
+            }
+            return result;
+        }
+
+        public string execute_NonQueryTransactional()
+        {
+            string result = null;
+            OleDbTransaction oleDbTransaction = null;
+            try
+            {
+                Conn_Open();
+                oleDbTransaction = CONNECTION.BeginTransaction();
+                COMMAND.Transaction = oleDbTransaction;
+                // "True" or "False" is returned by affected-row count, and null means the
+                // statement failed and was rolled back.
+                bool v = COMMAND.ExecuteNonQuery() != 0;
+                oleDbTransaction.Commit();
+                result = Conversions.ToString(v);
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                if (oleDbTransaction != null)
+                {
+                    // The transaction is set on the shared COMMAND and is never cleared, so it
+                    // stays attached to later commands.
+                    oleDbTransaction.Rollback();
+                }
+                ProjectData.ClearProjectError();
+            }
+            finally
+            {
+                Conn_Close();
+            }
+            return result;
+        }
+
+        /// <summary>
+        /// Returns true whenever the commit succeeds, even when no rows were affected.
+        /// </summary>
+        public bool execute_NonQueryTransactionalBool()
+        {
+            bool result;
+            OleDbTransaction oleDbTransaction = null;
+            try
+            {
+                Conn_Open();
+                oleDbTransaction = CONNECTION.BeginTransaction();
+                COMMAND.Transaction = oleDbTransaction;
+                COMMAND.ExecuteNonQuery();
+                oleDbTransaction.Commit();
+                result = true;
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                if (oleDbTransaction != null)
+                {
+                    oleDbTransaction.Rollback();
+                }
+                result = false;
+                ProjectData.ClearProjectError();
+            }
+            finally
+            {
+                Conn_Close();
+            }
+            return result;
+        }
+
+        public void Dispose()
+        {
+            GC.Collect();
+        }
+    }
+}
