@@ -49,30 +49,5 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 
     'Required by the Windows Form Designer
 
-    ''' <summary>
-    ''' Taken once when the form is created and held as Int16, so the value must fit that range.
-    ''' Reopening the form is the only way to pick up a new period.
-    ''' </summary>
-    Dim Period_id As Int16 = frm_MDI.Period_id
-
-    ''' <summary>
-    ''' The period is concatenated into the query text when the form is created. Rows come back
-    ''' sorted by JobGroupCode, so they stay in the same order on every load.
-    ''' </summary>
-    Dim Impact_HiringCon As New ADAPTER("Select * From tblImpactAnalysisHiring where PeriodID=" & Frm_MDI.Period_id & " ORDER BY JobGroupCode ", frm_MDI.DB_LOCATION)
-
-    ''' <summary>
-    ''' _Const and AAPFunctions are bound to the same period and database as the adapter above. Keep
-    ''' all three reading the same source or they could work on different data.
-    ''' </summary>
-    Dim _Const As New AAPCOMPONENTS(frm_MDI.Period_id, frm_MDI.DB_LOCATION)
-
-    Dim AAPFunctions As New FUNCTIONS.AAP_Functions(frm_MDI.Period_id, frm_MDI.DB_LOCATION)
-
-    ''' <summary>
-    ''' This initializer runs inside the constructor, so GetCurrentMethod's DeclaringType is this
-    ''' form and log entries are tagged with its type.
-    ''' </summary>
-    Dim log As ILog = LogManager.GetLogger(Reflection.MethodBase.GetCurrentMethod().DeclaringType)
 
 End Class

@@ -1,5 +1,5 @@
 Imports System.Data.DataTable
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Object
 Imports System.Xml
 Imports System.IO

@@ -11,7 +11,7 @@ Imports System.Runtime.InteropServices
 Imports System.Security.Cryptography
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Interop
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports log4net
 Imports log4net.Config
 Imports EVRAZO.FUNCTIONS

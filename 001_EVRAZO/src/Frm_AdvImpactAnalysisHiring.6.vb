@@ -1,5 +1,5 @@
 Imports System.Data
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 Imports log4net
 

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Threading
 Imports log4net
 

@@ -6,7 +6,7 @@ Imports EVRAZO_CONNECTION.ADAPTER
 Imports log4net
 
 Imports System.Data
-Imports System.Data.OleDb
+Imports Jet.OleDb
 
 Partial Public Class Frm_AdvImpactAnalysisHiring
     Inherits MDIChild

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 
 Partial Public Class Frm_AdvImpactAnalysisHiringStep7

@@ -1,6 +1,6 @@
 Imports CrystalDecisions.Shared
 Imports System.IO
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.Runtime.InteropServices
 Imports log4net

@@ -9,7 +9,7 @@ Imports EVRAZO.CRYSTAL_FORMAT
 Imports log4net
 Imports System.Reflection
 Imports System.Linq
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.ENCRYPTION
 

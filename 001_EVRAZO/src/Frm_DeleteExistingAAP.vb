@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.MAINDATABASE.DATA
 Imports System.IO
-Imports System.Data.OleDb
+Imports Jet.OleDb
 
 Public Class Frm_DeleteExistingAAP
 

@@ -36,7 +36,7 @@ Partial Public Class Frm_EmployeeDatabase
     ''' <summary>
     ''' A data reader kept as a field stays tied to its connection until it is closed.
     ''' </summary>
-    Dim Dtr_Serch As OleDb.OleDbDataReader
+    Dim Dtr_Serch As Jet.OleDb.OleDbDataReader
     Dim chk_SearchFlg As Boolean
     Dim EmpLoyeeID As String
     Dim bHireCal As Boolean

@@ -14,13 +14,13 @@ Public Class Frm_FirstLogin
     Private Sub btn_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save.Click
         log.Debug(">>")
 
-        Dim DB As New AAP_FIRST_RUN(Application.UserAppDataPath.Replace("\" & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
+        Dim DB As New AAP_FIRST_RUN(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
 
         If txt_password.Text = txt_confirm_password.Text Then
 
             DB.Insert_Tbl_User_Login(Replace("EVRAZO EEO", "'", "''"), Replace(txt_password.Text, "'", "''"))
 
-            Dim dbExistance As New AAP_Existance(Application.UserAppDataPath.Replace("\" & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
+            Dim dbExistance As New AAP_Existance(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
             Dim DB_Loc As String = dbExistance.Check_Existance(Frm_MDI.DB_LOCATION_CommandLine)
 
             If DB_Loc IsNot Nothing Then

@@ -3,7 +3,7 @@ Imports EVRAZO.REGISTRY
 Imports EVRAZO.REPORTS
 Imports log4net
 Imports System.IO
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Data.Sql
 
 Partial Public Class Frm_ImpactAnalysisforPromotions_Step85

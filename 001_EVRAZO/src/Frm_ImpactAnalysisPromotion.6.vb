@@ -6,7 +6,7 @@ Imports Microsoft.Office.Interop.Excel
 
 Imports EVRAZO.MAINDATABASE
 Imports EVRAZO.ENCRYPTION
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Data.SQLite
 Imports System.Text.RegularExpressions
 Imports EVRAZO.FUNCTIONS

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Interop
 Imports EVRAZO.FUNCTIONS
 Imports System.ComponentModel
 Imports EVRAZO_CONNECTION
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.MESSAGESTRING
 Imports EVRAZO.MAINDATABASE
 

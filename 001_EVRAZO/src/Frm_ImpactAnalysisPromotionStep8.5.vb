@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Partial Public Class Frm_ImpactAnalysisPromotionStep8
     Inherits MDIChild
     ''' <summary>

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 
 Partial Public Class Frm_ImpactAnalysisPromotionStep8

@@ -3,10 +3,6 @@ Imports System.IO
 Partial Public Class Frm_ImpactAnalysisPromotionStep8
     Inherits EVRAZO.MDIChild
 
-    ''' <summary>
-    ''' Placeholder text shown where a test result is not calculated.
-    ''' </summary>
-    Const strNaN$ = "N/A"
 
     ''' <summary>
     ''' Resets every job group on the panel: clears its promotion counts, recomputes the derived

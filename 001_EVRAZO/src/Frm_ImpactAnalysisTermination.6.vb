@@ -1,5 +1,5 @@
 Imports System.Windows.Forms
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Security
 Imports System.Data.SqlClient
 Imports EVRAZO.EVRAZO_Connection
@@ -32,7 +32,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
 
             objDatatable = frmImportTermination.dgJGMatch.DataSource
 
-            Dim objCmdSelect As OleDb.OleDbCommand
+            Dim objCmdSelect As Jet.OleDb.OleDbCommand
             objCmdSelect = frmImportTermination.objCmdSelect
 
             Dim cmbSheetList As ComboBox = frmImportTermination.cmbTables

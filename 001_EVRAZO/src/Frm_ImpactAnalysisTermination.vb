@@ -4,7 +4,7 @@ Option Explicit On
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.MAINDATABASE
 Imports EVRAZO.SUBDATABASE
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Microsoft.Office.Interop
 Partial Public Class Frm_ImpactAnalysisTermination
     Inherits MDIChild

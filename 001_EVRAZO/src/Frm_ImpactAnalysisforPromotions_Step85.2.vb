@@ -4,7 +4,7 @@ Imports log4net
 Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
     Inherits MDIChild
 
-    Private Sub DotNetBarManager1_ItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DotNetBarManager1_ItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DotNetBarManager1.ItemClick
         log.Debug(">>")
         Dim item As BaseItem = CType(sender, BaseItem)
         If item.Name = "btn_Save" Then

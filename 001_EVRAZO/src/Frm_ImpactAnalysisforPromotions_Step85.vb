@@ -9,7 +9,7 @@ Imports log4net
 Imports System.ComponentModel
 Imports EVRAZO.FUNCTIONS.AAPCOMPONENTS
 Imports System.Reflection
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Text.RegularExpressions
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging

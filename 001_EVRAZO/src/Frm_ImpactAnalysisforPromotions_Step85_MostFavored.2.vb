@@ -7,7 +7,7 @@ Imports log4net
 Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored : Inherits MDIChild
 
 
-    Private Sub DotNetBarManager1_ItemClick(sender As Object, e As EventArgs)
+    Private Sub DotNetBarManager1_ItemClick(sender As Object, e As EventArgs) Handles DotNetBarManager1.ItemClick
         log.Debug(">>")
         Dim itm As DevComponents.DotNetBar.BaseItem = sender
         If itm.Name = "btn_Save" Then

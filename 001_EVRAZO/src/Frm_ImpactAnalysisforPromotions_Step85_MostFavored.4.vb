@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS.AAP_IMPORTDATA
 
 Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored

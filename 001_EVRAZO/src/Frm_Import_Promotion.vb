@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports EVRAZO.FUNCTIONS
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Runtime.InteropServices
 Imports log4net
 

@@ -242,7 +242,7 @@ Public Class Frm_KeyRegister
         Dim Enc As New EVRAZO.ENCRYPTION.Encryption()
 
         Dim Localkey As RegistryKey
-        Localkey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvraZoSetup\EVRAZO", True)
+        Localkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\EvraZoSetup\EVRAZO", True)
         ' Once the registry subkey exists, key entry and Trial are disabled, and only Register
         ' stays usable.
         If Not IsNothing(Localkey) Then

@@ -39,7 +39,7 @@ Public Class Frm_Login
         log.Debug(">>")
 
         '' IF INPUT PASSWORD IS CORRECT OR NOT CODE
-        Dim objAAP_FIRST_RUN As New MAINDATABASE.AAP_FIRST_RUN(Application.UserAppDataPath.Replace("\" & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
+        Dim objAAP_FIRST_RUN As New MAINDATABASE.AAP_FIRST_RUN(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
         Password = objAAP_FIRST_RUN.Get_Password()
 
         Dim WhatStr = StrComp(Me.txtPassword.Text, Password)
@@ -48,7 +48,7 @@ Public Class Frm_Login
             txtPassword.Clear()
         Else
             ''AUTO OPEN AAP FILE
-            Dim objAAP_EXISTANCE As New MAINDATABASE.AAP_Existance(Application.UserAppDataPath.Replace("\" & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
+            Dim objAAP_EXISTANCE As New MAINDATABASE.AAP_Existance(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
 
             ' A non-Nothing result is the plan path; it is looked up again below for DB_LOCATION.
             If objAAP_EXISTANCE.Check_Existance(Frm_MDI.DB_LOCATION_CommandLine) IsNot Nothing Then

@@ -438,7 +438,7 @@ new_aap:
             If Not File.Exists(Frm_MDI.DB_LOCATION) Then
                 ' This form removes "\" plus the last segment, so the folder passed here has no
                 ' trailing backslash, unlike the Database paths built elsewhere.
-                Dim AAPExistObj As AAP_Existance = New AAP_Existance(Application.UserAppDataPath.Replace("\" & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
+                Dim AAPExistObj As AAP_Existance = New AAP_Existance(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
                 ' Check_Existance("") runs twice: once to test for Nothing and once to take the
                 ' path. When it finds no plan, the menus are cut down and the open dialog is
                 ' shown.
@@ -847,7 +847,7 @@ new_aap:
                     Dim aryAction As New ArrayList
                     Dim aryDepartament As New ArrayList
                     Dim objAAP As New AAP_Functions(Period_id, DB_LOCATION)
-                    Dim dr As OleDb.OleDbDataReader
+                    Dim dr As Jet.OleDb.OleDbDataReader
                     dr = objAAP.Get_EmployeeDepartment()
 
                     ' intI keeps both lists aligned: Insert at the current count appends, so entry

@@ -15,7 +15,7 @@ Public Class Frm_NewAAP
     Private Sub Frm_New_AAP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         log4net.Config.XmlConfigurator.Configure()
         log.Debug(">>")
-        Dim dr As New AAP_FIRST_RUN(Application.UserAppDataPath.Replace("\" & Path.GetFileName(Application.UserAppDataPath), ""))
+        Dim dr As New AAP_FIRST_RUN(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), ""))
         btn_Close.Text = "Close"
 
         If System.IO.Directory.Exists(MyDocLocation & "\EVRAZO") = False Then

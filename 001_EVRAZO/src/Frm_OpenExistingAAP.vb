@@ -10,7 +10,7 @@ Public Class Frm_OpenExistingAAP
     ''' Takes the parent of the per-version user data folder, so the path stays the same when the
     ''' version segment changes.
     ''' </summary>
-    Dim AAP_EXISTANCE As New AAP_Existance(Application.UserAppDataPath.Replace("\" & Path.GetFileName(Application.UserAppDataPath), ""))
+    Dim AAP_EXISTANCE As New AAP_Existance(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), ""))
     Dim AAPSUBDB As New SUBDATABASE.SUBDATABASE(Application.UserAppDataPath.Replace(Path.GetFileName(Application.UserAppDataPath), "") & "Database\AAP_Maker_Main.aap")
     Public Shared Fill_Data As Boolean
     Dim MyDocLocation As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)

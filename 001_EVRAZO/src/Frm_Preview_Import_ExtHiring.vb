@@ -9,7 +9,7 @@ Imports System.ComponentModel
 Public Class Frm_Preview_Import_ExtHiring
 
     Dim ChangedDS As New DataSet
-    Dim Dtr As OleDb.OleDbDataReader
+    Dim Dtr As Jet.OleDb.OleDbDataReader
     Dim AAPFunctions As New FUNCTIONS.AAP_Functions(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
     Dim Drow() As DataRow
     Dim InsertRow As DataRow

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports log4net
 
 ''' <summary>
@@ -9,7 +9,7 @@ Public Class Frm_Preview_Import_Promotion
     Inherits EVRAZO.MDIChild
 
     Private ChangedDS As DataSet = New DataSet
-    Dim Dtr As OleDb.OleDbDataReader
+    Dim Dtr As Jet.OleDb.OleDbDataReader
     Private AAPFunctions As FUNCTIONS.AAP_Functions = New FUNCTIONS.AAP_Functions(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
     Dim Drow() As DataRow
     Dim InsertRow As DataRow

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Threading
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Excel
 Imports log4net
 Imports log4net.Config

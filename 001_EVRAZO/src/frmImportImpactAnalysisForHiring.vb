@@ -1,5 +1,5 @@
 Imports EVRAZO.FUNCTIONS
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports Microsoft.Office.Interop
 Imports System.Threading
 Imports System.Linq
@@ -206,7 +206,7 @@ Public Class frmImportImpactAnalysisForHiring
         Else
             ' Reopens the connection so Hdr reflects the current checkbox.
             ChangeSourceFile(strSourceFile, sourceType)
-            objCmdSelect.CommandText = "SELECT * FROM [" & ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
+            objCmdSelect.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
             objAdapter1.SelectCommand = objCmdSelect
             Dim MyDataSet As DataSet = New DataSet()
             ' Fetches one record at most (start 0, max 1), since only the column names are needed.
@@ -366,7 +366,7 @@ Public Class frmImportImpactAnalysisForHiring
                         Dim dTable As DataTable = New DataTable()
                         ' The retry passes the table name through ReplaceSpecialCaracters; the
                         ' first attempt uses it as is.
-                        objCmdSelect.CommandText = "SELECT * FROM [" & ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
+                        objCmdSelect.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
                         dTable.Rows.Clear()
                         dTable.Columns.Clear()
                         objAdapter1.Fill(dTable)
@@ -509,7 +509,7 @@ Public Class frmImportImpactAnalysisForHiring
                     Dim sColumn As String
                     Dim dTable As DataTable
                     sColumn = cmbMatchJG.SelectedItem
-                    objCmdSelect.CommandText = "SELECT distinct [" & sColumn & "] FROM [" & ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
+                    objCmdSelect.CommandText = "SELECT distinct [" & sColumn & "] FROM [" & AAP_Functions.ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
 
 
 

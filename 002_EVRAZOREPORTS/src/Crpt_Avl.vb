@@ -15,7 +15,7 @@ Public Class Crpt_Avl
     Inherits ReportClass
     
     Public Sub New()
-        MyBase.New
+        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
     End Sub
     
     Public Overrides Property ResourceName() As String

@@ -8,7 +8,7 @@ Imports System.Reflection
 Public Class ReportInternalFeederPoolAnalysis
     Private Period_Id As Integer
     Dim dt As New DataTable("temptable")
-    Dim dtr_Item As System.Data.OleDb.OleDbDataReader
+    Dim dtr_Item As Jet.OleDb.OleDbDataReader
     Dim Selected_JobCode As String
     Dim ds As DataSet
 

@@ -3,7 +3,7 @@ Imports log4net.Config
 Imports System.DateTime
 Imports System
 Imports System.Data
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO_CONNECTION
 ''' <summary>
 ''' Placement goals summary, one row per job group. It holds current counts and percentages,

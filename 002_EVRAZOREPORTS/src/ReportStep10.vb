@@ -2,7 +2,7 @@ Imports log4net
 Imports log4net.Config
 Imports System
 Imports System.Data
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO_CONNECTION
 ''' <summary>
 ''' Builds the action-oriented programs table. It has one row per job group, holding the women and

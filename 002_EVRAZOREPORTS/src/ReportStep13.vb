@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports EVRAZO.FUNCTIONS

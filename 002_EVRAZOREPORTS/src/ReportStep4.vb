@@ -1,5 +1,5 @@
 Imports EVRAZO_CONNECTION
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports System.Data
 Imports EVRAZO.FUNCTIONS
 Imports log4net
@@ -15,8 +15,8 @@ Public Class ReportStep4
     Dim DB_LOCATION As String
     Dim Temp_Data_table As DataTable
     Dim Per_Data_table As New DataTable
-    Dim dtr As OleDb.OleDbDataReader
-    Dim Per_Data_Table_Census_data As OleDb.OleDbDataReader
+    Dim dtr As Jet.OleDb.OleDbDataReader
+    Dim Per_Data_Table_Census_data As Jet.OleDb.OleDbDataReader
     ''' <summary>
     ''' Position within the current area's set of three census rows. Zero fills the ...M
     ''' columns, one the ...F columns, two the ...T columns.

@@ -1,5 +1,5 @@
 Imports log4net
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 ''' <summary>
 ''' Builds the step 5.2 table with one row per distinct employee job group code. Each row holds

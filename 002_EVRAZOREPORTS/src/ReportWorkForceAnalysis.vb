@@ -1,5 +1,5 @@
 Imports EVRAZO.FUNCTIONS
-Imports System.Data.OleDb
+Imports Jet.OleDb
 
 Public Class ReportWorkForceAnalysis
     ''' <summary>
@@ -8,7 +8,7 @@ Public Class ReportWorkForceAnalysis
     ''' </summary>
     Dim dt As New DataTable("WorkForceAnalysis")
     Dim Period_ID As Integer
-    Private dtr_Analysis_Data As OleDb.OleDbDataReader
+    Private dtr_Analysis_Data As Jet.OleDb.OleDbDataReader
     Dim dtr As OleDbDataReader
     Dim Dep_Check As Boolean
     Dim DB_LOCATION As String

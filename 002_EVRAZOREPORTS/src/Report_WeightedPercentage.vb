@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Jet.OleDb
 Imports EVRAZO.FUNCTIONS
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
@@ -303,7 +303,7 @@ Public Class Report_WeightedPercentage
                     If i = 0 And AAPObj.CompanyLogoPath <> "" And File.Exists(AAPObj.CompanyLogoPath) = True Then
                         col_img.DefaultValue = AAPObj.GetPhoto(AAPObj.CompanyLogoPath)
                     Else
-                        col_img.DefaultValue = AAPObj.GetPhoto(Application.StartupPath + "\\images\\blank.gif")
+                        col_img.DefaultValue = AAPObj.GetPhoto(System.Windows.Forms.Application.StartupPath + "\\images\\blank.gif")
                     End If
 
                     ' The column's DefaultValue holds the image chosen for this row, and that

@@ -1,6 +1,6 @@
 using System;
 using System.Data;
-using System.Data.OleDb;
+using Jet.OleDb;
 using System.IO;
 using System.Windows.Forms;
 using ADOX;
@@ -145,6 +145,14 @@ namespace EVRAZO_CONNECTION
             {
                 COMMAND.CommandType = CommandType.StoredProcedure;
             }
+        }
+
+        /// <summary>
+        /// Binds the next ? marker of the text set by command_text to a value.
+        /// </summary>
+        public void add_parameter(object value)
+        {
+            COMMAND.Parameters.AddWithValue("p" + COMMAND.Parameters.Count, value ?? DBNull.Value);
         }
 
         public OleDbDataReader execute_data_reader()

@@ -4,7 +4,7 @@ using System.IO;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
-using Finisar.SQLite;
+using System.Data.SQLite;
 
 namespace EVRAZO_CONNECTION
 {

@@ -10,7 +10,7 @@ Public Class AAP_Existance
     ''' <summary>
     ''' Reader used by Check_Existance, held at class level rather than inside the method.
     ''' </summary>
-    Dim dtr As System.Data.OleDb.OleDbDataReader
+    Dim dtr As Jet.OleDb.OleDbDataReader
 
 #End Region
 
@@ -109,7 +109,7 @@ Public Class AAP_Existance
       Try
          Dim conn As New EVRAZO_CONNECTION.DB_CONNECTION(location, False)
          conn.command_text("select * from _Version", True)
-         Dim dr As OleDb.OleDbDataReader = conn.execute_data_reader
+         Dim dr As Jet.OleDb.OleDbDataReader = conn.execute_data_reader
          ' With no reader, the file is neither checked nor upgraded and is still reported valid.
          If dr IsNot Nothing Then
             ' If _Version holds several rows, the last row read wins.
@@ -238,7 +238,7 @@ Public Class AAP_Existance
                   ' calls. The version moves to 10 whether or not any entry matched.
                   Dim AAPFUNC As New EVRAZO.FUNCTIONS.AAP_Functions(1, Location)
                   connUk.command_text("SELECT ContentID FROM(tblContents) WHERE (((tblContents.Description)='Statement of Non-Discrimination'));", True)
-                  Dim dr1 As System.Data.OleDb.OleDbDataReader = connUk.execute_data_reader
+                  Dim dr1 As Jet.OleDb.OleDbDataReader = connUk.execute_data_reader
                   While dr1.Read
                      AAPFUNC.Delete_TOC_Description(CStr(dr1.Item("ContentID")))
                   End While

@@ -1,0 +1,3 @@
+Public Class Frm_AAPNarratives
+    Inherits MDIChild
+End Class

@@ -1,0 +1,3 @@
+Public Class Frm_About
+    Inherits MDIChild
+End Class

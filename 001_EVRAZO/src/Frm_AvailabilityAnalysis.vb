@@ -1,0 +1,3 @@
+Public Class Frm_AvailabilityAnalysis
+    Inherits MDIChild
+End Class

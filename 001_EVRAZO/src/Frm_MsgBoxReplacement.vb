@@ -1,0 +1,3 @@
+Public Class Frm_MsgBoxReplacement
+    Inherits MDIChild
+End Class

@@ -1,0 +1,3 @@
+Public Class Frm_PreliminaryData
+    Inherits MDIChild
+End Class

@@ -1,0 +1,3 @@
+Public Class Frm_TechSupport
+    Inherits MDIChild
+End Class

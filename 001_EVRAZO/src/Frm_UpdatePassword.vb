@@ -1,0 +1,3 @@
+Public Class Frm_UpdatePassword
+    Inherits MDIChild
+End Class

@@ -1,0 +1,157 @@
+// Stands in for the Crystal Reports engine (CrystalDecisions.CrystalReports.Engine): a report is the text
+// objects and sections its typed class declares plus the DataSet given to SetDataSource; no .rpt is read.
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Drawing;
+using System.Drawing.Printing;
+using System.Linq;
+using CrystalDecisions.Shared;
+
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("EVRAZO.Tests")]
+
+namespace CrystalDecisions.CrystalReports.Engine
+{
+    public class ReportDocument : Component
+    {
+        DataSet data;
+
+        protected ReportDocument(int sectionCount, params string[] textObjectNames)
+        {
+            ReportDefinition = new ReportDefinition(sectionCount, textObjectNames);
+        }
+
+        public ReportDefinition ReportDefinition { get; }
+        public PrintOptions PrintOptions { get; } = new PrintOptions();
+
+        public void SetDataSource(DataSet dataSet) { data = dataSet; }
+
+        // The content is read each time it is shown, printed or exported; nothing is cached to refresh.
+        public void Refresh() { }
+
+        internal bool Suppressed =>
+            ReportDefinition.Sections.Count > 0 && ReportDefinition.Sections.All(s => s.SectionFormat.EnableSuppress);
+
+        internal IEnumerable<string> Texts =>
+            Suppressed ? Enumerable.Empty<string>() : ReportDefinition.ReportObjects.OfType<TextObject>().Select(o => o.Text).Where(t => !string.IsNullOrEmpty(t));
+
+        internal IEnumerable<DataTable> Tables =>
+            Suppressed || data == null ? Enumerable.Empty<DataTable>() : data.Tables.Cast<DataTable>();
+
+        // Text objects, then each table: its name, a header line and one line per row, columns padded to width
+        // (image columns left out).
+        internal List<string> ContentLines()
+        {
+            var lines = Texts.ToList();
+            foreach (var t in Tables)
+            {
+                var cols = t.Columns.Cast<DataColumn>().Where(c => c.DataType != typeof(byte[])).ToList();
+                var cells = new List<string[]> { cols.Select(c => c.ColumnName).ToArray() };
+                cells.AddRange(t.Rows.Cast<DataRow>().Select(r => cols.Select(c => Convert.ToString(r[c])).ToArray()));
+                var widths = Enumerable.Range(0, cols.Count).Select(i => cells.Max(c => c[i].Length)).ToArray();
+                lines.Add("");
+                lines.Add(t.TableName);
+                lines.AddRange(cells.Select(c => string.Join("  ", c.Select((v, i) => v.PadRight(widths[i]))).TrimEnd()));
+            }
+            return lines;
+        }
+
+        internal void Print()
+        {
+            var lines = ContentLines();
+            int next = 0;
+            using (var font = new Font(FontFamily.GenericMonospace, 8f))
+            using (var doc = new PrintDocument { DocumentName = GetType().Name, PrintController = new StandardPrintController() })
+            {
+                if (!string.IsNullOrEmpty(PrintOptions.PrinterName)) doc.PrinterSettings.PrinterName = PrintOptions.PrinterName;
+                if (PrintOptions.PaperOrientation == PaperOrientation.Landscape) doc.DefaultPageSettings.Landscape = true;
+                if (PrintOptions.PaperSize == Shared.PaperSize.PaperLetter)
+                {
+                    var letter = doc.PrinterSettings.PaperSizes.Cast<System.Drawing.Printing.PaperSize>().FirstOrDefault(p => p.Kind == PaperKind.Letter);
+                    if (letter != null) doc.DefaultPageSettings.PaperSize = letter;
+                }
+                doc.PrintPage += (s, e) =>
+                {
+                    float y = e.MarginBounds.Top, h = font.GetHeight(e.Graphics);
+                    for (; next < lines.Count && y + h <= e.MarginBounds.Bottom; next++, y += h)
+                        e.Graphics.DrawString(lines[next], font, Brushes.Black, e.MarginBounds.Left, y);
+                    e.HasMorePages = next < lines.Count;
+                };
+                doc.Print();
+            }
+        }
+    }
+
+    public class ReportClass : ReportDocument
+    {
+        protected ReportClass(int sectionCount, params string[] textObjectNames) : base(sectionCount, textObjectNames) { }
+
+        public virtual string ResourceName { get; set; }
+        public virtual bool NewGenerator { get; set; }
+        public virtual string FullResourceName { get; set; }
+    }
+
+    public class ReportDefinition
+    {
+        internal ReportDefinition(int sectionCount, string[] textObjectNames)
+        {
+            ReportObjects = new ReportObjects(textObjectNames.Select(n => new TextObject(n)));
+            Sections = new Sections(Enumerable.Range(0, sectionCount).Select(i => new Section()));
+        }
+
+        public ReportObjects ReportObjects { get; }
+        public Sections Sections { get; }
+    }
+
+    public class ReportObjects : IEnumerable<ReportObject>
+    {
+        readonly List<ReportObject> items;
+        internal ReportObjects(IEnumerable<ReportObject> objects) { items = objects.ToList(); }
+
+        public ReportObject this[string name] =>
+            items.FirstOrDefault(o => o.Name == name) ?? throw new ArgumentException("Invalid report object name: " + name);
+
+        public IEnumerator<ReportObject> GetEnumerator() => items.GetEnumerator();
+        System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => items.GetEnumerator();
+    }
+
+    public class ReportObject
+    {
+        internal ReportObject(string name) { Name = name; }
+        public string Name { get; }
+    }
+
+    public class TextObject : ReportObject
+    {
+        internal TextObject(string name) : base(name) { }
+        public string Text { get; set; }
+    }
+
+    public class Sections : IEnumerable<Section>
+    {
+        readonly List<Section> items;
+        internal Sections(IEnumerable<Section> sections) { items = sections.ToList(); }
+        public Section this[int index] => items[index];
+        public int Count => items.Count;
+        public IEnumerator<Section> GetEnumerator() => items.GetEnumerator();
+        System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => items.GetEnumerator();
+    }
+
+    public class Section
+    {
+        public SectionFormat SectionFormat { get; } = new SectionFormat();
+    }
+
+    public class SectionFormat
+    {
+        public bool EnableSuppress { get; set; }
+    }
+
+    public class PrintOptions
+    {
+        public string PrinterName { get; set; }
+        public PaperOrientation PaperOrientation { get; set; }
+        public Shared.PaperSize PaperSize { get; set; }
+    }
+}

@@ -1,0 +1,58 @@
+// Stands in for System.Data.OleDb.OleDbDataAdapter and OleDbCommandBuilder.
+using System;
+using System.Data;
+using System.Data.Common;
+using System.Text.RegularExpressions;
+
+namespace Jet.OleDb
+{
+    public sealed class OleDbDataAdapter : DbDataAdapter
+    {
+        public OleDbDataAdapter() { }
+        public OleDbDataAdapter(OleDbCommand selectCommand) { SelectCommand = selectCommand; }
+        public OleDbDataAdapter(string selectCommandText, OleDbConnection selectConnection) { SelectCommand = new OleDbCommand(selectCommandText, selectConnection); }
+        public OleDbDataAdapter(string selectCommandText, string selectConnectionString) : this(selectCommandText, new OleDbConnection(selectConnectionString)) { }
+
+        public new OleDbCommand SelectCommand { get => (OleDbCommand)base.SelectCommand; set => base.SelectCommand = value; }
+        public new OleDbCommand InsertCommand { get => (OleDbCommand)base.InsertCommand; set => base.InsertCommand = value; }
+        public new OleDbCommand UpdateCommand { get => (OleDbCommand)base.UpdateCommand; set => base.UpdateCommand = value; }
+        public new OleDbCommand DeleteCommand { get => (OleDbCommand)base.DeleteCommand; set => base.DeleteCommand = value; }
+
+        internal event Action<RowUpdatingEventArgs> RowUpdating;
+        protected override void OnRowUpdating(RowUpdatingEventArgs value) => RowUpdating?.Invoke(value);
+    }
+
+    public sealed class OleDbCommandBuilder : DbCommandBuilder
+    {
+        public OleDbCommandBuilder() { Init(); }
+        public OleDbCommandBuilder(OleDbDataAdapter adapter) { Init(); DataAdapter = adapter; }
+
+        // Rows are found by their key only, as the float columns read back do not match their written values exactly.
+        private void Init() { QuotePrefix = "["; QuoteSuffix = "]"; ConflictOption = ConflictOption.OverwriteChanges; }
+
+        public new OleDbDataAdapter DataAdapter { get => (OleDbDataAdapter)base.DataAdapter; set => base.DataAdapter = value; }
+
+        protected override void ApplyParameterInfo(DbParameter parameter, DataRow row, StatementType statementType, bool whereClause) { }
+        protected override string GetParameterName(int parameterOrdinal) => "p" + parameterOrdinal;
+        protected override string GetParameterName(string parameterName) => "p" + parameterName;
+        protected override string GetParameterPlaceholder(int parameterOrdinal) => "?";
+
+        protected override void SetRowUpdatingHandler(DbDataAdapter adapter)
+        {
+            if (adapter == base.DataAdapter) ((OleDbDataAdapter)adapter).RowUpdating -= RowUpdatingHandler;
+            else ((OleDbDataAdapter)adapter).RowUpdating += RowUpdatingHandler;
+        }
+
+        // Jet reports a column computed by a subquery as having no base table; SQLite names the subquery's table.
+        // Such columns are left out, so that only the table after the outer FROM is written.
+        protected override DataTable GetSchemaTable(DbCommand sourceCommand)
+        {
+            DataTable schema = base.GetSchemaTable(sourceCommand);
+            string table = JetSql.OuterTable(sourceCommand.CommandText);
+            if (table != null && schema.Columns.Contains("BaseTableName"))
+                foreach (DataRow r in schema.Rows)
+                    if (!string.Equals(Convert.ToString(r["BaseTableName"]), table, StringComparison.OrdinalIgnoreCase)) r["BaseTableName"] = DBNull.Value;
+            return schema;
+        }
+    }
+}

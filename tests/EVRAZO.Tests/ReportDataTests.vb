@@ -1,0 +1,105 @@
+Imports System.IO
+Imports EVRAZO.FUNCTIONS
+
+''' <summary>Report data getters of AAP_Functions on a plan file made by SUBDATABASE.</summary>
+Public Class ReportDataTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_reports_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly plan As String
+    Private ReadOnly aap As AAP_Functions
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        plan = Path.Combine(folder, "Reports.aap")
+        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
+        ' Job group 2A feeds 1A; the X employee is a corporate initiative and counts nowhere.
+        For Each e As String() In {New String() {"1", "F", "B", "2A", ""}, New String() {"2", "M", "H", "2A", ""},
+                                   New String() {"3", "F", "W", "2A", ""}, New String() {"4", "M", "W", "2A", "X"},
+                                   New String() {"5", "F", "P", "2A", ""},
+                                   New String() {"6", "M", "A", "1A", ""}, New String() {"7", "F", "N", "1A", ""}}
+            Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES (?,?,?,?,?,1)", e)
+        Next
+        Exec("INSERT INTO tblFeederJobs (JobGroupCode, Feedergroup, PeriodID) VALUES ('1A','2A',1)")
+        Exec("INSERT INTO tblCensusInfo (PeriodID, Area, JobGroupCode, CensusID) VALUES (1,'North','1A',1)")
+        Exec("INSERT INTO tblCensusInfo (PeriodID, Area, JobGroupCode, CensusID) VALUES (1,'South','1A',2)")
+        Exec("INSERT INTO tblCensusData (CensusID, Sex, Black, Weight) VALUES (1,'M',4,33)")
+        Exec("INSERT INTO tblCensusData (CensusID, Sex, Black, Weight) VALUES (1,'F',7,33)")
+        Exec("INSERT INTO tblCensusData (CensusID, Sex, Black, Weight) VALUES (2,'F',20,67)")
+        Exec("INSERT INTO tblAvlAnalysis (JobGroupCode, extFactorWeight, intFactorWeight, PeriodId) VALUES ('1A',62.5,37.5,1)")
+        aap = New AAP_Functions(1, plan)
+    End Sub
+
+    Private Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Dim conn As New DB_CONNECTION(plan)
+        conn.command_text(sql, True)
+        For Each value As Object In values
+            conn.add_parameter(value)
+        Next
+        Assert.True(conn.execute_non_query(), sql)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(folder, True)
+        Catch
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Feeder_pool_counts_employees_of_the_feeder_groups_without_corporate_initiatives()
+        Dim feeders As ArrayList = aap.Get_Feeder_Group("1A")
+        Assert.Equal(New Object() {"2A"}, feeders.ToArray())
+        Assert.Equal(4.0, aap.Calculate_Feeder_Total(feeders))
+        Assert.Equal(3.0, aap.Calculate_Feeder_Female(feeders))
+        Assert.Equal(3.0, aap.Calculate_Feeder_Minority(feeders))
+        Assert.Equal(1.0, aap.Calculate_Feeder_Female_Black(feeders))
+        Assert.Equal(1.0, aap.Calculate_Feeder_Male_Hispanic(feeders))
+        Assert.Equal(1.0, aap.Calculate_Feeder_Female_Others(feeders))
+        Assert.Equal(1.0, aap.Calculate_Feeder_Hawaiian(feeders))
+        Assert.Equal(0.0, aap.Calculate_Feeder_Total(aap.Get_Feeder_Group("2A")))
+    End Sub
+
+    <Fact>
+    Public Sub Census_availability_sums_the_weighted_areas_and_defaults_the_external_factor_to_100()
+        Dim conn As New DB_CONNECTION(plan)
+        Assert.Equal(2.31 + 13.4, aap.Census_Black_Female("1A", conn), 3)
+        Assert.Equal(1.32, aap.Census_Black_Male("1A", conn), 3)
+        Assert.Equal(0.0, aap.Census_Hispanic_Female("1A", conn))
+        Assert.Equal(62.5, aap.Census_ext_Factor("1A", conn))
+        Assert.Equal(100.0, aap.Census_ext_Factor("2A", conn))
+        Assert.Equal(4.0, aap.get_Total_Employee("2A", conn))
+        Assert.Equal(1.0, aap.Get_Total_OtherFemale("2A", conn))
+    End Sub
+
+    <Fact>
+    Public Sub Job_groups_and_total_leave_out_corporate_initiatives()
+        Assert.Equal(New Object() {"1A", "2A"}, aap.Get_Distinct_JobGroupCode().ToArray())
+        Assert.Equal(6, aap.Total_Employee())
+        Assert.Equal(6, aap.Fill_Dtg_Employee().Tables(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub InsertImageDataSet_puts_the_logo_on_the_first_row_only_when_the_file_exists()
+        Dim logo As String = Path.Combine(folder, "logo.png")
+        File.WriteAllBytes(logo, New Byte() {1, 2, 3})
+        Exec("INSERT INTO tblCompanyInfo (Company_LogoPath, PeriodID) VALUES (?,1)", logo)
+        Dim ds As New DataSet
+        ds.Tables.Add("report").Columns.Add("x")
+        ds.Tables(0).Rows.Add("a")
+        ds.Tables(0).Rows.Add("b")
+        ' The program ships images\blank.gif beside its exe.
+        Dim blank As String = Path.Combine(Application.StartupPath, "images", "blank.gif")
+        Directory.CreateDirectory(Path.GetDirectoryName(blank))
+        If Not File.Exists(blank) Then File.WriteAllBytes(blank, New Byte() {71, 73, 70})
+        aap.InsertImageDataSet(ds)
+        Assert.Equal(New Byte() {1, 2, 3}, ds.Tables(0).Rows(0)("Image"))
+        Assert.Equal(File.ReadAllBytes(blank), ds.Tables(0).Rows(1)("Image"))
+
+        File.Delete(logo)
+        ds.Tables(0).Columns.Remove("Image")
+        aap.InsertImageDataSet(ds)
+        Assert.Equal(File.ReadAllBytes(blank), ds.Tables(0).Rows(0)("Image"))
+    End Sub
+
+End Class
