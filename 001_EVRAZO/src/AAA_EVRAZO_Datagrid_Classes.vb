@@ -54,6 +54,9 @@ Public Class DataGridComboBox
 
     Public Sub New(ByVal DataSource As DataTable, ByVal DisplayMember As String,
                    ByVal ValueMember As String)
+        Me.DataSource = DataSource
+        Me.DisplayMember = DisplayMember
+        Me.ValueMember = ValueMember
         isInEditOrNavigateMode = True
     End Sub
 

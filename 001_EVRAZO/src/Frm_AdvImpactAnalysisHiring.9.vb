@@ -13,9 +13,9 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
         "External_Hires_Total", "External_Hires_Males", "External_Hires_Female", "External_Hires_NonMinorities", "External_Hires_Minorities",
         "Applicant_BlackorAfricanAmerican_B_1", "Applicant_HispanicorLatino_H_1", "Applicant_AsianPacificIslander_A_1", "Applicant_NativeHawaiian_I_1", "Applicant_AmericanIndian_AlaskanNative_N_1", "Applicant_TwoorMoreRaces_T_1",
         "Hire_BlackorAfricanAmerican_B_1", "Hire_HispanicorLatino_H_1", "Hire_AsianPacificIslander_A_1", "Hire_NativeHawaiian_I_1", "Hire_AmericanIndian_AlaskanNative_N_1", "Hire_TwoorMoreRaces_T_1"}
-    ''' <summary>Result labels of a tab and their row columns, in the order of CalculateJGAnalysisForHiring's results.</summary>
+    ''' <summary>Result labels of a tab ("" where the tab shows none) and their row columns, in the order of CalculateJGAnalysisForHiring's results.</summary>
     Private Shared ReadOnly ResultLabelNames() As String = {"lbl_Male_ApplicantPool", "lbl_female_ApplicantPool", "lbl_NonMin_ApplicantPool", "lbl_Min_ApplicantPool", "lbl_Runknown_ApplicantPool",
-        "lbl_Total_RtHire", "lbl_Male_RtHire", "lbl_Female_RtHire", "lbl_Sunknowne_RtHire", "lbl_NonMin_RtHire", "lbl_Min_RtHire", "lbl_Runknown_RtHire",
+        "lbl_Total_RtHire", "lbl_Male_RtHire", "lbl_Female_RtHire", "lbl_Sunknowne_RtHire", "lbl_NonMin_RtHire", "lbl_Min_RtHire", "",
         "lbl_Female_ImpctRatio", "lbl_Min_ImpctRatio", "lbl_Female_StdDev", "lbl_Min_StdDev"}
     Friend Shared ReadOnly ResultColumns() As String = {"Applicant_Pool_Male", "Applicant_Pool_Females", "Applicant_Pool_NonMinorities", "Applicant_Pool_Minorities", "Applicant_Pool_RaceUnknown",
         "Rate_of_Hire_Total", "Rate_of_Hire_Male", "Rate_of_Hire_Female", "Rate_of_Hire_SexUnknown", "Rate_of_Hire_NonMinorities", "Rate_of_Hire_Minorities", "Rate_of_Hire_RaceUnknown",
@@ -112,7 +112,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
 
             fill_data_datarow(p.Parent.Text, CountBoxNames.Select(c).ToArray())
             For i As Integer = 0 To ResultLabelNames.Length - 1
-                c(ResultLabelNames(i)).Text = dr(ResultColumns(i))
+                If ResultLabelNames(i) <> "" Then c(ResultLabelNames(i)).Text = dr(ResultColumns(i))
             Next
             Dim total As String = c("txt_Total_Applicant").Text
             c("lbl_Sunknown_ApplicantPool").Text = AAPFunctions.Percentage(total, c("txt_Sunknown_Applicant").Text)

@@ -110,7 +110,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 
             fill_data_datarow(p.Parent.Text, names.Select(c).ToArray())
             Dim resultLabels() As String = {lbl_Male_ApplicantPool_Name, lbl_female_ApplicantPool_Name, lbl_NonMin_ApplicantPool_Name, lbl_Min_ApplicantPool_Name, lbl_Runknown_ApplicantPool_Name,
-                                            lbl_Total_RtHire_Name, lbl_Male_RtHire_Name, lbl_Female_RtHire_Name, lbl_Sunknowne_RtHire_Name, lbl_NonMin_RtHire_Name, lbl_Min_RtHire_Name, lbl_Runknown_RtHire_Name}
+                                            lbl_Total_RtHire_Name, lbl_Male_RtHire_Name, lbl_Female_RtHire_Name, lbl_Sunknowne_RtHire_Name, lbl_NonMin_RtHire_Name, lbl_Min_RtHire_Name}
             For i As Integer = 0 To resultLabels.Length - 1
                 c(resultLabels(i)).Text = dr(Frm_AdvImpactAnalysisHiring.ResultColumns(i))
             Next

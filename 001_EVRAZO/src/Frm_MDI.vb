@@ -1215,8 +1215,8 @@ new_aap:
         If Err.Number <> 0 Then connected = True
         Err.Clear()
         DetectExcel()
-        ' Binding by file path opens the workbook through COM, starting Excel if needed.
-        allApps = GetObject(str)
+        ' Opens the workbook in a new Excel instance.
+        allApps = CreateObject("Excel.Application").Workbooks.Open(str)
         allApps.Application.Visible = True
         currentRow = allApps.Parent.Windows.Count
         ' Counts down from the number of Excel windows to 1, making each one visible. The loop
@@ -1339,6 +1339,7 @@ new_aap:
     End Sub
     Public Sub SetTextForMDI()
         Dim obj_registry As New REGISTRY.AAP_Registry
+        AAP_MENU_ARRAY.DB_LOCATION = DB_LOCATION
         ' The plain file name is the default title. Evaluation and expired-licence statuses
         ' replace it with a labelled title.
         GlobalForm.Text = "EVRAZO - " & System.IO.Path.GetFileName(DB_LOCATION)

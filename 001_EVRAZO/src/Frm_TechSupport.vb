@@ -1,3 +1,6 @@
+''' <summary>Technical support dialog: where to get help with the program.</summary>
 Public Class Frm_TechSupport
-    Inherits MDIChild
+    Public Sub New()
+        InitializeComponent()
+    End Sub
 End Class

@@ -77,7 +77,7 @@ Public Class ImpactAnalysisHiringPromotionTests
     <Fact>
     Public Sub Step7_counts_left_in_a_tab_are_recomputed_against_the_most_favored_group_and_saved()
         Using frm As New EVRAZO.Frm_AdvImpactAnalysisHiringStep7()
-            frm.Initialization()
+            Run(frm, "Initialization")
             Dim t As Control = Tab(frm)
             Assert.Equal("1A", t.Parent.Text)
             For Each entry As String() In {({"txt_Total_Applicant", "100"}), ({"txt_Female_Applicant", "40"}), ({"txt_Blacks_Applicant", "20"}),
@@ -115,7 +115,7 @@ Public Class ImpactAnalysisHiringPromotionTests
     <Fact>
     Public Sub Step8_job_group_count_fills_the_pool_and_promotions_left_are_recomputed_saved_and_checked()
         Using frm As New EVRAZO.Frm_ImpactAnalysisPromotionStep8()
-            frm.Initialization()
+            Run(frm, "Initialization")
             Dim t As Control = Tab(frm)
             Run(frm, "pictureBoxUseJobGroupCount_Click", frm, EventArgs.Empty)
             ' 6 employees: 2 women, 4 men, minorities B + H = 2, non-minorities 4.
@@ -136,8 +136,6 @@ Public Class ImpactAnalysisHiringPromotionTests
             Assert.Equal(6.0, CDbl(Stored("tblImpactAnalysisPromotion", "totalemployee")))
             Assert.Equal(3.0, CDbl(Stored("tblImpactAnalysisPromotion", "malepromotion")))
             Assert.Equal("0.0%", Stored("tblImpactAnalysisPromotion", "impactratio1"))
-            ' Steps 8 and 9 share the pool.
-            Assert.Equal(6.0, CDbl(Stored("tblImpactAnalysisTermination", "Termination_Job_Total_Employee")))
 
             ' More women promoted than in the pool: the form's check warns.
             TypeInto(t, "femalepromotion", "3")

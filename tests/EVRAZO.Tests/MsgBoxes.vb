@@ -1,5 +1,7 @@
 Imports System.Reflection
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Answers the message boxes that code under test shows on this thread, and keeps their texts.
 ''' </summary>

@@ -1,0 +1,100 @@
+Imports System.IO
+Imports System.Reflection
+Imports EVRAZO.FUNCTIONS
+
+''' <summary>Step 2 (the employee database) on a plan made by SUBDATABASE.</summary>
+Public Class EmployeeDatabaseTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_step2_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly plan As String
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        plan = Path.Combine(folder, "Plan.aap")
+        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
+        subDb.Create_Sub_AAP_Database(plan)
+        subDb.Insert_First_AAP("Plan A", plan)
+        EVRAZO.Frm_MDI.DB_LOCATION = plan
+        EVRAZO.Frm_MDI.Period_id = 1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(folder, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Shared Function Find(ByVal frm As Form, ByVal name As String) As Control
+        Return frm.Controls.Find(name, True).Single()
+    End Function
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(frm, name), {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Fills the entry panel: gender and ethnicity are combo indexes (1 Male, 2 Female; 4 Hispanic, 6 White).</summary>
+    Private Shared Sub Enter(ByVal frm As Form, ByVal id As String, ByVal gender As Integer, ByVal race As Integer, ByVal title As String, ByVal jobGroup As String,
+                             ByVal dept As String, ByVal grade As String, ByVal corporate As Boolean, ByVal hire As String)
+        Find(frm, "txtEmpID").Text = id
+        CType(Find(frm, "cmbGender"), ComboBox).SelectedIndex = gender
+        CType(Find(frm, "CmbEthnicCode"), ComboBox).SelectedIndex = race
+        Find(frm, "txtJobTitle").Text = title
+        Find(frm, "TxtJobGroupCode").Text = jobGroup
+        Find(frm, "TxtDept").Text = dept
+        Find(frm, "txtSal").Text = "25.50"
+        Find(frm, "txtsalGrade").Text = grade
+        CType(Find(frm, "chkCarporate"), CheckBox).Checked = corporate
+        Find(frm, "TxtDateofHire").Text = hire
+    End Sub
+
+    Private Function Employees() As DataTable
+        Dim conn As New DB_CONNECTION(plan)
+        conn.command_text("SELECT EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_Department, Emp_CorporateInit, Emp_DateofHire FROM tblEmployee ORDER BY EmpID", True)
+        Return conn.execute_dataset("tblEmployee").Tables(0)
+    End Function
+
+    <Fact>
+    Public Sub Step2_employees_saved_edited_found_and_deleted_through_the_form()
+        Using boxes As New MsgBoxes(DialogResult.OK), frm As New EVRAZO.Frm_EmployeeDatabase()
+            frm.Show()
+            Enter(frm, "E100", 2, 4, "Clerk", "jg1", "Office", "A", True, #3/15/2020#.ToShortDateString())
+            Click(frm, "pictureBoxSave")
+            Enter(frm, "E200", 1, 6, "Manager", "JG2", "Office", "None", False, "")
+            Click(frm, "pictureBoxSave")
+            Assert.Equal("Employees : 2", Find(frm, "Lbl_Total_Count").Text)
+            Assert.Equal("Job Groups : 2", Find(frm, "lbl_JobGroups").Text)
+            ' The search matches the job title and loads that employee; the save then updates it.
+            Find(frm, "txtSearch").Text = "manag"
+            Click(frm, "pictureBoxSearch")
+            Assert.Equal("E200", Find(frm, "txtEmpID").Text)
+            Find(frm, "TxtDept").Text = "Sales"
+            Click(frm, "pictureBoxSave")
+            Dim rows As DataTable = Employees()
+            Assert.Equal({"E100", "F", "H", "JG1", "Office", "X"}, Enumerable.Range(0, 6).Select(Function(i) rows.Rows(0)(i).ToString()))
+            Assert.Equal(#3/15/2020#, CDate(rows.Rows(0)("Emp_DateofHire")))
+            Assert.Equal({"E200", "M", "W", "JG2", "Sales", ""}, Enumerable.Range(0, 6).Select(Function(i) rows.Rows(1)(i).ToString()))
+            ' The reports count E200 only: E100 is a corporate initiative.
+            Assert.Equal(1, New AAP_Functions(1, plan).Total_Employee())
+            Find(frm, "txtSearch").Text = "E1"
+            Click(frm, "pictureBoxSearch")
+            Click(frm, "pictureBoxDelete")
+            Assert.Equal("Employees : 1", Find(frm, "Lbl_Total_Count").Text)
+            Assert.Equal({"Your data has been successfully saved.", "Your data has been successfully saved.", "Your data has been successfully saved.",
+                          "Are you sure you want to delete this record?"}, boxes.Texts)
+        End Using
+        Assert.Equal({"E200"}, Employees().Rows.Cast(Of DataRow).Select(Function(r) r("EmpID").ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub Step2_save_with_an_empty_required_field_is_refused()
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_EmployeeDatabase()
+            frm.Show()
+            Enter(frm, "E100", 2, 4, "Clerk", "JG1", " ", "A", False, "")
+            Click(frm, "pictureBoxSave")
+            Assert.Equal({"Please enter the organizational unit or department."}, boxes.Texts)
+        End Using
+        Assert.Equal(0, Employees().Rows.Count)
+    End Sub
+End Class

@@ -1,0 +1,104 @@
+Imports System.IO
+Imports System.Reflection
+Imports EVRAZO.MAINDATABASE
+
+''' <summary>Change password, compensation analysis and the grid's combo column (issue 10).</summary>
+Public Class PasswordReportsGridTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_pwdrep_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly plan As String = Path.Combine(folder, "Plan.aap")
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
+        subDb.Create_Sub_AAP_Database(plan)
+        EVRAZO.Frm_MDI.DB_LOCATION = plan
+        EVRAZO.Frm_MDI.Period_id = 1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(folder, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Sub Exec(ByVal sql As String)
+        Dim conn As New DB_CONNECTION(plan)
+        conn.command_text(sql, True)
+        Assert.True(conn.execute_non_query(), sql)
+    End Sub
+
+    Private Shared Sub Run(ByVal target As Object, ByVal name As String)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {target, EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Fill(ByVal frm As Form, ByVal name As String, ByVal text As String)
+        frm.Controls.Find(name, True).Single().Text = text
+    End Sub
+
+    <Fact>
+    Public Sub UpdatePassword_changes_the_password_that_Login_checks()
+        ' The main database lives beside the user's application data, as Frm_Login reads it; a real one is left alone.
+        Dim appPath As String = Application.UserAppDataPath.Replace(Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), "")
+        Dim dbFolder As String = Path.Combine(appPath, "Database")
+        Dim mainDb As String = Path.Combine(dbFolder, "AAP_Maker_Main.aap")
+        If File.Exists(mainDb) Then Return
+        Dim madeFolder As Boolean = Not Directory.Exists(dbFolder)
+        Try
+            Directory.CreateDirectory(dbFolder)
+            Dim conn As New DB_CONNECTION(mainDb, True)
+            conn.command_text("Create table `tblUserLogin` (`UserName` LONGTEXT, `Password` LONGTEXT);", True)
+            conn.execute_non_query()
+            Call New AAP_FIRST_RUN(appPath).Insert_Tbl_User_Login("EVRAZO EEO", "old")
+
+            Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_UpdatePassword()
+                Fill(frm, "txt_password", "new")
+                Fill(frm, "txt_confirm_password", "neW")
+                Run(frm, "btn_Save_Click")
+                Assert.Equal("old", New AAP_FIRST_RUN(appPath).Get_Password())
+                Fill(frm, "txt_confirm_password", "new")
+                Run(frm, "btn_Save_Click")
+                Assert.Equal({"Password and password confirmation mismatched.", "Your password has been changed."}, boxes.Texts)
+            End Using
+
+            ' Login opens the plan given on the command line only with the right password.
+            Using boxes As New MsgBoxes(), login As New EVRAZO.Frm_Login()
+                EVRAZO.Frm_MDI.DB_LOCATION = Nothing
+                EVRAZO.Frm_MDI.DB_LOCATION_CommandLine = plan
+                Fill(login, "txtPassword", "old")
+                login.check_User_Login()
+                Assert.Equal({"Password mismatched!"}, boxes.Texts)
+                Assert.Null(EVRAZO.Frm_MDI.DB_LOCATION)
+                Fill(login, "txtPassword", "new")
+                login.check_User_Login()
+                Assert.Equal(plan, EVRAZO.Frm_MDI.DB_LOCATION)
+                Assert.Single(boxes.Texts)
+            End Using
+        Finally
+            File.Delete(mainDb)
+            If madeFolder Then Directory.Delete(dbFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Compensation_analysis_needs_both_dates_of_every_employee_and_averages_by_group()
+        Exec("INSERT INTO tblCompanyInfo (Company_Name, LastAAPYearStarted, LastAAPYearEnded, PeriodID) VALUES ('Acme', '01/01/2020', '12/31/2020', 1)")
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, Emp_Date_CurJob, PeriodID) VALUES ('1', 'F', 'W', '1A', 20, '12/31/2010', '12/31/2015', 1)")
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, PeriodID) VALUES ('2', 'm', 'B', '1A', 30, '12/31/2000', 1)")
+        Using frm As New EVRAZO.Frm_Report(1, "3")
+            Assert.False(frm.dateAllEmp)
+        End Using
+        Exec("UPDATE tblEmployee SET Emp_Date_CurJob='12/31/2018' WHERE EmpID='2'")
+        Using frm As New EVRAZO.Frm_Report(1, "3")
+            Assert.True(frm.dateAllEmp)
+            Run(frm, "Frm_Report_Load")
+            Dim viewer = CType(frm.Controls.Find("CrystalReportViewer1", True).Single(), CrystalDecisions.Windows.Forms.CrystalReportViewer)
+            Dim rows = CType(viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Tables.Single().Rows
+            Dim cells = Function(i As Integer) String.Join(" ", rows(i).ItemArray)
+            Assert.Equal({"1A Female 1 20 10 5", "1A Male 1 30 20 2", "1A Minority 1 30 20 2", "1A Non-Minority 1 20 10 5"},
+                         Enumerable.Range(0, rows.Count).Select(cells).ToArray())
+        End Using
+    End Sub
+End Class
