@@ -1,6 +1,5 @@
 Imports System.Data.SQLite
 Imports System.Windows.Forms
-Imports DevComponents.DotNetBar.SuperGrid
 
 ''' <summary>
 ''' Pairs a wizard step's name with the Type of the form for that step.

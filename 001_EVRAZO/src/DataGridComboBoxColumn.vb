@@ -30,7 +30,11 @@ Public Class DataGridComboBoxColumn
         editSource = source
         editRow = rowNum
         Dim grid As DataGrid = DataGridTableStyle.DataGrid
-        If ColumnComboBox.Parent IsNot grid Then grid.Controls.Add(ColumnComboBox)
+        If ColumnComboBox.Parent IsNot grid Then
+            grid.Controls.Add(ColumnComboBox)
+            ' Mono binds the list only once the combo has a BindingContext of its own.
+            ColumnComboBox.BindingContext = grid.BindingContext
+        End If
         ColumnComboBox.Bounds = bounds
         ColumnComboBox.SelectedIndex = ColumnComboBox.FindStringExact(Convert.ToString(GetColumnValueAtRow(source, rowNum)))
         ColumnComboBox.Visible = cellIsVisible

@@ -14,7 +14,6 @@ Imports EVRAZO.REPORTS
 
 Imports EVRAZO_CONNECTION
 
-Imports SQLite.NET
 
 Imports log4net
 

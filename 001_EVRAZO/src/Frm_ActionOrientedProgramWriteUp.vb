@@ -5,7 +5,6 @@ Imports System.Collections
 Imports System.Diagnostics
 Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
-Imports DevComponents.DotNetBar.Rendering
 Imports System.Drawing
 Imports System.Runtime.InteropServices
 Imports System.Security.Cryptography

@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports EVRAZO.FUNCTIONS.AAP_Functions
-Imports EVRAZO.STRINGS
 
 Partial Public Class Frm_AdvImpactAnalysisHiring
     Inherits MDIChild

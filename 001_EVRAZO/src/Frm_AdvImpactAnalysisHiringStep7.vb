@@ -1,11 +1,9 @@
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Word
-Imports DevComponents.DotNetBar.Rendering
 Imports System.Drawing.Printing
 Imports CrystalDecisions.CrystalReports.Engine
 
 Imports EVRAZO.REGISTRY
-Imports EVRAZO.CRYSTAL_FORMAT
 Imports log4net
 Imports System.Reflection
 Imports System.Linq

@@ -31,7 +31,7 @@ Public Class Frm_AvailabilityAnalysis
             Dim conn As New DB_CONNECTION(DB_LOCATION)
             For Each jobGroup As DataRow In AAPFunctions.distinct_empjobgroupcodeData.Tables(0).Rows
                 Dim code As String = jobGroup("Emp_JobGroupCode").ToString
-                Dim ext As Double = AAPFunctions.Census_ext_Factor(code, conn)
+                Dim ext As Single = CSng(AAPFunctions.Census_ext_Factor(code, conn))
                 dtWeights.Rows.Add(code, AAPFunctions.get_TblJobGroups_Record(code), ext, 100 - ext)
             Next
             conn.Dispose()

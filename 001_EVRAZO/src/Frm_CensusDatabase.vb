@@ -1,6 +1,5 @@
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.REGISTRY
-Imports EVRAZO.CRYSTALREPORTS
 Imports System.io
 Imports Microsoft.Office.Interop
 Public Class Frm_CensusDatabase

@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO.MAINDATABASE.DATA
 Imports System.IO
 Imports Jet.OleDb
 

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports Microsoft.Office.Interop
 Imports DevComponents.DotNetBar
-Imports DevComponents.AdvTree
 Imports Microsoft.Office.Interop.Excel
 
 Imports EVRAZO.MAINDATABASE

@@ -2,11 +2,7 @@ Imports System.IO.Directory
 Imports Microsoft.Office.Interop
 Imports System.Data.SqlClient
 Imports DevComponents.DotNetBar
-Imports DevComponents.DotNetBar.Controls
-Imports DevComponents.Editors
-Imports DevComponents.AdvTree
 Imports EVRAZO.FUNCTIONS.AAP_Functions
-Imports EVRAZO.MAINDATABASE.MainDataBase_Functions
 Partial Public Class Frm_ImpactAnalysisPromotionStep8
     Inherits MDIChild
     ''' <summary>

@@ -1,5 +1,4 @@
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO_CONNECTION.DBCONNECTION
 Imports EVRAZO.MAINDATABASE
 
 Partial Public Class Frm_ImpactAnalysisTermination

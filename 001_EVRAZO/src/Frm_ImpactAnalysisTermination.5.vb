@@ -1,4 +1,3 @@
-Imports EVRAZO.DATABASE
 Imports EVRAZO.FUNCTIONS
 Imports System.Threading
 Imports Microsoft.Office.Interop

@@ -2,8 +2,6 @@ Imports System.Windows.Forms
 Imports Jet.OleDb
 Imports System.Security
 Imports System.Data.SqlClient
-Imports EVRAZO.EVRAZO_Connection
-Imports DevComponents.DotNetBar.Controls
 Imports log4net
 
 Partial Public Class Frm_ImpactAnalysisTermination

@@ -9,6 +9,8 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     ''' </summary>
     Public Sub Initialization()
         log.Debug(">>")
+        ' Steps 8 and 9 share the employee counts: step 8's come first.
+        AAPFunctions.UpadateFirstRowtblImpactAnalysisTermination()
         DSTerminations = ITerminationYearDataConnection.RETURN_FILLED_DATASET()
         If DSTerminations IsNot Nothing AndAlso DSTerminations.Tables.Count > 0 Then
             For Each DRTerminations In DSTerminations.Tables(0).Rows

@@ -7,12 +7,9 @@ Imports log4net
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.FUNCTIONS.AAP_Functions
-Imports EVRAZO.STRING_MESSAGE
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.Drawing.Printing
-Imports EVRAZO.DATABASE.MAIN
-Imports EVRAZO.REPORTS.MAIN
 
 Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
 	Inherits MDIChild

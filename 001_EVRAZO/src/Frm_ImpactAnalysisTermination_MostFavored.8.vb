@@ -5,10 +5,6 @@ Imports EVRAZO.MAINDATABASE
 Imports EVRAZO.MESSAGESTRING
 Imports EVRAZO.SUBDATABASE
 Imports DevComponents.DotNetBar
-Imports DevComponents.DotNetBar.Charting.Dates
-Imports DevComponents.DotNetBar.Controls
-Imports DevComponents.DotNetBar.Metro
-Imports EVRAZO.ENCRYPTION.AESEncryption
 
 Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     Inherits MDIChild

@@ -1,5 +1,4 @@
 Imports DevComponents.DotNetBar
-Imports DevComponents.DotNetBar.Layout
 Imports log4net
 Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
     Inherits MDIChild

@@ -2,7 +2,6 @@ Imports EVRAZO_CONNECTION
 Imports System.Data.SqlClient
 Imports System.Collections.Generic
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
 Imports EVRAZO.FUNCTIONS
 Imports log4net

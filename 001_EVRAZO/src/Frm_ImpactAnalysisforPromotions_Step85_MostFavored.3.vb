@@ -1,11 +1,8 @@
 Imports System.Data.SqlClient
 
-Imports EVRAZO.MAINFRAME.MainFrame
-Imports EVRAZO.ADMIN.Admin
 Imports EVRAZO.FUNCTIONS
 Imports log4net
 Imports DevComponents.DotNetBar
-Imports EVRAZO.DataGridViewCellMultiSelect
 
 Imports Excel = Microsoft.Office.Interop.Excel
 

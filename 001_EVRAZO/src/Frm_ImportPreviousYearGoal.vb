@@ -1,4 +1,3 @@
-Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO_CONNECTION

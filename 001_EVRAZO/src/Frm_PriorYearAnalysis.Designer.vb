@@ -124,7 +124,7 @@ Partial Class Frm_PriorYearAnalysis
         'Label1
         '
         Me.Label1.Font = New System.Drawing.Font("Verdana", 8.25!)
-        Me.Label1.Location = New System.Drawing.Point(200, 80)
+        Me.Label1.Location = New System.Drawing.Point(192, 80)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(800, 32)
         Me.Label1.Text = "For each job group, enter last year's placement goals (a percentage, or None), the total placements and the placements of females and minorities. " &
@@ -139,16 +139,18 @@ Partial Class Frm_PriorYearAnalysis
         Me.grid_PYP.AutoGenerateColumns = False
         Me.grid_PYP.BackgroundColor = System.Drawing.Color.White
         Me.grid_PYP.Font = New System.Drawing.Font("Verdana", 8.25!)
-        Me.grid_PYP.Location = New System.Drawing.Point(200, 115)
+        Me.grid_PYP.Location = New System.Drawing.Point(192, 115)
         Me.grid_PYP.Name = "grid_PYP"
-        Me.grid_PYP.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grid_PYP.ColumnHeadersDefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.True
+        Me.grid_PYP.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.grid_PYP.ColumnHeadersHeight = 44
         Me.grid_PYP.RowHeadersVisible = False
-        Me.grid_PYP.Size = New System.Drawing.Size(800, 500)
+        Me.grid_PYP.Size = New System.Drawing.Size(808, 500)
         Dim columns() As String = {"JobGroupCode", "JobGroupName", "TotalPlacement", "FemPlacementGoal", "FemActualPlacement", "FemExpectedPlacement", "FemMetGoal",
             "MinPlacementGoal", "MinActualPlacement", "MinExpectedPlacement", "MinMetGoal"}
-        Dim headers() As String = {"Job Group", "Job Group Name", "Total Placements", "Female Placement Goal %", "Female Placements", "Female Expected Placements", "Female Goal Met (1 = Yes)",
-            "Minority Placement Goal %", "Minority Placements", "Minority Expected Placements", "Minority Goal Met (1 = Yes)"}
-        Dim widths() As Integer = {70, 150, 70, 75, 75, 75, 70, 75, 75, 75, 70}
+        Dim headers() As String = {"Job Group", "Job Group Name", "Total Placements", "Female Goal %", "Female Placements", "Female Expected", "Female Goal Met (1 = Yes)",
+            "Minority Goal %", "Minority Placements", "Minority Expected", "Minority Goal Met (1 = Yes)"}
+        Dim widths() As Integer = {60, 100, 75, 70, 75, 70, 70, 70, 75, 70, 70}
         For i As Integer = 0 To columns.Length - 1
             Dim column As New System.Windows.Forms.DataGridViewTextBoxColumn()
             column.DataPropertyName = columns(i)

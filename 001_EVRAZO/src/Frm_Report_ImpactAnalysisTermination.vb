@@ -2,11 +2,8 @@ Imports DevComponents.DotNetBar
 Imports CrystalDecisions.CrystalReports.Engine
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports CrystalDecisions.Shared
-Imports EVRAZO.FUNCTIONS.BaseDeDatos
-Imports EVRAZO.FUNCTIONS.Encriptacion
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.REGISTRY
-Imports EVRAZO_CONNECTION.Conexion
 Imports log4net
 
 Public Class Frm_Report_ImpactAnalysisTermination

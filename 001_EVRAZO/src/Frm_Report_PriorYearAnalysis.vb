@@ -1,5 +1,4 @@
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO.MESSAGE_STRING
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 

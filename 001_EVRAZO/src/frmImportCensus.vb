@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Threading
 Imports Jet.OleDb
-Imports Excel
 Imports log4net
 Imports log4net.Config
 Imports EVRAZO.FUNCTIONS

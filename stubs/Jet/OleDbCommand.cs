@@ -57,10 +57,10 @@ namespace Jet.OleDb
         public new OleDbDataReader ExecuteReader(CommandBehavior behavior)
         {
             var conn = OpenConnection();
-            var owner = (behavior & CommandBehavior.CloseConnection) != 0 ? conn : null;
-            if (conn.Workbook != null) return new OleDbDataReader(conn.Workbook.Select(CommandText).CreateDataReader(), null, owner);
+            bool owner = (behavior & CommandBehavior.CloseConnection) != 0;
+            if (conn.Workbook != null) return new OleDbDataReader(conn.Workbook.Select(CommandText).CreateDataReader(), null, conn, owner);
             var c = Translate(conn.OpenSqlite()) ?? throw new InvalidOperationException("The statement returns no rows.");
-            try { return new OleDbDataReader(c.ExecuteReader(behavior & ~CommandBehavior.CloseConnection), c, owner); }
+            try { return new OleDbDataReader(c.ExecuteReader(behavior & ~CommandBehavior.CloseConnection), c, conn, owner); }
             catch { c.Dispose(); throw; }
         }
 

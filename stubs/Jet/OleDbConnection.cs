@@ -49,7 +49,7 @@ namespace Jet.OleDb
 
         internal static SQLiteConnection OpenSqlite(string path)
         {
-            var c = new SQLiteConnection(new SQLiteConnectionStringBuilder { DataSource = path }.ConnectionString);
+            var c = new SQLiteConnection(new SQLiteConnectionStringBuilder { DataSource = path, DateTimeFormat = SQLiteDateFormats.InvariantCulture }.ConnectionString);
             c.Open();
             c.BindFunction(new SQLiteFunctionAttribute("UCASE", 1, FunctionType.Scalar), new JetSql.UCase());
             using (var p = c.CreateCommand())
@@ -80,6 +80,8 @@ namespace Jet.OleDb
             Workbook = null;
             state = ConnectionState.Closed;
         }
+
+        protected override void Dispose(bool disposing) { if (disposing) Close(); base.Dispose(disposing); }
 
         public new OleDbCommand CreateCommand() => new OleDbCommand { Connection = this };
         protected override DbCommand CreateDbCommand() => CreateCommand();

@@ -1,8 +1,8 @@
 // Stands in for System.Data.OleDb.OleDbDataAdapter and OleDbCommandBuilder.
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.Data.Common;
-using System.Text.RegularExpressions;
 
 namespace Jet.OleDb
 {
@@ -43,15 +43,27 @@ namespace Jet.OleDb
             else ((OleDbDataAdapter)adapter).RowUpdating += RowUpdatingHandler;
         }
 
-        // Jet reports a column computed by a subquery as having no base table; SQLite names the subquery's table.
-        // Such columns are left out, so that only the table after the outer FROM is written.
+        // Jet reports a column computed by a subquery as having no base table, SQLite names the subquery's table and
+        // then misses the keys of the outer one. Only the table after the outer FROM is written, keyed by its primary key.
         protected override DataTable GetSchemaTable(DbCommand sourceCommand)
         {
             DataTable schema = base.GetSchemaTable(sourceCommand);
             string table = JetSql.OuterTable(sourceCommand.CommandText);
-            if (table != null && schema.Columns.Contains("BaseTableName"))
-                foreach (DataRow r in schema.Rows)
-                    if (!string.Equals(Convert.ToString(r["BaseTableName"]), table, StringComparison.OrdinalIgnoreCase)) r["BaseTableName"] = DBNull.Value;
+            if (table == null) return schema;
+            var keys = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            using (var c = ((OleDbCommand)sourceCommand).Connection.OpenSqlite().CreateCommand())
+            {
+                c.CommandText = "PRAGMA table_info([" + table + "])";
+                using (var r = c.ExecuteReader())
+                    while (r.Read()) if (Convert.ToInt32(r["pk"]) > 0) keys.Add((string)r["name"]);
+            }
+            foreach (DataRow r in schema.Select())
+            {
+                bool own = string.Equals(Convert.ToString(r["BaseTableName"]), table, StringComparison.OrdinalIgnoreCase);
+                if (!own && true.Equals(r["IsHidden"])) { schema.Rows.Remove(r); continue; }
+                if (!own) r["BaseTableName"] = DBNull.Value;
+                r["IsKey"] = own && keys.Contains(Convert.ToString(r["BaseColumnName"]));
+            }
             return schema;
         }
     }

@@ -10,19 +10,25 @@ namespace Jet.OleDb
     {
         private readonly DbDataReader inner;
         private readonly IDisposable command;
-        private readonly OleDbConnection closeWith;
+        private readonly OleDbConnection connection;
+        private readonly object source;
+        private readonly bool closeConnection;
 
-        internal OleDbDataReader(DbDataReader inner, IDisposable command, OleDbConnection closeWith)
+        internal OleDbDataReader(DbDataReader inner, IDisposable command, OleDbConnection connection, bool closeConnection)
         {
-            this.inner = inner; this.command = command; this.closeWith = closeWith;
+            this.inner = inner; this.command = command; this.connection = connection; this.closeConnection = closeConnection;
+            source = (object)connection.Sqlite ?? connection.Workbook;
         }
+
+        // Closing the connection closes its readers.
+        public override bool IsClosed => inner.IsClosed || source != ((object)connection.Sqlite ?? connection.Workbook);
 
         public override void Close()
         {
-            if (inner.IsClosed) return;
+            if (IsClosed) return;
             inner.Close();
             command?.Dispose();
-            closeWith?.Close();
+            if (closeConnection) connection.Close();
         }
 
         protected override void Dispose(bool disposing) { if (disposing) Close(); base.Dispose(disposing); }
@@ -30,7 +36,6 @@ namespace Jet.OleDb
         public override int Depth => inner.Depth;
         public override int FieldCount => inner.FieldCount;
         public override bool HasRows => inner.HasRows;
-        public override bool IsClosed => inner.IsClosed;
         public override int RecordsAffected => inner.RecordsAffected;
         public override object this[int ordinal] => GetValue(ordinal);
         public override object this[string name] => GetValue(GetOrdinal(name));

@@ -65,12 +65,13 @@ namespace EVRAZO.Tests.CS
             Assert.Equal(1, Convert.ToInt32(r["RowID"]));
             Assert.Equal("E1", r.GetValue(1));
             Assert.Equal(12.5m, Convert.ToDecimal(r.GetValue(2)));
-            r.Close();
-            Assert.True(r.IsClosed);
-
-            // Text compares as Jet does, without regard to case; SINGLE sums divide as floats.
+            // The next command closes the connection, and with it the reader left open, as callers check by IsClosed.
             c.command_text("select count(*) from tblEmployee where Emp_JobGroupCode='1a'", true);
             Assert.Equal("2", c.execute_scalar());
+            Assert.True(r.IsClosed);
+            r.Close();
+
+            // Text compares as Jet does, without regard to case; SINGLE sums divide as floats.
             c.command_text("select sum(FemActualPlacement*33/100) from TblPriorYearProgressReport where JobGroupCode='2b'", true);
             Assert.Equal(2.31, double.Parse(c.execute_scalar()), 5);
 
@@ -114,10 +115,13 @@ namespace EVRAZO.Tests.CS
             var e = new ADAPTER("select * from tblEmployee", db);
             var emp = e.RETURN_FILLED_DATASET().Tables[0];
             emp.Rows[2]["Emp_DateofHire"] = new DateTime(2020, 12, 31);
+            emp.Rows.Add(null, "E4");
             Assert.True(e.UPDATE_DATASET(emp));
             var c = new DB_CONNECTION(db);
             c.command_text("select Emp_DateofHire from tblEmployee where EmpID='E3'", true);
             Assert.Equal(new DateTime(2020, 12, 31), DateTime.Parse(c.execute_scalar()));
+            c.command_text("select RowID from tblEmployee where EmpID='E4'", true);
+            Assert.Equal("4", c.execute_scalar());
         }
 
         [Fact]

@@ -77,7 +77,7 @@ Public Class AvailabilityPriorYearTests
             weights.Rows(1)("extFactorWeight") = ""
             Assert.Equal({"Please enter an external factor weight from 0 to 100 for job group 2A."}, Run(frm, "pictureBoxSave_Click"))
         End Using
-        ' 1A: census 50% women weighted 60, feeder 50% women weighted 40: 50% available, 0% employed.
+        ' 1A: census 50% women weighted 60, feeder 50% women weighted 40: 50% available.
         Dim row As DataRow = New EVRAZO.REPORTS.ReportStep5_1(1, plan).Generate_ReportStep5_1().Tables(0).Rows(0)
         Assert.Equal({"60.0%", "40.0%", "30.0%", "20.0%", "50.0%"}, {row("Weight"), row("Weight1"), row("W_Females"), row("W_Females1"), row("Avl_F")})
     End Sub
@@ -89,12 +89,16 @@ Public Class AvailabilityPriorYearTests
         For i As Integer = 1 To 4
             Exec(lastYear, "INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('e', 'M', 'W', '1A', 'N', 1)")
         Next
+        Exec(lastYear, "INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
         Exec(lastYear, "INSERT INTO tblCensusInfo (PeriodID, Area, JobGroupCode, CensusID) VALUES (1, 'North', '1A', 1)")
         Exec(lastYear, "INSERT INTO tblCensusData (CensusID, Sex, Total, Weight) VALUES (1, 'F', 50, 100)")
         EVRAZO.Frm_MDI.DB_LOCATION = plan
         EVRAZO.Frm_MDI.Period_id = 1
         Dim preview As New EVRAZO.Frm_ImportPreviousYearGoalValue(lastYear)
-        preview.Show()
+        Using boxes As New MsgBoxes()
+            preview.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
         Dim jobGroups As CheckedListBox = preview.Controls.Find("lst_jobGroupCode", True).Cast(Of CheckedListBox).Single()
         Assert.Equal({"1A"}, jobGroups.Items.Cast(Of Object).Select(Function(i) i.ToString))
         jobGroups.SetItemChecked(0, True)
@@ -114,7 +118,7 @@ Public Class AvailabilityPriorYearTests
             Assert.Equal({"Please enter a valid 'Total Placements' for job group 1A."}, Run(frm, "pictureBoxSave_Click"))
         End Using
         ' Only 1A has a job group record, so the report holds its row alone.
-        Dim report As DataRow = New EVRAZO.REPORTS.ReportStep6(1, plan).Generate_ReportStep6().Tables(0).Rows.Cast(Of DataRow).Single()
+        Dim report As DataRow = CType(New EVRAZO.REPORTS.ReportStep6(1, plan).Generate_ReportStep6(), DataSet).Tables(0).Rows.Cast(Of DataRow).Single()
         Assert.Equal({"50.0%", "5", "2.5", "3", "60.0%", "1", "None"},
                      {report("PlacementGoal"), report("TotalPlacement"), report("ExpectedPlacement"), report("ActualPlacement"), report("ActualPlacementPercent"), report("MetGoal"), report("WPlacementGoal")})
 

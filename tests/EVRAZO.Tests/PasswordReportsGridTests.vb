@@ -85,13 +85,14 @@ Public Class PasswordReportsGridTests
     <Fact>
     Public Sub Compensation_analysis_needs_both_dates_of_every_employee_and_averages_by_group()
         Exec("INSERT INTO tblCompanyInfo (Company_Name, LastAAPYearStarted, LastAAPYearEnded, PeriodID) VALUES ('Acme', '01/01/2020', '12/31/2020', 1)")
-        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, Emp_Date_CurJob, PeriodID) VALUES ('1', 'F', 'W', '1A', 20, '12/31/2010', '12/31/2015', 1)")
-        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, PeriodID) VALUES ('2', 'm', 'B', '1A', 30, '12/31/2000', 1)")
-        Using frm As New EVRAZO.Frm_Report(1, "3")
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, Emp_Date_CurJob, PeriodID) VALUES ('1', 'F', 'W', '1A', 20, '2010-12-31', '2015-12-31', 1)")
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_HourlyRate, Emp_DateofHire, PeriodID) VALUES ('2', 'm', 'B', '1A', 30, '2000-12-31', 1)")
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_Report(1, "3")
             Assert.False(frm.dateAllEmp)
+            Assert.Empty(boxes.Texts)
         End Using
-        Exec("UPDATE tblEmployee SET Emp_Date_CurJob='12/31/2018' WHERE EmpID='2'")
-        Using frm As New EVRAZO.Frm_Report(1, "3")
+        Exec("UPDATE tblEmployee SET Emp_Date_CurJob='2018-12-31' WHERE EmpID='2'")
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_Report(1, "3")
             Assert.True(frm.dateAllEmp)
             Run(frm, "Frm_Report_Load")
             Dim viewer = CType(frm.Controls.Find("CrystalReportViewer1", True).Single(), CrystalDecisions.Windows.Forms.CrystalReportViewer)
@@ -99,6 +100,7 @@ Public Class PasswordReportsGridTests
             Dim cells = Function(i As Integer) String.Join(" ", rows(i).ItemArray)
             Assert.Equal({"1A Female 1 20 10 5", "1A Male 1 30 20 2", "1A Minority 1 30 20 2", "1A Non-Minority 1 20 10 5"},
                          Enumerable.Range(0, rows.Count).Select(cells).ToArray())
+            Assert.Empty(boxes.Texts)
         End Using
     End Sub
 End Class
