@@ -98,18 +98,17 @@ Partial Public Class AAP_Functions
     End Sub
 
     ''' <summary>Adds a zeroed row for each job group of the period that has none yet.</summary>
-    Private Sub InsertNewJobGroupRows(ByVal table As String)
-        Dim counts As IEnumerable(Of String) = PromotionEmployeeColumns.Concat(PromotionPromotedColumns)
+    Private Sub InsertNewJobGroupRows(ByVal table As String, ByVal counts As IEnumerable(Of String))
         Query("INSERT INTO " & table & " (JobGroupCode, PeriodID, " & String.Join(", ", counts) & ") SELECT JobGroupCode, PeriodID, " & String.Join(", ", counts.Select(Function(c) "0")) &
               " FROM tblJobGroups WHERE PeriodID = ? AND JobGroupCode NOT IN (SELECT JobGroupCode FROM " & table & " WHERE PeriodID = ?)", Period_ID, Period_ID).execute_non_query()
     End Sub
 
     Public Sub InsertNewJobGroupPromotions()
-        InsertNewJobGroupRows("tblImpactAnalysisPromotion")
+        InsertNewJobGroupRows("tblImpactAnalysisPromotion", PromotionEmployeeColumns.Concat(PromotionPromotedColumns))
     End Sub
 
     Public Sub InsertNewJobGroupPromotions85()
-        InsertNewJobGroupRows("tblImpactAnalysisPromotion85")
+        InsertNewJobGroupRows("tblImpactAnalysisPromotion85", PromotionEmployeeColumns.Concat(PromotionPromotedColumns))
     End Sub
 
     ''' <summary>Steps 8 and 9 share the employee counts (the first row of each job group): copies them from one table to the other.</summary>
@@ -126,6 +125,7 @@ Partial Public Class AAP_Functions
     End Sub
 
     Public Sub UpadateFirstRowtblImpactAnalysisTermination()
+        InsertNewJobGroupRows("tblImpactAnalysisTermination", TerminationEmployeeColumns.Concat(TerminationTerminatedColumns))
         CopyEmployeeCounts("tblImpactAnalysisPromotion", PromotionEmployeeColumns, "tblImpactAnalysisTermination", TerminationEmployeeColumns)
     End Sub
 

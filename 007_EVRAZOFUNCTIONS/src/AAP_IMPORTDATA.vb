@@ -27,16 +27,20 @@ Public Class AAP_IMPORTDATA
     End Function
 
     ''' <summary>
-    ''' Distinct values of a column (plus the comma-separated includedColumns) of the rows that
-    ''' match the filter criteria ("" for all), sorted by that column.
+    ''' The first row of each distinct value of a column among the rows that match the filter
+    ''' criteria ("" for all), sorted by that column; with includedColumns (comma-separated) only
+    ''' that column and those are kept, else every column of the source.
     ''' </summary>
     Public Shared Function SelectDistinct(ByVal includedColumns As String, ByVal dtSource As DataTable, ByVal column As String, ByVal criteria As String) As DataTable
-        Dim columns As New List(Of String) From {column}
-        For Each name As String In includedColumns.Split(","c)
-            If name.Trim <> "" AndAlso Not columns.Contains(name.Trim) Then columns.Add(name.Trim)
+        Dim result As DataTable = dtSource.Clone()
+        Dim seen As New HashSet(Of String)
+        For Each row As DataRowView In New DataView(dtSource, criteria, "[" & column & "]", DataViewRowState.CurrentRows)
+            If seen.Add(row(column).ToString()) Then result.ImportRow(row.Row)
         Next
-        Dim view As New DataView(dtSource, criteria, "[" & column & "]", DataViewRowState.CurrentRows)
-        Return view.ToTable(True, columns.ToArray())
+        If includedColumns.Trim = "" Then Return result
+        Dim columns As New List(Of String) From {column}
+        columns.AddRange(includedColumns.Split(","c).Select(Function(name) name.Trim).Where(Function(name) name <> "" AndAlso name <> column))
+        Return result.DefaultView.ToTable(False, columns.ToArray())
     End Function
 
 End Class

@@ -46,22 +46,10 @@ Public Class ImpactAnalysisTerminationStep85Tests
 
     ''' <summary>Runs a handler of the form (private ones too); message boxes it shows are answered Yes and their texts kept.</summary>
     Private Sub Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If f.GetType().Name = "MessageBoxForm" Then
-                                           messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                           f.DialogResult = DialogResult.Yes
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
+        Using boxes As New MsgBoxes(DialogResult.Yes)
             target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
-        Finally
-            timer.Dispose()
-        End Try
+            messages.AddRange(boxes.Texts)
+        End Using
     End Sub
 
     ''' <summary>Types counts into boxes of the tab and leaves each, as the user does.</summary>

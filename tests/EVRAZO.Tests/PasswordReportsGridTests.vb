@@ -103,4 +103,40 @@ Public Class PasswordReportsGridTests
             Assert.Empty(boxes.Texts)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Combo_column_lists_its_table_and_writes_the_pick_into_a_read_only_grid()
+        ' As the import forms build their match grids: a read-only DataGrid, the choices passed to the constructor.
+        Dim choices As New DataTable
+        choices.Columns.Add("ComboItems")
+        For Each item As String In {"- None -", "Name", "Dept"}
+            choices.Rows.Add(item)
+        Next
+        Dim map As New DataTable
+        map.Columns.Add("COLDISPLAY")
+        map.Columns.Add("SourceColumns")
+        map.Rows.Add("Employee", "Name")
+        map.Rows.Add("Department", "- None -")
+        Using frm As New Form(), grid As New DataGrid With {.Dock = DockStyle.Fill}
+            Dim style As New DataGridTableStyle()
+            style.GridColumnStyles.Add(New EVRAZO.DataGridTextBoxColumnWithColors With {.MappingName = "COLDISPLAY"})
+            Dim combo As New EVRAZO.DataGridComboBoxColumn(choices, "ComboItems", "ComboItems") With {.MappingName = "SourceColumns"}
+            style.GridColumnStyles.Add(combo)
+            grid.TableStyles.Add(style)
+            grid.DataSource = map
+            grid.ReadOnly = True
+            frm.Controls.Add(grid)
+            frm.Show()
+            grid.CurrentCell = New DataGridCell(1, 1)
+            Dim box As ComboBox = combo.ColumnComboBox
+            Assert.True(box.Visible)
+            Assert.Equal({"- None -", "Name", "Dept"}, box.Items.Cast(Of DataRowView).Select(Function(r) CStr(r(0))))
+            Assert.Equal("- None -", box.Text)
+            box.SelectedIndex = 2
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {EventArgs.Empty})
+            grid.CurrentCell = New DataGridCell(0, 0)
+            Assert.Equal({"Name", "Dept"}, map.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(1))))
+            Assert.False(box.Visible)
+        End Using
+    End Sub
 End Class

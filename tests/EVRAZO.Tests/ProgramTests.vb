@@ -13,10 +13,12 @@ Public Class ProgramTests
     ' START keeps its main database beside the user's application data: a real one is moved aside and put back.
     Private ReadOnly appPath As String = Application.UserAppDataPath.Replace(Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), "")
     Private ReadOnly mainDb As String = Path.Combine(appPath, "Database", "AAP_Maker_Main.aap")
+    Private ReadOnly madeDb As Boolean = Not Directory.Exists(Path.GetDirectoryName(mainDb))
     Private ReadOnly plans As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "EVRAZO")
     Private ReadOnly madePlans As Boolean = Not Directory.Exists(plans)
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_program_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly forms As New List(Of Form)
+    Private newPlan As String = ""
 
     Public Sub New()
         Directory.CreateDirectory(folder)
@@ -26,8 +28,13 @@ Public Class ProgramTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         forms.ForEach(Sub(f) f.Dispose())
-        File.Delete(mainDb)
-        If File.Exists(mainDb & ".keep") Then File.Move(mainDb & ".keep", mainDb)
+        If File.Exists(newPlan) Then File.Delete(newPlan)
+        If madeDb Then
+            If Directory.Exists(Path.GetDirectoryName(mainDb)) Then Directory.Delete(Path.GetDirectoryName(mainDb), True)
+        Else
+            File.Delete(mainDb)
+            If File.Exists(mainDb & ".keep") Then File.Move(mainDb & ".keep", mainDb)
+        End If
         If madePlans AndAlso Directory.Exists(plans) Then Directory.Delete(plans, True)
         Directory.Delete(folder, True)
     End Sub
@@ -144,13 +151,13 @@ Public Class ProgramTests
         Find(Of Button)(newAap, "btn_Create").PerformClick()
 
         Dim plan As String = Path.Combine(plans, name & ".aap")
+        newPlan = plan
         Assert.EndsWith(name & ".aap", EVRAZO.Frm_MDI.DB_LOCATION)
         Assert.Equal(name, New EVRAZO.FUNCTIONS.AAP_Functions(1, plan).Get_AAPName())
         Assert.Equal(1, New AAP_FIRST_RUN(appPath).Get_AAP_Record_Count())
         Assert.StartsWith("EVRAZO - Evaluation copy - " & name & ".aap", mdi.Text)
         Assert.Equal({"Frm_WelcomeScreen", "Frm_FirstLogin", "Frm_PreliminaryData"}, Children(mdi))
         Assert.True(Bar(mdi).GetItem("menu_GoTo").Enabled)
-        File.Delete(plan)
     End Sub
 
     <Fact>
