@@ -367,7 +367,7 @@ Public Class FrmImportEmployeeDatabase
     ''' </summary>
     Private Sub ReadDataWithExcelReader()
         Try
-            Dim fstream As FileStream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read)
+            Dim fstream As FileStream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim excelReader As Excel.IExcelDataReader
             ' The extension test is case-sensitive. Any other extension leaves excelReader unset,
             ' its next use throws, and the Catch switches to OLE DB.

@@ -117,7 +117,7 @@ Public Class Frm_DeleteExistingAAP
                 ' The entry keeps only the bare name, e.g. "...\EVRAZO\Plan1.aap" shows as
                 ' "Plan1". DeleteAAP rebuilds the path from it, so both must use the same folder
                 ' and extension.
-                lst_DeleteExisting.Items.Add(Replace(Replace(AAPNAME(j), MyDocLocation & "\EVRAZO\", ""), ".aap", ""))
+                lst_DeleteExisting.Items.Add(Replace(Replace(AAPNAME(j), MyDocLocation & "\EVRAZO" & Path.DirectorySeparatorChar, ""), ".aap", ""))
             End If
             j = j + 1
         End While

@@ -18,7 +18,7 @@ Public Class Frm_FirstLogin
 
         If txt_password.Text = txt_confirm_password.Text Then
 
-            DB.Insert_Tbl_User_Login(Replace("EVRAZO EEO", "'", "''"), Replace(txt_password.Text, "'", "''"))
+            DB.Insert_Tbl_User_Login(Replace("EVRAZO EEO", "'", "''"), txt_password.Text)
 
             Dim dbExistance As New AAP_Existance(Application.UserAppDataPath.Replace(IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Application.UserAppDataPath), ""))
             Dim DB_Loc As String = dbExistance.Check_Existance(Frm_MDI.DB_LOCATION_CommandLine)

@@ -46,7 +46,7 @@ Public Class Frm_ImportPreviousYearGoal
                         ' Entries show only the file name, without folder or ".aap"; Next and
                         ' double-click rebuild the full path from that, so the format must stay in
                         ' step.
-                        lst_PrevAAP.Items.Add(Replace(Replace(PATHFILE(lCount), MyDocLocation & "\", ""), ".aap", ""))
+                        lst_PrevAAP.Items.Add(Replace(Replace(PATHFILE(lCount), MyDocLocation & System.IO.Path.DirectorySeparatorChar, ""), ".aap", ""))
                     End If
                 End If
 

@@ -204,10 +204,10 @@ Public Class Frm_MDI
             If (SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 Dim subDataBase_MainDatabase = New SUBDATABASE.SUBDATABASE(Application.UserAppDataPath.Replace(System.IO.Path.GetFileName(Application.UserAppDataPath), "") & "Database\AAP_Maker_Main.aap")
                 If (SaveFileDialog1.FileName.Length > 0) Then
-                    ' Takes the text between the last "\" and the last ".", e.g. "C:\Docs\Plan
-                    ' 2.aap" gives "Plan 2". It needs a "." after the last "\"; otherwise the
+                    ' Takes the text between the last "\" or "/" and the last ".", e.g. "C:\Docs\Plan
+                    ' 2.aap" gives "Plan 2". It needs a "." after that separator; otherwise the
                     ' length is negative and Substring throws.
-                    Dim Title As String = SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOf("\") + 1, SaveFileDialog1.FileName.LastIndexOf(".") - SaveFileDialog1.FileName.LastIndexOf("\") - 1)
+                    Dim Title As String = SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOfAny("\/".ToCharArray()) + 1, SaveFileDialog1.FileName.LastIndexOf(".") - SaveFileDialog1.FileName.LastIndexOfAny("\/".ToCharArray()) - 1)
 
                     If File.Exists(SaveFileDialog1.FileName) Then
                         ' Yes deletes the old file and jumps into the Else branch past
@@ -290,7 +290,7 @@ new_aap:
                     ' The current plan is renamed to the new file's title before copying, so the
                     ' copy carries the new name. The line after the Try puts the old name back in
                     ' the source.
-                    AAPFunctions.UpdateAAPNAME(SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOf("\") + 1, SaveFileDialog1.FileName.LastIndexOf(".") - SaveFileDialog1.FileName.LastIndexOf("\") - 1))
+                    AAPFunctions.UpdateAAPNAME(SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOfAny("\/".ToCharArray()) + 1, SaveFileDialog1.FileName.LastIndexOf(".") - SaveFileDialog1.FileName.LastIndexOfAny("\/".ToCharArray()) - 1))
                     Try
                         If File.Exists(SaveFileDialog1.FileName) Then
                             If (MsgBox("A file already exists with the same name. Are you sure you want to replace it with the new one.", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes) Then

@@ -21,20 +21,20 @@ Public Class Frm_RenameAAP
             ' by the old name.
             oldAAPName = AAPFunctions.Get_AAPName()
             If txt_NewAAPName.Text.Length > 0 Then
-                ' The folder part keeps everything up to and including the last backslash, e.g.
+                ' The folder part keeps everything up to and including the last "\" or "/", e.g.
                 ' "dir\old.aap" gives "dir\".
-                If Not IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text) Then
+                If Not IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text) Then
                     AAPFunctions.UpdateAAPNAME(txt_NewAAPName.Text)
-                    AAPSUBDB.Update_AAPName_SubAAPLocation(oldAAPName, txt_NewAAPName.Text, Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")
-                    If IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap") Then
+                    AAPSUBDB.Update_AAPName_SubAAPLocation(oldAAPName, txt_NewAAPName.Text, Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
+                    If IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap") Then
                         If MsgBox("A file already exists with the same name. Are you sure you want to replace it with the new one.", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
                             ' If only the letter case changes, the target is the open file itself,
                             ' so it must not be deleted first.
-                            If UCase(Frm_MDI.DB_LOCATION) <> UCase((Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")) Then
-                                IO.File.Delete(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")
-                                Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")
+                            If UCase(Frm_MDI.DB_LOCATION) <> UCase((Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")) Then
+                                IO.File.Delete(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
+                                Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
                             Else
-                                Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")
+                                Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
                             End If
 
                         End If
@@ -42,14 +42,14 @@ Public Class Frm_RenameAAP
 
                         Try
                             ' A failed rename is only logged; the flow still goes on.
-                            Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap")
+                            Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
                         Catch ex As Exception
                             log.Error("", ex)
                         End Try
 
                     End If
                     ' Set last, because every target path above is built from the old location.
-                    Frm_MDI.DB_LOCATION = Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOf("\") + 1) & txt_NewAAPName.Text & ".aap"
+                    Frm_MDI.DB_LOCATION = Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap"
                     Frm_MDI.SetTextForMDI()
                     MsgBox("Your AAP has been successfully renamed.", MsgBoxStyle.Information, "EVRAZO")
                     Me.Close()

@@ -43,9 +43,9 @@ Public Class Frm_WelcomeScreen
             Dim FACTORY As New SUBDATABASE.SUBDATABASE(Application.UserAppDataPath.Replace(IO.Path.GetFileName(Application.UserAppDataPath), "") & "Database\AAP_Maker_Main.aap")
 
             If newAAP.FileName.Length > 0 Then
-                ' Takes the text between the last backslash and the last dot, so
+                ' Takes the text between the last backslash (or slash) and the last dot, so
                 ' "C:\Docs\Plan.aap" gives Substring(8, 4) = "Plan".
-                Dim newAAPName As String = newAAP.FileName.Substring(newAAP.FileName.LastIndexOf("\") + 1, newAAP.FileName.LastIndexOf(".") - newAAP.FileName.LastIndexOf("\") - 1)
+                Dim newAAPName As String = newAAP.FileName.Substring(newAAP.FileName.LastIndexOfAny("\/".ToCharArray()) + 1, newAAP.FileName.LastIndexOf(".") - newAAP.FileName.LastIndexOfAny("\/".ToCharArray()) - 1)
                 If IO.File.Exists(newAAP.FileName) Then
                     If MsgBox("There is already an AAP exists with same name. Are you sure you won’t to replace it. ", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
                         IO.File.Delete(newAAP.FileName)

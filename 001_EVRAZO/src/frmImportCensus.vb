@@ -231,7 +231,7 @@ Public Class frmImportCensus
         Dim dRow As DataRow
 
         Try
-            stream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read)
+            stream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
 
             'Reading from a binary Excel file ('97-2003 format; *.xls)
             If Path.GetExtension(strSourceFile) = ".xls" Then

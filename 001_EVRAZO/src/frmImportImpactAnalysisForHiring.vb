@@ -587,7 +587,7 @@ Public Class frmImportImpactAnalysisForHiring
     ''' </summary>
     Private Sub ReadDataWithExcelReader()
         Try
-            Dim stream As FileStream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read)
+            Dim stream As FileStream = File.Open(strSourceFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim excelReader As Excel.IExcelDataReader
             ' The extension compare is case-sensitive. Any other extension leaves excelReader
             ' Nothing, the next line throws, and the catch switches the form to OLE DB.

@@ -128,4 +128,30 @@ Public Class AvailabilityPriorYearTests
             Assert.Equal({"50", "5", "3", "2.5", "1"}, {row("FemPlacementGoal"), row("TotalPlacement"), row("FemActualPlacement"), row("FemExpectedPlacement"), row("FemMetGoal")})
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Step6_import_lists_last_years_plans_of_the_documents_folder_and_opens_the_one_picked()
+        Dim docs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "EVRAZO")
+        Dim madeDocs As Boolean = Not Directory.Exists(docs)
+        Dim name As String = "LastYear" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim lastYear As String = Path.Combine(Directory.CreateDirectory(docs).FullName, name & ".aap")
+        Try
+            Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
+            subDb.Create_Sub_AAP_Database(lastYear)
+            subDb.Insert_First_AAP(name, lastYear)
+            Exec(lastYear, "INSERT INTO tblCompanyInfo (LastAAPYearEnded, PeriodID) VALUES ('12/31/2021', 1)")
+            Exec(lastYear, "INSERT INTO tblEmployee (EmpID, Emp_JobGroupCode, PeriodID) VALUES ('e', '1A', 1)")
+            Exec(plan, "INSERT INTO tblCompanyInfo (LastAAPYearEnded, PeriodID) VALUES ('12/31/2022', 1)")
+            Using frm As EVRAZO.Frm_ImportPreviousYearGoal = Open(Of EVRAZO.Frm_ImportPreviousYearGoal)()
+                frm.Controls.Find("lst_PrevAAP", True).Cast(Of ListBox).Single().SelectedItem = name
+                Run(frm, "pictureBoxNext_Click")
+            End Using
+            Using preview As EVRAZO.Frm_ImportPreviousYearGoalValue = Application.OpenForms.OfType(Of EVRAZO.Frm_ImportPreviousYearGoalValue).Single()
+                Assert.Equal({"1A"}, preview.Controls.Find("lst_jobGroupCode", True).Cast(Of CheckedListBox).Single().Items.Cast(Of Object).Select(Function(i) i.ToString))
+            End Using
+        Finally
+            File.Delete(lastYear)
+            If madeDocs Then Directory.Delete(docs, True)
+        End Try
+    End Sub
 End Class

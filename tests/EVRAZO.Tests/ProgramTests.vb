@@ -234,11 +234,15 @@ Public Class ProgramTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Employee_import_reads_the_chosen_sheet_and_matches_its_columns()
-        ' The form reads DBFields.xml from Application.StartupPath, the test host's folder here.
+    ''' <summary>The employee import form reads DBFields.xml from Application.StartupPath, the test host's folder here.</summary>
+    Private Shared Sub ShipDBFields()
         Dim shipped As String = AppDomain.CurrentDomain.BaseDirectory
         If Path.GetFullPath(shipped).TrimEnd("/"c) <> Application.StartupPath Then File.Copy(Path.Combine(shipped, "DBFields.xml"), Path.Combine(Application.StartupPath, "DBFields.xml"), True)
+    End Sub
+
+    <Fact>
+    Public Sub Employee_import_reads_the_chosen_sheet_and_matches_its_columns()
+        ShipDBFields()
         Dim book As String = Workbook(New KeyValuePair(Of String, Object()())("Notes", {New Object() {"x"}}),
                                       New KeyValuePair(Of String, Object()())("Staff", {New Object() {"Employee", "Job Title", "Job Group Code", "Dept"},
                                           New Object() {"Ann", "Clerk", "1A", "Sales"}, New Object() {"Bob", "Driver", "2B", "Plant"}}))
@@ -254,6 +258,22 @@ Public Class ProgramTests
             Dim map As DataTable = CType(Find(Of DataGrid)(frm, "dgMatch").DataSource, DataTable)
             Assert.Equal({"Employee=Employee", "Job Title=Job Title", "Job Group Code=Job Group Code", "Department=Dept"},
                          map.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("SourceColumns")) <> "- None -").Select(Function(r) $"{r("COLDISPLAY")}={r("SourceColumns")}"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Employee_import_reads_a_workbook_with_a_capitalised_extension_through_the_driver()
+        ShipDBFields()
+        Dim book As String = Path.Combine(folder, "STAFF.XLSX")
+        File.Move(Workbook(New KeyValuePair(Of String, Object()())("Staff", {New Object() {"Employee", "Job Title", "Job Group Code"}, New Object() {"Ann", "Clerk", "1A"}})), book)
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.FrmImportEmployeeDatabase()
+            frm.Show()
+            Browse(book, Sub() Click(Find(Of PictureBox)(frm, "pictureBoxBrowse")))
+            Assert.Empty(boxes.Texts)
+            Assert.False(frm.isExcelDataReader)
+            Assert.Equal({"Staff"}, Find(Of ComboBox)(frm, "cmbTables").Items.Cast(Of DataRowView).Select(Function(r) CStr(r("Displayed"))))
+            Dim map As DataTable = CType(Find(Of DataGrid)(frm, "dgMatch").DataSource, DataTable)
+            Assert.Equal(3, map.Rows.Cast(Of DataRow).Count(Function(r) CStr(r("SourceColumns")) = CStr(r("COLDISPLAY"))))
         End Using
     End Sub
 End Class
