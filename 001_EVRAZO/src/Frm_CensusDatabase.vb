@@ -1307,14 +1307,14 @@ Public Class Frm_CensusDatabase
             ' Stopped is checked once per row, so an abort takes effect between rows. Rows already
             ' written stay in the database.
             If frmSaveProgress.Stopped Then
-                MsgBox("The saving process has been aborted")
+                Me.Invoke(Sub() MsgBox("The saving process has been aborted"))
                 frmSaveProgress.Close()
                 Exit Sub
             End If
             'First we need to find the current item
             If workRow("strArea").ToString.Trim = "" Then
-                If MsgBox("The job group panel " & workRow("JobGroup").ToString & " contains one or more empty census areas. Do you wish to ignore them ?", MsgBoxStyle.YesNo, "Message") = MsgBoxResult.No Then
-                    MsgBox("The saving process has been aborted")
+                If Me.Invoke(Function() MsgBox("The job group panel " & workRow("JobGroup").ToString & " contains one or more empty census areas. Do you wish to ignore them ?", MsgBoxStyle.YesNo, "Message")) = MsgBoxResult.No Then
+                    Me.Invoke(Sub() MsgBox("The saving process has been aborted"))
                     frmSaveProgress.Close()
                     Exit Sub
                 End If
@@ -1408,7 +1408,7 @@ Public Class Frm_CensusDatabase
             frmSaveProgress.pbImportProgress.PerformStep()
         Next
         ' Closing the dialog ends ShowDialog in SaveData and lets it continue.
-        MsgBox("Your work has been saved.")
+        Me.Invoke(Sub() MsgBox("Your work has been saved."))
         frmSaveProgress.Close()
         log.Debug("<<")
     End Sub

@@ -9,7 +9,8 @@ Public Class TextBoxEx
         Get
             Dim m As Message = Message.Create(Me.Handle, EM_GETLINECOUNT, IntPtr.Zero, IntPtr.Zero)
             DefWndProc(m)
-            Return m.Result.ToInt32()
+            ' Mono answers EM_GETLINECOUNT with 0; the lines from the first to the last character then give the count.
+            Return If(m.Result.ToInt32() > 0, m.Result.ToInt32(), GetLineFromCharIndex(TextLength) - GetLineFromCharIndex(0) + 1)
         End Get
     End Property
 

@@ -155,6 +155,9 @@ Partial Public Class AAP_Functions
     ''' any other race minority, P the Native Hawaiian column.
     ''' </summary>
     Public Sub UpdateDataStep89()
+        ' new job groups get their step 8 and 9 rows first
+        InsertNewJobGroupPromotions()
+        UpadateFirstRowtblImpactAnalysisTermination()
         Dim races() As String = {"W", "B", "H", "A", "P", "N", "T"}
         Dim counts As New Dictionary(Of String, Integer())
         Dim dtr As OleDbDataReader = Query("SELECT Emp_JobGroupCode, UCase(Emp_Gender) AS G, UCase(Emp_Race) AS R, COUNT(*) AS N FROM tblEmployee WHERE UCase(Emp_CorporateInit)<>'X' AND PeriodID=? GROUP BY Emp_JobGroupCode, UCase(Emp_Gender), UCase(Emp_Race)", Period_ID).execute_data_reader()

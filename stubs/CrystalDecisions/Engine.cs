@@ -40,8 +40,9 @@ namespace CrystalDecisions.CrystalReports.Engine
             Suppressed || data == null ? Enumerable.Empty<DataTable>() : data.Tables.Cast<DataTable>();
 
         // Text objects, then each table: its name, a header line and one line per row, columns padded to width
-        // (image columns left out).
-        internal List<string> ContentLines()
+        // (image columns left out). Columns that pass the line width go on in further blocks below, and a line
+        // still longer is wrapped.
+        internal List<string> ContentLines(int width = int.MaxValue)
         {
             var lines = Texts.ToList();
             foreach (var t in Tables)
@@ -52,14 +53,20 @@ namespace CrystalDecisions.CrystalReports.Engine
                 var widths = Enumerable.Range(0, cols.Count).Select(i => cells.Max(c => c[i].Length)).ToArray();
                 lines.Add("");
                 lines.Add(t.TableName);
-                lines.AddRange(cells.Select(c => string.Join("  ", c.Select((v, i) => v.PadRight(widths[i]))).TrimEnd()));
+                for (int first = 0, last; first < cols.Count; first = last + 1)
+                {
+                    int used = widths[first];
+                    for (last = first; last + 1 < cols.Count && used + 2 + widths[last + 1] <= width; ) used += 2 + widths[++last];
+                    if (first > 0) lines.Add("");
+                    lines.AddRange(cells.Select(c => string.Join("  ", c.Skip(first).Take(last - first + 1).Select((v, i) => v.PadRight(widths[first + i]))).TrimEnd()));
+                }
             }
-            return lines;
+            return lines.SelectMany(l => l.Length <= width ? new[] { l } : Enumerable.Range(0, (l.Length + width - 1) / width).Select(i => l.Substring(i * width, Math.Min(width, l.Length - i * width)))).ToList();
         }
 
         internal void Print()
         {
-            var lines = ContentLines();
+            List<string> lines = null;
             int next = 0;
             using (var font = new Font(FontFamily.GenericMonospace, 8f))
             using (var doc = new PrintDocument { DocumentName = GetType().Name, PrintController = new StandardPrintController() })
@@ -71,11 +78,16 @@ namespace CrystalDecisions.CrystalReports.Engine
                     var letter = doc.PrinterSettings.PaperSizes.Cast<System.Drawing.Printing.PaperSize>().FirstOrDefault(p => p.Kind == PaperKind.Letter);
                     if (letter != null) doc.DefaultPageSettings.PaperSize = letter;
                 }
+                // Drawn and measured in points (the bounds come in hundredths of an inch): Mono's print graphics draw
+                // text in points whatever the page unit.
                 doc.PrintPage += (s, e) =>
                 {
-                    float y = e.MarginBounds.Top, h = font.GetHeight(e.Graphics);
-                    for (; next < lines.Count && y + h <= e.MarginBounds.Bottom; next++, y += h)
-                        e.Graphics.DrawString(lines[next], font, Brushes.Black, e.MarginBounds.Left, y);
+                    e.Graphics.PageUnit = GraphicsUnit.Point;
+                    var m = new RectangleF(e.MarginBounds.X * 0.72f, e.MarginBounds.Y * 0.72f, e.MarginBounds.Width * 0.72f, e.MarginBounds.Height * 0.72f);
+                    float y = m.Top, h = font.GetHeight(e.Graphics);
+                    if (lines == null) lines = ContentLines((int)(m.Width * 100 / e.Graphics.MeasureString(new string('M', 100), font).Width));
+                    for (; next < lines.Count && y + h <= m.Bottom; next++, y += h)
+                        e.Graphics.DrawString(lines[next], font, Brushes.Black, m.Left, y, StringFormat.GenericTypographic);
                     e.HasMorePages = next < lines.Count;
                 };
                 doc.Print();
