@@ -249,7 +249,6 @@ Partial Class Frm_Step13
         Me.Name = "Frm_Step13"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "EvraZo-Step13"
-        Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
         Me.panelAction.ResumeLayout(False)
         Me.PnlTopInfo.ResumeLayout(False)
         Me.panelVeterans.ResumeLayout(False)

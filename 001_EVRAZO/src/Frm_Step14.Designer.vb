@@ -265,7 +265,6 @@ Partial Class Frm_Step14
         Me.Name = "Frm_Step14"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "EvraZo-Step14"
-        Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
         Me.panelAction.ResumeLayout(False)
         Me.PnlTopInfo.ResumeLayout(False)
         Me.panelDisabled.ResumeLayout(False)
