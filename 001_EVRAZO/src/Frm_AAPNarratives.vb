@@ -1,5 +1,4 @@
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO_CONNECTION
 Imports log4net
 
 ''' <summary>
@@ -19,8 +18,9 @@ Public Class Frm_AAPNarratives
         log.Debug(">>")
         Try
             Me.WindowState = FormWindowState.Maximized
+            Hover_Images(Nothing, pictureBoxSave)
             lbl_AAPName.Text = AAPFunctions.Get_AAPName()
-            Dim conn As DB_CONNECTION = Command("SELECT CurrentYear FROM tblNarativies WHERE PeriodID=?", Period_Id)
+            Dim conn = Command("SELECT CurrentYear FROM tblNarativies WHERE PeriodID=?", Period_Id)
             txt_CurrentYear.Text = conn.execute_scalar()
             Value_Status = False
         Catch ex As Exception
@@ -29,15 +29,6 @@ Public Class Frm_AAPNarratives
         End Try
         log.Debug("<<")
     End Sub
-
-    Private Function Command(ByVal sql As String, ByVal ParamArray values() As Object) As DB_CONNECTION
-        Dim conn As New DB_CONNECTION(DB_LOCATION)
-        conn.command_text(sql, True)
-        For Each value As Object In values
-            conn.add_parameter(value)
-        Next
-        Return conn
-    End Function
 
     ''' <summary>
     ''' Stores the current year; refused when it is empty. A period without a narrative record gets
@@ -62,16 +53,6 @@ Public Class Frm_AAPNarratives
         Value_Status = True
     End Sub
 
-    ''' <summary>Offers to save unsaved changes; False when the save was refused.</summary>
-    Private Function Save_Before_Leaving() As Boolean
-        If Value_Status = True Then
-            If MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
-                Return Save_Data()
-            End If
-        End If
-        Return True
-    End Function
-
     Private Sub pictureBoxSave_Click(sender As Object, e As EventArgs) Handles pictureBoxSave.Click
         log.Debug(">>")
         Try
@@ -87,38 +68,18 @@ Public Class Frm_AAPNarratives
 
     Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_Table_Contents
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save_Data) Then Go_To(New Frm_Table_Contents)
         log.Debug("<<")
     End Sub
 
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_Step13
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save_Data) Then Go_To(New Frm_Step13)
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBoxSave_MouseEnter(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseEnter
-        pictureBoxSave.BackgroundImage = My.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseLeave
-        pictureBoxSave.BackgroundImage = My.Resources.Save1
     End Sub
 
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 12 (Narratives).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 12 (Narratives).htm")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabelStep12.LinkClicked, LinkLabelStep11.LinkClicked, LinkLabelStep10.LinkClicked, LinkLabelStep9.LinkClicked, LinkLabelStep8.LinkClicked, LinkLabelStep7.LinkClicked, LinkLabelStep6.LinkClicked, LinkLabelStep5.LinkClicked, LinkLabelStep4.LinkClicked, LinkLabelStep3.LinkClicked, LinkLabelStep2.LinkClicked, LinkLabelStep1.LinkClicked
@@ -128,5 +89,4 @@ Public Class Frm_AAPNarratives
     Private Sub LinkLabelStep1_Paint(sender As Object, e As PaintEventArgs) Handles LinkLabelStep1.Paint, LinkLabelStep2.Paint, LinkLabelStep3.Paint, LinkLabelStep4.Paint, LinkLabelStep5.Paint, LinkLabelStep6.Paint, LinkLabelStep7.Paint, LinkLabelStep8.Paint, LinkLabelStep9.Paint, LinkLabelStep10.Paint, LinkLabelStep11.Paint, LinkLabelStep12.Paint, lblGoTo.Paint
         Frm_MDI.DrawBorder(sender, e)
     End Sub
-
 End Class

@@ -1,6 +1,5 @@
 Imports EVRAZO.FUNCTIONS
 Imports EVRAZO.REGISTRY
-Imports EVRAZO_CONNECTION
 Imports Jet.OleDb
 Imports log4net
 
@@ -23,6 +22,8 @@ Public Class Frm_ActionOrientedPrograms
         log.Debug(">>")
         Try
             Me.WindowState = FormWindowState.Maximized
+            Hover_Images(Nothing, pictureBoxSave, pictureBoxViewReport)
+            Hover_Images("WriteDepActionPlan", pictureBoxWriteUp)
             If AAP_Registry.RenewStatus = True Then
                 pictureBoxViewReport.Enabled = False
             End If
@@ -120,26 +121,6 @@ Public Class Frm_ActionOrientedPrograms
         Return True
     End Function
 
-    ''' <summary>Runs one statement with its ? markers bound in order; True when a row was affected.</summary>
-    Private Function Execute(ByVal sql As String, ByVal values() As Object) As Boolean
-        Dim conn As New DB_CONNECTION(DB_LOCATION)
-        conn.command_text(sql, True)
-        For Each value As Object In values
-            conn.add_parameter(value)
-        Next
-        Return conn.execute_non_query()
-    End Function
-
-    ''' <summary>Offers to save unsaved changes; False when the save was refused.</summary>
-    Private Function Save_Before_Leaving() As Boolean
-        If Value_Status = True Then
-            If MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
-                Return Save_Data()
-            End If
-        End If
-        Return True
-    End Function
-
     Private Sub pictureBoxSave_Click(sender As Object, e As EventArgs) Handles pictureBoxSave.Click
         log.Debug(">>")
         Try
@@ -155,23 +136,13 @@ Public Class Frm_ActionOrientedPrograms
 
     Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_ImpactAnalysisTermination_MostFavored
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save_Data) Then Go_To(New Frm_ImpactAnalysisTermination_MostFavored)
         log.Debug("<<")
     End Sub
 
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_Table_Contents
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save_Data) Then Go_To(New Frm_Table_Contents)
         log.Debug("<<")
     End Sub
 
@@ -184,49 +155,12 @@ Public Class Frm_ActionOrientedPrograms
 
     Private Sub pictureBoxViewReport_Click(sender As Object, e As EventArgs) Handles pictureBoxViewReport.Click
         log.Debug(">>")
-        Try
-            If System.IO.File.Exists(Application.StartupPath & "\\images\\blank.gif") Then
-                Dim FRP As New Frm_Report_ActionOrientedProgram
-                FRP.MdiParent = Me.MdiParent
-                FRP.Show()
-            Else
-                MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.")
-            End If
-        Catch ex As Exception
-            log.Error("", ex)
-            If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
-                MsgBox(AAP_Functions.PleaseInstallTheCrystalReports())
-            Else
-                MsgBox(ex.Message)
-            End If
-        End Try
+        Show_Report(Function() New Frm_Report_ActionOrientedProgram)
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBox_MouseEnter(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseEnter, pictureBoxViewReport.MouseEnter, pictureBoxWriteUp.MouseEnter
-        If sender Is pictureBoxSave Then
-            pictureBoxSave.BackgroundImage = My.Resources.Save2
-        ElseIf sender Is pictureBoxViewReport Then
-            pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport2
-        Else
-            pictureBoxWriteUp.BackgroundImage = My.Resources.WriteDepActionPlan2
-        End If
-    End Sub
-
-    Private Sub pictureBox_MouseLeave(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseLeave, pictureBoxViewReport.MouseLeave, pictureBoxWriteUp.MouseLeave
-        If sender Is pictureBoxSave Then
-            pictureBoxSave.BackgroundImage = My.Resources.Save1
-        ElseIf sender Is pictureBoxViewReport Then
-            pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport1
-        Else
-            pictureBoxWriteUp.BackgroundImage = My.Resources.WriteDepActionPlan1
-        End If
     End Sub
 
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 10 (Action Oriented Programs).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 10 (Action Oriented Programs).htm")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabelStep12.LinkClicked, LinkLabelStep11.LinkClicked, LinkLabelStep10.LinkClicked, LinkLabelStep9.LinkClicked, LinkLabelStep8.LinkClicked, LinkLabelStep7.LinkClicked, LinkLabelStep6.LinkClicked, LinkLabelStep5.LinkClicked, LinkLabelStep4.LinkClicked, LinkLabelStep3.LinkClicked, LinkLabelStep2.LinkClicked, LinkLabelStep1.LinkClicked
@@ -236,5 +170,4 @@ Public Class Frm_ActionOrientedPrograms
     Private Sub LinkLabelStep1_Paint(sender As Object, e As PaintEventArgs) Handles LinkLabelStep1.Paint, LinkLabelStep2.Paint, LinkLabelStep3.Paint, LinkLabelStep4.Paint, LinkLabelStep5.Paint, LinkLabelStep6.Paint, LinkLabelStep7.Paint, LinkLabelStep8.Paint, LinkLabelStep9.Paint, LinkLabelStep10.Paint, LinkLabelStep11.Paint, LinkLabelStep12.Paint, lblGoTo.Paint
         Frm_MDI.DrawBorder(sender, e)
     End Sub
-
 End Class

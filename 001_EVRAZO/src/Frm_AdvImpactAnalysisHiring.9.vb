@@ -35,19 +35,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
         End If
         Dim table As DataTable = DSHiring.Tables(0)
         Dim code As String
-        For Each jg As DataRow In AAPFunctions.distinct_empjobgroupcodeData().Tables(0).Rows
-            code = If(IsDBNull(jg(0)), "", CStr(jg(0)))
-            If code <> "" AndAlso table.Select("JobGroupCode='" & Replace(code, "'", "''") & "'").Length = 0 Then
-                DRHiring = table.NewRow()
-                DRHiring("JobGroupCode") = code
-                DRHiring("PeriodID") = Period_id
-                table.Rows.Add(DRHiring)
-            End If
-        Next
-        For Each DRHiring In table.Select("", "JobGroupCode")
-            For Each dc As DataColumn In table.Columns
-                If IsDBNull(DRHiring(dc)) AndAlso dc.ColumnName <> "Notes" Then DRHiring(dc) = 0
-            Next
+        For Each DRHiring In CompletedRows(AAPFunctions, table, Period_id)
             code = DRHiring("JobGroupCode")
             AddHiringDataSegment(code & " - " & AAPFunctions.FormattedjobGroupName(code, AAPFunctions.get_TblJobGroups_Record(code)), DRHiring)
         Next
@@ -57,6 +45,40 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
         Label2.Size = New Size(pnlMain.Location.X - 5, Label2.Size.Height)
         Label2.Text = _Const.CompanyLastAAPYearstart & " through " & _Const.CompanyLastAAPYearEnded
         log.Debug("<<")
+    End Sub
+
+    ''' <summary>
+    ''' Adds a row for each job group of the employees that has none yet in table, zeroes the empty
+    ''' values of every row but its Notes and returns the rows by job group code.
+    ''' </summary>
+    Friend Shared Function CompletedRows(ByVal f As AAP_Functions, ByVal table As DataTable, ByVal periodId As Short) As DataRow()
+        For Each jg As DataRow In f.distinct_empjobgroupcodeData().Tables(0).Rows
+            Dim code As String = If(IsDBNull(jg(0)), "", CStr(jg(0)))
+            If code <> "" AndAlso table.Select("JobGroupCode='" & Replace(code, "'", "''") & "'").Length = 0 Then
+                Dim dr As DataRow = table.NewRow()
+                dr("JobGroupCode") = code
+                dr("PeriodID") = periodId
+                table.Rows.Add(dr)
+            End If
+        Next
+        Dim rows() As DataRow = table.Select("", "JobGroupCode")
+        For Each dr As DataRow In rows
+            For Each dc As DataColumn In table.Columns
+                If IsDBNull(dr(dc)) AndAlso dc.ColumnName <> "Notes" Then dr(dc) = 0
+            Next
+        Next
+        Return rows
+    End Function
+
+    ''' <summary>Warns once when a job group has more hires than applicants in a group.</summary>
+    Friend Shared Sub CheckHires(ByVal ds As DataSet)
+        If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return
+        For Each Row As DataRow In ds.Tables(0).Rows
+            If Row("External_Hires_Total") > Row("Applicant_Job_Total") Or Row("External_Hires_Males") > Row("Applicant_Job_Male") Or Row("External_Hires_Female") > Row("Applicant_Job_Female") Or Row("External_Hires_NonMinorities") > Row("Applicant_Job_NonMinorities") Or Row("External_Hires_Minorities") > Row("Applicant_Job_Minorities") Then
+                MsgBox("Please double check your data. For each job group, row 2 cannot be greater than row 1.")
+                Return
+            End If
+        Next
     End Sub
 
     ''' <summary>
@@ -161,14 +183,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
         PictureBox5.Focus()
-        If DSHiring IsNot Nothing AndAlso DSHiring.Tables.Count > 0 Then
-            For Each Row As DataRow In DSHiring.Tables(0).Rows
-                If Row("External_Hires_Total") > Row("Applicant_Job_Total") Or Row("External_Hires_Males") > Row("Applicant_Job_Male") Or Row("External_Hires_Female") > Row("Applicant_Job_Female") Or Row("External_Hires_NonMinorities") > Row("Applicant_Job_NonMinorities") Or Row("External_Hires_Minorities") > Row("Applicant_Job_Minorities") Then
-                    MsgBox("Please double check your data. For each job group, row 2 cannot be greater than row 1.")
-                    Exit For
-                End If
-            Next
-        End If
+        CheckHires(DSHiring)
         GoToStep(New Frm_ImpactAnalysisPromotion)
         log.Debug("<<")
     End Sub

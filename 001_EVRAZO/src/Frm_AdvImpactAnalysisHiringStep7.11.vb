@@ -26,19 +26,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
         End If
         Dim table As DataTable = DSHiring.Tables(0)
         Dim code As String
-        For Each jg As DataRow In AAPFunctions.distinct_empjobgroupcodeData().Tables(0).Rows
-            code = If(IsDBNull(jg(0)), "", CStr(jg(0)))
-            If code <> "" AndAlso table.Select("JobGroupCode='" & Replace(code, "'", "''") & "'").Length = 0 Then
-                DRHiring = table.NewRow()
-                DRHiring("JobGroupCode") = code
-                DRHiring("PeriodID") = Period_id
-                table.Rows.Add(DRHiring)
-            End If
-        Next
-        For Each DRHiring In table.Select("", "JobGroupCode")
-            For Each dc As DataColumn In table.Columns
-                If IsDBNull(DRHiring(dc)) AndAlso dc.ColumnName <> "Notes" Then DRHiring(dc) = 0
-            Next
+        For Each DRHiring In Frm_AdvImpactAnalysisHiring.CompletedRows(AAPFunctions, table, Period_id)
             code = DRHiring("JobGroupCode")
             AddHiringDataSegment(code & " - " & AAPFunctions.FormattedjobGroupName(code, AAPFunctions.get_TblJobGroups_Record(code)), DRHiring)
         Next
@@ -180,14 +168,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
         PictureBox5.Focus()
-        If DSHiring IsNot Nothing AndAlso DSHiring.Tables.Count > 0 Then
-            For Each Row As DataRow In DSHiring.Tables(0).Rows
-                If Row("External_Hires_Total") > Row("Applicant_Job_Total") Or Row("External_Hires_Males") > Row("Applicant_Job_Male") Or Row("External_Hires_Female") > Row("Applicant_Job_Female") Or Row("External_Hires_NonMinorities") > Row("Applicant_Job_NonMinorities") Or Row("External_Hires_Minorities") > Row("Applicant_Job_Minorities") Then
-                    MsgBox("Please double check your data. For each job group, row 2 cannot be greater than row 1.")
-                    Exit For
-                End If
-            Next
-        End If
+        Frm_AdvImpactAnalysisHiring.CheckHires(DSHiring)
         GoToStep(New Frm_ImpactAnalysisPromotionStep8)
         log.Debug("<<")
     End Sub

@@ -19,6 +19,7 @@ Public Class Frm_AvailabilityAnalysis
         log4net.Config.XmlConfigurator.Configure()
         log.Debug(">>")
         Me.WindowState = FormWindowState.Maximized
+        Hover_Images(Nothing, pictureBoxSave, pictureBoxViewReport)
         If AAP_Registry.RenewStatus = True Then
             pictureBoxViewReport.Enabled = False
         End If
@@ -98,13 +99,7 @@ Public Class Frm_AvailabilityAnalysis
 
     ''' <summary>Offers to save unsaved changes, then replaces this form by the given one in the same MDI parent; a refused save keeps this form.</summary>
     Private Sub GoToStep(ByVal nextForm As Form)
-        If Value_Status AndAlso MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes AndAlso Not SaveData() Then
-            nextForm.Dispose()
-            Exit Sub
-        End If
-        nextForm.MdiParent = Me.MdiParent
-        Me.Close()
-        nextForm.Show()
+        If Save_Before_Leaving(Value_Status, AddressOf SaveData) Then Go_To(nextForm) Else nextForm.Dispose()
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox4.Click
@@ -130,14 +125,6 @@ Public Class Frm_AvailabilityAnalysis
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxSave_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseEnter
-        pictureBoxSave.BackgroundImage = My.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseLeave
-        pictureBoxSave.BackgroundImage = My.Resources.Save1
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.Click
         log.Debug(">>")
         ' The menu opens just under the View Report button, as on the feeder step.
@@ -148,52 +135,22 @@ Public Class Frm_AvailabilityAnalysis
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxViewReport_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.MouseEnter
-        pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport2
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.MouseLeave
-        pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport1
-    End Sub
-
     Private Sub ViewReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewAvailabilityAnalysisToolStripMenuItem.Click,
         ViewAvailabilityExcludingWhiteToolStripMenuItem.Click, ViewWeightedPercentageToolStripMenuItem.Click, ViewPlacementGoalsSummaryToolStripMenuItem.Click,
         ViewManagementPlanningToolStripMenuItem.Click
         log.Debug(">>")
-        Try
-            If Not System.IO.File.Exists(Application.StartupPath & "\images\blank.gif") Then
-                MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.")
-                Exit Sub
-            End If
-            Dim frm As Form
-            If sender Is ViewAvailabilityAnalysisToolStripMenuItem Then
-                frm = New Frm_Report_Availability_Analysis
-            ElseIf sender Is ViewAvailabilityExcludingWhiteToolStripMenuItem Then
-                frm = New Frm_Report_Availability_Excluding_White
-            ElseIf sender Is ViewWeightedPercentageToolStripMenuItem Then
-                frm = New Frm_Report_WeightedPercentage
-            ElseIf sender Is ViewPlacementGoalsSummaryToolStripMenuItem Then
-                frm = New Form_Report_PlacementGoalsSummary
-            Else
-                frm = New Frm_Report_ManagementPlanning
-            End If
-            frm.MdiParent = Me.MdiParent
-            frm.Show()
-        Catch ex As Exception
-            log.Error("", ex)
-            If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
-                MsgBox(AAP_Functions.PleaseInstallTheCrystalReports)
-            Else
-                MsgBox(ex.Message)
-            End If
-        End Try
+        Show_Report(Function() As Form
+                        If sender Is ViewAvailabilityAnalysisToolStripMenuItem Then Return New Frm_Report_Availability_Analysis
+                        If sender Is ViewAvailabilityExcludingWhiteToolStripMenuItem Then Return New Frm_Report_Availability_Excluding_White
+                        If sender Is ViewWeightedPercentageToolStripMenuItem Then Return New Frm_Report_WeightedPercentage
+                        If sender Is ViewPlacementGoalsSummaryToolStripMenuItem Then Return New Form_Report_PlacementGoalsSummary
+                        Return New Frm_Report_ManagementPlanning
+                    End Function)
         log.Debug("<<")
     End Sub
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 5 (The Availability Analysis).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 5 (The Availability Analysis).htm")
     End Sub
 
     Private Sub Frm_AvailabilityAnalysis_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

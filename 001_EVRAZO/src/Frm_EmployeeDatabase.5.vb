@@ -119,11 +119,6 @@ Partial Public Class Frm_EmployeeDatabase
         SetActionImage(CType(sender, PictureBox), 1)
     End Sub
 
-    ''' <summary>pictureBoxSave takes Save1 (normal) or Save2 (hover), and so on for each action.</summary>
-    Private Sub SetActionImage(ByVal box As PictureBox, ByVal state As Integer)
-        box.BackgroundImage = CType(My.Resources.ResourceManager.GetObject(box.Name.Substring("pictureBox".Length) & state), Image)
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.Click
         Dim p As Point = Me.PointToScreen(panelAction.Location)
         p.X += pictureBoxViewReport.Location.X + 20

@@ -30,13 +30,11 @@ Partial Public Class Frm_ImpactAnalysisPromotion
     Private Shared ReadOnly RaceNames() As String = {"Blacks", "Hisp", "AsianPI", "NativeHawaiian", "Native", "TwoorMore"}
 
     ''' <summary>
-    ''' Works out a job group's derived counts (male = total - female, minorities = sum of the six
-    ''' race columns, non-minorities = total - minorities, for employees and promotions) and its
-    ''' shares, rates, impact ratios and deviation tests; the controls come in StandardValueNames
-    ''' order. Each race is compared with the non-minorities.
+    ''' Derived counts of a job group (male = total - female, minorities = sum of the six race
+    ''' columns, non-minorities = total - minorities, for employees and promotions), its shares and
+    ''' rates; the controls come in StandardValueNames order.
     ''' </summary>
-    Private Sub Calculate_Standard_Values_Control1(ByVal ParamArray ctl() As Control)
-        log.Debug(">>")
+    Friend Shared Sub CountsSharesRates(ByVal f As AAP_Functions, ByVal ctl() As Control)
         Dim n As Func(Of Integer, Integer) = Function(i) CInt(ctl(i).Text)
         ctl(1).Text = n(0) - n(2)
         ctl(4).Text = Enumerable.Range(23, 6).Sum(n)
@@ -45,51 +43,92 @@ Partial Public Class Frm_ImpactAnalysisPromotion
         ctl(9).Text = Enumerable.Range(29, 6).Sum(n)
         ctl(8).Text = n(5) - n(9)
         For i As Integer = 1 To 4
-            ctl(9 + i).Text = AAPFunctions.Percentage(n(0), n(i))
+            ctl(9 + i).Text = f.Percentage(n(0), n(i))
         Next
         For i As Integer = 0 To 4
-            ctl(14 + i).Text = AAPFunctions.RateofSubmission(n(i), n(5 + i))
+            ctl(14 + i).Text = f.RateofSubmission(n(i), n(5 + i))
         Next
-        ctl(19).Text = AAPFunctions.ImpactRatio(n(1), n(2), n(6), n(7))
-        ctl(20).Text = AAPFunctions.ImpactRatio(n(3), n(4), n(8), n(9))
-        ctl(21).Text = AAPFunctions.TwoStandardDeviationTest(n(0), n(1), n(2), n(5), n(6), n(7))
-        ctl(22).Text = AAPFunctions.TwoStandardDeviationTest(n(0), n(3), n(4), n(5), n(8), n(9))
+    End Sub
+
+    ''' <summary>
+    ''' CountsSharesRates, then the impact ratios and deviation tests; each race is compared with the
+    ''' non-minorities.
+    ''' </summary>
+    Friend Shared Sub StandardValues(ByVal f As AAP_Functions, ByVal ctl() As Control)
+        CountsSharesRates(f, ctl)
+        Dim n As Func(Of Integer, Integer) = Function(i) CInt(ctl(i).Text)
+        ctl(19).Text = f.ImpactRatio(n(1), n(2), n(6), n(7))
+        ctl(20).Text = f.ImpactRatio(n(3), n(4), n(8), n(9))
+        ctl(21).Text = f.TwoStandardDeviationTest(n(0), n(1), n(2), n(5), n(6), n(7))
+        ctl(22).Text = f.TwoStandardDeviationTest(n(0), n(3), n(4), n(5), n(8), n(9))
         For r As Integer = 0 To 5
             Dim emp As Integer = n(23 + r), pro As Integer = n(29 + r)
-            ctl(35 + r).Text = AAPFunctions.Percentage(n(0), emp)
-            ctl(41 + r).Text = AAPFunctions.RateofSubmission(emp, pro)
-            ctl(47 + r).Text = AAPFunctions.ImpactRatio(n(3), emp, n(8), pro)
-            ctl(53 + r).Text = AAPFunctions.TwoStandardDeviationTest(n(0), n(3), emp, n(5), n(8), pro)
+            ctl(35 + r).Text = f.Percentage(n(0), emp)
+            ctl(41 + r).Text = f.RateofSubmission(emp, pro)
+            ctl(47 + r).Text = f.ImpactRatio(n(3), emp, n(8), pro)
+            ctl(53 + r).Text = f.TwoStandardDeviationTest(n(0), n(3), emp, n(5), n(8), pro)
         Next
+    End Sub
+
+    Private Sub Calculate_Standard_Values_Control1(ByVal ParamArray ctl() As Control)
+        log.Debug(">>")
+        StandardValues(AAPFunctions, ctl)
         log.Debug("<<")
     End Sub
 
     ''' <summary>
+    ''' Recomputes the job group tab p from its count boxes (StandardValues, then the Fisher tests)
+    ''' and returns its controls in StandardValueNames order.
+    ''' </summary>
+    Friend Shared Function RecalculateTab(ByVal f As AAP_Functions, ByVal p As Control) As Control()
+        Dim ctl() As Control = StandardValueNames.Select(Function(name) p.Controls(name)).ToArray()
+        StandardValues(f, ctl)
+        Dim c As Func(Of String, String) = Function(name) p.Controls(name).Text
+        p.Controls("lbl_Female_FisherExactTest").Text = f.FisherExactProbabilityTest(c("totalemployee"), c("lbl_male_noofemployee"), c("femaleemployee"), c("lbl_male_noofpromotion"), c("femalepromotion"), c("lbl_impact_ratio_1"), c("lbl_standarddeviation_1"), True)
+        p.Controls("lbl_Min_FisherExactTest").Text = f.FisherExactProbabilityTest(c("totalemployee"), c("lbl_non_minoritynoofemployee"), c("minorityemployee"), c("lbl_non_minority_noofpromotion"), c("minoritypromotion"), c("lbl_impact_ratio_2"), c("lbl_standarddeviation_2"), False)
+        For r As Integer = 0 To 5
+            p.Controls("lbl_" & RaceNames(r) & "_FisherExactTest").Text = f.FisherExactProbabilityTest(c("totalemployee"), c("lbl_non_minoritynoofemployee"), ctl(23 + r).Text, c("lbl_non_minority_noofpromotion"), ctl(29 + r).Text, ctl(47 + r).Text, ctl(53 + r).Text, False)
+        Next
+        Return ctl
+    End Function
+
+    ''' <summary>The row of the job group whose tab holds the box.</summary>
+    Friend Shared Function TabRow(ByVal data As DataSet, ByVal box As Control) As DataRow
+        Return data.Tables(0).Select("JobGroupCode='" & Replace(box.Parent.Parent.Text, "'", "''") & "'", "")(0)
+    End Function
+
+    ''' <summary>
+    ''' True when the count box that was left holds a number. An emptied box gets back its stored
+    ''' value in dr; other text is refused with a message and the stored value put back.
+    ''' </summary>
+    Friend Shared Function CheckedCount(ByVal txt As Control, ByVal dr As DataRow) As Boolean
+        If txt.Text.Length = 0 Then txt.Text = dr(txt.Name)
+        If IsNumeric(txt.Text) Then Return True
+        MsgBox("This field must have a numeric value", MsgBoxStyle.OkOnly, "EVRAZO")
+        txt.Focus()
+        txt.Text = dr(txt.Name)
+        CType(txt, TextBox).SelectAll()
+        Return False
+    End Function
+
+    ''' <summary>Keeps the note box's text in its job group's row; True when it differs from the stored note.</summary>
+    Friend Shared Function KeepNote(ByVal data As DataSet, ByVal note As Control) As Boolean
+        Dim dr As DataRow = TabRow(data, note)
+        KeepNote = IsDBNull(dr("Notes")) OrElse dr("Notes").ToString <> note.Text
+        dr("Notes") = note.Text
+    End Function
+
+    ''' <summary>
     ''' Recomputes a job group's tab when one of its count boxes is left and saves the counts and
-    ''' results in its row. An emptied box gets back its stored value; text that is not a number is
-    ''' refused with a message.
+    ''' results in its row.
     ''' </summary>
     Private Sub txt_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
         log.Debug(">>")
         Try
             Dim txt As Control = CType(sender, Control)
-            Dim p As Control = txt.Parent
-            Dim dr As DataRow = DSPromotionData.Tables(0).Select("JobGroupCode='" & Replace(p.Parent.Text, "'", "''") & "'", "")(0)
-            If txt.Text.Length = 0 Then txt.Text = dr(txt.Name)
-            If Not IsNumeric(txt.Text) Then
-                MsgBox("This field must have a numeric value", MsgBoxStyle.OkOnly, "EVRAZO")
-                txt.Focus()
-                txt.Text = dr(txt.Name)
-                CType(txt, TextBox).SelectAll()
-            Else
-                Dim ctl() As Control = StandardValueNames.Select(Function(name) p.Controls(name)).ToArray()
-                Calculate_Standard_Values_Control1(ctl)
-                Dim c As Func(Of String, String) = Function(name) p.Controls(name).Text
-                p.Controls("lbl_Female_FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(c("totalemployee"), c("lbl_male_noofemployee"), c("femaleemployee"), c("lbl_male_noofpromotion"), c("femalepromotion"), c("lbl_impact_ratio_1"), c("lbl_standarddeviation_1"), True)
-                p.Controls("lbl_Min_FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(c("totalemployee"), c("lbl_non_minoritynoofemployee"), c("minorityemployee"), c("lbl_non_minority_noofpromotion"), c("minoritypromotion"), c("lbl_impact_ratio_2"), c("lbl_standarddeviation_2"), False)
-                For r As Integer = 0 To 5
-                    p.Controls("lbl_" & RaceNames(r) & "_FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(c("totalemployee"), c("lbl_non_minoritynoofemployee"), ctl(23 + r).Text, c("lbl_non_minority_noofpromotion"), ctl(29 + r).Text, ctl(47 + r).Text, ctl(53 + r).Text, False)
-                Next
+            Dim dr As DataRow = TabRow(DSPromotionData, txt)
+            If CheckedCount(txt, dr) Then
+                Dim ctl() As Control = RecalculateTab(AAPFunctions, txt.Parent)
                 If dr(txt.Name).ToString <> txt.Text Then Impact_Promotion = True
                 For i As Integer = 0 To RowColumns.Length - 1
                     dr(RowColumns(i)) = ctl(i).Text
@@ -133,9 +172,7 @@ Partial Public Class Frm_ImpactAnalysisPromotion
 
     Private Sub txt_Note_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         log.Debug(">>")
-        Dim dr As DataRow = DSPromotionData.Tables(0).Select("JobGroupCode='" & Replace(CType(sender, TextBox).Parent.Parent.Text, "'", "''") & "'", "")(0)
-        If IsDBNull(dr("Notes")) OrElse dr("Notes").ToString <> sender.Text Then Impact_Promotion = True
-        dr("Notes") = sender.Text
+        If KeepNote(DSPromotionData, sender) Then Impact_Promotion = True
         log.Debug("<<")
     End Sub
 

@@ -6,58 +6,55 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
     Inherits MDIChild
 
     ''' <summary>
-    ''' Recomputes a job group's tab when one of its count boxes is left: the derived counts (male =
-    ''' total - female, minorities = sum of the six race columns, non-minorities and whites = total -
-    ''' minorities, for employees and promotions), shares, rates, the most favored groups, impact
-    ''' ratios and tests against them, and saves counts and results in its row. An emptied box gets
-    ''' back its stored value; text that is not a number is refused with a message.
+    ''' CountsSharesRates of a tab p (controls ctl in StandardValueNames order), whites = non-minorities,
+    ''' and the sex and minority comparisons against their most favored group: most favored labels,
+    ''' impact ratios, deviation and Fisher tests.
+    ''' </summary>
+    Friend Shared Sub MostFavoredSexMinority(ByVal f As AAP_Functions, ByVal p As Control, ByVal ctl() As Control)
+        Frm_ImpactAnalysisPromotion.CountsSharesRates(f, ctl)
+        Dim n As Func(Of Integer, Integer) = Function(i) CInt(ctl(i).Text)
+        p.Controls("txt_Whites_noofemployee").Text = n(3)
+        p.Controls("txt_Whites_noofpromotion").Text = n(8)
+        p.Controls("lbl_MostFavored_MaleFemale").Text = f.MostFavored(n(1), n(2), n(6), n(7), True)
+        p.Controls("lbl_MostFavored_WhitesMinorities").Text = f.MostFavored(n(3), n(4), n(8), n(9), False)
+        ctl(19).Text = f.ImpactRatioMostFavored(n(1), n(2), n(6), n(7), True)
+        ctl(20).Text = f.ImpactRatioMostFavored(n(3), n(4), n(8), n(9), False)
+        ctl(21).Text = f.TwoStandardDeviationTestMostFavored(n(0), n(1), n(2), n(5), n(6), n(7), True)
+        ctl(22).Text = f.TwoStandardDeviationTestMostFavored(n(0), n(3), n(4), n(5), n(8), n(9), False)
+        p.Controls("lbl_Female_FisherExactTest").Text = f.FisherExactProbabilityTest(n(0), n(1), n(2), n(6), n(7), ctl(19).Text, ctl(21).Text, True)
+        p.Controls("lbl_Min_FisherExactTest").Text = f.FisherExactProbabilityTest(n(0), n(3), n(4), n(8), n(9), ctl(20).Text, ctl(22).Text, False)
+    End Sub
+
+    ''' <summary>Colours the rates of tab p against the most favored groups shown on it.</summary>
+    Friend Shared Sub ColorRates(ByVal f As AAP_Functions, ByVal p As Control, ByVal ctl() As Control)
+        f.Change_Color_RtHire(ctl(15), ctl(16), ctl(17), ctl(18), p.Controls("lbl_Whites_Rt"), ctl(41), ctl(42), ctl(43), ctl(44), ctl(45), ctl(46),
+                              p.Controls("lbl_MostFavored_MaleFemale").Text, p.Controls("lbl_MostFavored_WhitesMinorities").Text, p.Controls("lbl_MostFavored_BHAPNT").Text)
+    End Sub
+
+    ''' <summary>
+    ''' Recomputes a job group's tab when one of its count boxes is left (MostFavoredSexMinority, then
+    ''' each race against the most favored of them) and saves counts and results in its row.
     ''' </summary>
     Private Sub txt_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
         log.Debug(">>")
         Try
             Dim txt As Control = CType(sender, Control)
             Dim p As Control = txt.Parent
-            Dim dr As DataRow = DSPromotionData.Tables(0).Select("JobGroupCode='" & Replace(p.Parent.Text, "'", "''") & "'", "")(0)
-            If txt.Text.Length = 0 Then txt.Text = dr(txt.Name)
-            If Not IsNumeric(txt.Text) Then
-                MsgBox("This field must have a numeric value", MsgBoxStyle.OkOnly, "EVRAZO")
-                txt.Focus()
-                txt.Text = dr(txt.Name)
-                CType(txt, TextBox).SelectAll()
+            Dim dr As DataRow = Frm_ImpactAnalysisPromotion.TabRow(DSPromotionData, txt)
+            If Not Frm_ImpactAnalysisPromotion.CheckedCount(txt, dr) Then
                 log.Debug("<<")
                 Exit Sub
             End If
             Dim ctl() As Control = Frm_ImpactAnalysisPromotion.StandardValueNames.Select(Function(name) p.Controls(name)).ToArray()
+            MostFavoredSexMinority(AAPFunctions, p, ctl)
             Dim n As Func(Of Integer, Integer) = Function(i) CInt(ctl(i).Text)
-            ctl(1).Text = n(0) - n(2)
-            ctl(4).Text = Enumerable.Range(23, 6).Sum(n)
-            ctl(3).Text = n(0) - n(4)
-            ctl(6).Text = n(5) - n(7)
-            ctl(9).Text = Enumerable.Range(29, 6).Sum(n)
-            ctl(8).Text = n(5) - n(9)
-            p.Controls("txt_Whites_noofemployee").Text = n(3)
-            p.Controls("txt_Whites_noofpromotion").Text = n(8)
-            For i As Integer = 1 To 4
-                ctl(9 + i).Text = AAPFunctions.Percentage(n(0), n(i))
-            Next
-            For i As Integer = 0 To 4
-                ctl(14 + i).Text = AAPFunctions.RateofSubmission(n(i), n(5 + i))
-            Next
-            Dim mfSex As Control = p.Controls("lbl_MostFavored_MaleFemale"), mfRace As Control = p.Controls("lbl_MostFavored_WhitesMinorities"), mfWBHAPNT As Control = p.Controls("lbl_MostFavored_BHAPNT")
-            mfSex.Text = AAPFunctions.MostFavored(n(1), n(2), n(6), n(7), True)
-            mfRace.Text = AAPFunctions.MostFavored(n(3), n(4), n(8), n(9), False)
-            ctl(19).Text = AAPFunctions.ImpactRatioMostFavored(n(1), n(2), n(6), n(7), True)
-            ctl(20).Text = AAPFunctions.ImpactRatioMostFavored(n(3), n(4), n(8), n(9), False)
-            ctl(21).Text = AAPFunctions.TwoStandardDeviationTestMostFavored(n(0), n(1), n(2), n(5), n(6), n(7), True)
-            ctl(22).Text = AAPFunctions.TwoStandardDeviationTestMostFavored(n(0), n(3), n(4), n(5), n(8), n(9), False)
-            p.Controls("lbl_Female_FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(n(0), n(1), n(2), n(6), n(7), ctl(19).Text, ctl(21).Text, True)
-            p.Controls("lbl_Min_FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(n(0), n(3), n(4), n(8), n(9), ctl(20).Text, ctl(22).Text, False)
 
             ' Race columns W, B, H, A, P, N, T: each is compared with the most favored of them.
             Dim emp() As Integer = {n(3), n(23), n(24), n(25), n(26), n(27), n(28)}, pro() As Integer = {n(8), n(29), n(30), n(31), n(32), n(33), n(34)}
             Dim ratios As Group = AAPFunctions.ImpactRatioMostFavoredWBHAPNT(emp(0), emp(1), emp(2), emp(3), emp(4), emp(5), emp(6), pro(0), pro(1), pro(2), pro(3), pro(4), pro(5), pro(6))
             Dim ratio() As String = {ratios.WValue, ratios.BValue, ratios.HValue, ratios.AValue, ratios.PValue, ratios.NValue, ratios.TValue}
             Dim mfEmp As Integer = Integer.MinValue, mfPro As Integer = Integer.MinValue, fisherEmp As Integer, fisherPro As Integer
+            Dim mfWBHAPNT As Control = p.Controls("lbl_MostFavored_BHAPNT")
             mfWBHAPNT.Text = AAPFunctions.MostFavoredWBHAPNT(emp(0), emp(1), emp(2), emp(3), emp(4), emp(5), emp(6), pro(0), pro(1), pro(2), pro(3), pro(4), pro(5), pro(6), mfEmp, mfPro)
             AAPFunctions.MostFavored_ValuesFor_FisherExactTest(fisherEmp, fisherPro, mfWBHAPNT.Text, emp(0), pro(0), emp(1), pro(1), emp(2), pro(2), emp(3), pro(3), emp(4), pro(4), emp(5), pro(5), emp(6), pro(6))
             Dim races() As String = {"Whites", "Blacks", "Hisp", "AsianPI", "NativeHawaiian", "Native", "TwoorMore"}
@@ -69,7 +66,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                 lbl("StdDev").Text = AAPFunctions.TwoStandardDeviationTest(n(0), mfEmp, emp(r), n(5), mfPro, pro(r))
                 lbl("FisherExactTest").Text = AAPFunctions.FisherExactProbabilityTest(n(0), fisherEmp, emp(r), fisherPro, pro(r), ratio(r), lbl("StdDev").Text, False)
             Next
-            AAPFunctions.Change_Color_RtHire(ctl(15), ctl(16), ctl(17), ctl(18), p.Controls("lbl_Whites_Rt"), ctl(41), ctl(42), ctl(43), ctl(44), ctl(45), ctl(46), mfSex.Text, mfRace.Text, mfWBHAPNT.Text)
+            ColorRates(AAPFunctions, p, ctl)
 
             If dr(txt.Name).ToString <> txt.Text Then Impact_Promotion = True
             For i As Integer = 0 To Frm_ImpactAnalysisPromotion.RowColumns.Length - 1
@@ -98,9 +95,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
 
     Private Sub txt_Note_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         log.Debug(">>")
-        Dim dr As DataRow = DSPromotionData.Tables(0).Select("JobGroupCode='" & Replace(CType(sender, TextBox).Parent.Parent.Text, "'", "''") & "'", "")(0)
-        If IsDBNull(dr("Notes")) OrElse dr("Notes").ToString <> sender.Text Then Impact_Promotion = True
-        dr("Notes") = sender.Text
+        If Frm_ImpactAnalysisPromotion.KeepNote(DSPromotionData, sender) Then Impact_Promotion = True
         log.Debug("<<")
     End Sub
 

@@ -48,11 +48,15 @@ Partial Public Class Frm_ImpactAnalysisTermination
     ''' the six race share labels, the six race pools.
     ''' </summary>
     Private Sub Calculate_Percentage_of_Termition_Pool(ByVal ParamArray c() As Control)
+        PoolShares(AAPFunctions, c)
+    End Sub
+
+    Friend Shared Sub PoolShares(ByVal f As AAP_Functions, ByVal c() As Control)
         For i As Integer = 1 To 4
-            c(5 + i).Text = AAPFunctions.PercentageTermination(c(0).Text, c(i).Text, c(5).Text)
+            c(5 + i).Text = f.PercentageTermination(c(0).Text, c(i).Text, c(5).Text)
         Next
         For r As Integer = 0 To 5
-            c(10 + r).Text = AAPFunctions.PercentageTermination(c(0).Text, c(16 + r).Text, c(5).Text)
+            c(10 + r).Text = f.PercentageTermination(c(0).Text, c(16 + r).Text, c(5).Text)
         Next
     End Sub
 
@@ -61,11 +65,15 @@ Partial Public Class Frm_ImpactAnalysisTermination
     ''' its pool, terminations and rate label.
     ''' </summary>
     Private Sub Clalculate_Rate_OF_Termination(ByVal ParamArray c() As Control)
+        TerminationRates(AAPFunctions, c)
+    End Sub
+
+    Friend Shared Sub TerminationRates(ByVal f As AAP_Functions, ByVal c() As Control)
         For i As Integer = 0 To 4
-            c(10 + i).Text = AAPFunctions.RateofSubmission(c(i).Text, c(5 + i).Text)
+            c(10 + i).Text = f.RateofSubmission(c(i).Text, c(5 + i).Text)
         Next
         For k As Integer = 15 To c.Length - 1 Step 3
-            c(k + 2).Text = AAPFunctions.RateofSubmission(c(k).Text, c(k + 1).Text)
+            c(k + 2).Text = f.RateofSubmission(c(k).Text, c(k + 1).Text)
         Next
     End Sub
 
@@ -99,13 +107,18 @@ Partial Public Class Frm_ImpactAnalysisTermination
     Private Sub Update_row(ByVal JobGroupCode As String, ByVal ParamArray c() As Control)
         log.Debug(">>")
         DRTerminations = DSTerminations.Tables(0).Select("JobGroupCode = '" & Replace(JobGroupCode, "'", "''") & "'", "")(0)
-        For i As Integer = 0 To c.Length - 1
-            If DRTerminations(UpdateRowColumns(i)).ToString <> c(i).Text Then
-                DRTerminations(UpdateRowColumns(i)) = c(i).Text
-                impact_Termination = True
-            End If
-        Next
+        If KeepTexts(DRTerminations, c) Then impact_Termination = True
         log.Debug("<<")
     End Sub
+
+    ''' <summary>Writes the controls' texts into dr, in UpdateRowColumns order; True when a value changed.</summary>
+    Friend Shared Function KeepTexts(ByVal dr As DataRow, ByVal c() As Control) As Boolean
+        For i As Integer = 0 To c.Length - 1
+            If dr(UpdateRowColumns(i)).ToString <> c(i).Text Then
+                dr(UpdateRowColumns(i)) = c(i).Text
+                KeepTexts = True
+            End If
+        Next
+    End Function
 
 End Class

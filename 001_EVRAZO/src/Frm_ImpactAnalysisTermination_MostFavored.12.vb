@@ -35,12 +35,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     ''' race share labels, six race pools, then the Whites pool, terminations and share label.
     ''' </summary>
     Private Sub Calculate_Percentage_of_Termition_Pool(ByVal ParamArray c() As Control)
-        For i As Integer = 1 To 4
-            c(5 + i).Text = AAPFunctions.PercentageTermination(c(0).Text, c(i).Text, c(5).Text)
-        Next
-        For r As Integer = 0 To 5
-            c(10 + r).Text = AAPFunctions.PercentageTermination(c(0).Text, c(16 + r).Text, c(5).Text)
-        Next
+        Frm_ImpactAnalysisTermination.PoolShares(AAPFunctions, c)
         c(24).Text = AAPFunctions.PercentageTermination(c(0).Text, c(22).Text, c(5).Text)
     End Sub
 
@@ -49,12 +44,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     ''' (B, H, A, P, N, T, W) its pool, terminations and rate label.
     ''' </summary>
     Private Sub Clalculate_Rate_OF_Termination(ByVal ParamArray c() As Control)
-        For i As Integer = 0 To 4
-            c(10 + i).Text = AAPFunctions.RateofSubmission(c(i).Text, c(5 + i).Text)
-        Next
-        For k As Integer = 15 To c.Length - 1 Step 3
-            c(k + 2).Text = AAPFunctions.RateofSubmission(c(k).Text, c(k + 1).Text)
-        Next
+        Frm_ImpactAnalysisTermination.TerminationRates(AAPFunctions, c)
     End Sub
 
     ''' <summary>
@@ -92,13 +82,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     Private Sub Update_row(ByVal JobGroupCode As String, ByVal ParamArray c() As Control)
         log.Debug(">>")
         DRTerminations = DSTerminations.Tables(0).Select("JobGroupCode = '" & Replace(JobGroupCode, "'", "''") & "'", "")(0)
-        For i As Integer = 0 To c.Length - 1
-            Dim column As String = Frm_ImpactAnalysisTermination.UpdateRowColumns(i)
-            If DRTerminations(column).ToString <> c(i).Text Then
-                DRTerminations(column) = c(i).Text
-                impact_Termination = True
-            End If
-        Next
+        If Frm_ImpactAnalysisTermination.KeepTexts(DRTerminations, c) Then impact_Termination = True
         log.Debug("<<")
     End Sub
 

@@ -33,6 +33,7 @@ Public Class Frm_PriorYearAnalysis
         log4net.Config.XmlConfigurator.Configure()
         log.Debug(">>")
         Me.WindowState = FormWindowState.Maximized
+        Hover_Images(Nothing, pictureBoxImport, pictureBoxSave, pictureBoxViewReport)
         If AAP_Registry.RenewStatus = True Then
             pictureBoxViewReport.Enabled = False
         End If
@@ -153,13 +154,7 @@ Public Class Frm_PriorYearAnalysis
 
     ''' <summary>Offers to save unsaved changes, then replaces this form by the given one in the same MDI parent; a refused save keeps this form.</summary>
     Private Sub GoToStep(ByVal nextForm As Form)
-        If Value_Status AndAlso MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes AndAlso Not SaveData() Then
-            nextForm.Dispose()
-            Exit Sub
-        End If
-        nextForm.MdiParent = Me.MdiParent
-        Me.Close()
-        nextForm.Show()
+        If Save_Before_Leaving(Value_Status, AddressOf SaveData) Then Go_To(nextForm) Else nextForm.Dispose()
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox4.Click
@@ -182,14 +177,6 @@ Public Class Frm_PriorYearAnalysis
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxImport_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxImport.MouseEnter
-        pictureBoxImport.BackgroundImage = My.Resources.Import2
-    End Sub
-
-    Private Sub pictureBoxImport_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxImport.MouseLeave
-        pictureBoxImport.BackgroundImage = My.Resources.Import1
-    End Sub
-
     Private Sub pictureBoxSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.Click
         log.Debug(">>")
         pictureBoxSave.Focus()
@@ -199,47 +186,14 @@ Public Class Frm_PriorYearAnalysis
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxSave_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseEnter
-        pictureBoxSave.BackgroundImage = My.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseLeave
-        pictureBoxSave.BackgroundImage = My.Resources.Save1
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.Click
         log.Debug(">>")
-        Try
-            If System.IO.File.Exists(Application.StartupPath & "\images\blank.gif") Then
-                Dim FRP As New Frm_Report_PriorYearAnalysis
-                FRP.MdiParent = Me.MdiParent
-                FRP.Show()
-            Else
-                MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.")
-            End If
-        Catch ex As Exception
-            log.Error("", ex)
-            If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
-                MsgBox(AAP_Functions.PleaseInstallTheCrystalReports)
-            Else
-                MsgBox(ex.Message)
-            End If
-        End Try
+        Show_Report(Function() New Frm_Report_PriorYearAnalysis)
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.MouseEnter
-        pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport2
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.MouseLeave
-        pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport1
     End Sub
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 6 (The Prior Year Progress).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 6 (The Prior Year Progress).htm")
     End Sub
 
     Private Sub Frm_PriorYearAnalysis_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

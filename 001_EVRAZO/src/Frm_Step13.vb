@@ -3,7 +3,6 @@
 ' (tblNarativies row of the period), read by the benchmark analysis report.
 ' -----------------------------------------------------------------------------
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO_CONNECTION
 Imports EVRAZO.REGISTRY
 Imports log4net
 
@@ -23,28 +22,11 @@ Partial Public Class Frm_Step13
     ''' gives the step 13/14 columns (counts 0, WorkforceTarget 7), so the reports read numbers.
     ''' </summary>
     Friend Shared Function Get_Narativies_Row() As DataRow
-        Dim conn As New DB_CONNECTION(Frm_MDI.DB_LOCATION)
-        conn.command_text("SELECT COUNT(*) FROM tblNarativies WHERE PeriodID=?", True)
-        conn.add_parameter(Frm_MDI.Period_id)
-        If CInt(conn.execute_scalar()) = 0 Then
-            conn.command_text("INSERT INTO tblNarativies (PeriodID, Total_applicants, Total_veterans, Total_hires, Total_hires_veterans, VEVRAA, Total_applicants_disabled, Total_disabled, Total_hires_14, Total_hires_disabled, WorkforceTarget, EntireWorkforce) VALUES (?,0,0,0,0,0,0,0,0,0,7,0)", True)
-            conn.add_parameter(Frm_MDI.Period_id)
-            conn.execute_non_query()
+        If CInt(Command("SELECT COUNT(*) FROM tblNarativies WHERE PeriodID=?", Frm_MDI.Period_id).execute_scalar()) = 0 Then
+            Execute("INSERT INTO tblNarativies (PeriodID, Total_applicants, Total_veterans, Total_hires, Total_hires_veterans, VEVRAA, Total_applicants_disabled, Total_disabled, Total_hires_14, Total_hires_disabled, WorkforceTarget, EntireWorkforce) VALUES (?,0,0,0,0,0,0,0,0,0,7,0)", Frm_MDI.Period_id)
         End If
-        conn.command_text("SELECT * FROM tblNarativies WHERE PeriodID=?", True)
-        conn.add_parameter(Frm_MDI.Period_id)
-        Return conn.execute_dataset("tblNarativies").Tables(0).Rows(0)
+        Return Command("SELECT * FROM tblNarativies WHERE PeriodID=?", Frm_MDI.Period_id).execute_dataset("tblNarativies").Tables(0).Rows(0)
     End Function
-
-    ''' <summary>Runs one statement with its ? markers bound in order.</summary>
-    Friend Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim conn As New DB_CONNECTION(Frm_MDI.DB_LOCATION)
-        conn.command_text(sql, True)
-        For Each value As Object In values
-            conn.add_parameter(value)
-        Next
-        conn.execute_non_query()
-    End Sub
 
     ''' <summary>True for a whole count of zero or more.</summary>
     Friend Shared Function Is_Count(ByVal box As TextBox) As Boolean
@@ -62,6 +44,7 @@ Partial Public Class Frm_Step13
         log.Debug(">>")
         Try
             Me.WindowState = FormWindowState.Maximized
+            Hover_Images(Nothing, pictureBoxSave, pictureBoxViewReport)
             lbl_AAPName.Text = AAPFunctions.Get_AAPName
             If AAP_Registry.RenewStatus = True Then
                 Me.pictureBoxViewReport.Enabled = False
@@ -105,14 +88,6 @@ Partial Public Class Frm_Step13
         Return True
     End Function
 
-    ''' <summary>True when the step may be left: nothing changed, the user declined to save, or the save went through.</summary>
-    Private Function Save_Before_Leaving() As Boolean
-        If Value_Status = True AndAlso MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
-            Return Save()
-        End If
-        Return True
-    End Function
-
     Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Total_applicants.TextChanged, txt_Total_veterans.TextChanged,
         txt_Total_hires.TextChanged, txt_Total_hires_veterans.TextChanged, txt_VEVRAA.TextChanged
         Value_Status = True
@@ -136,69 +111,26 @@ Partial Public Class Frm_Step13
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxSave_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxSave.MouseEnter
-        Me.pictureBoxSave.BackgroundImage = My.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxSave.MouseLeave
-        Me.pictureBoxSave.BackgroundImage = My.Resources.Save1
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.Click
         log.Debug(">>")
-        Try
-            If System.IO.File.Exists(Application.StartupPath & "\\images\\blank.gif") Then
-                Dim frm As New Frm_Report_ProtectedVeteransHiringBenchmarkAnalysis
-                frm.MdiParent = Me.MdiParent
-                frm.Show()
-            Else
-                MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.")
-            End If
-        Catch ex As Exception
-            log.Error("", ex)
-            If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
-                MsgBox(AAP_Functions.PleaseInstallTheCrystalReports())
-            Else
-                MsgBox(ex.Message)
-            End If
-        End Try
+        Show_Report(Function() New Frm_Report_ProtectedVeteransHiringBenchmarkAnalysis)
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.MouseEnter
-        Me.pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport2
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.MouseLeave
-        Me.pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport1
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_AAPNarratives
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save) Then Go_To(New Frm_AAPNarratives)
         log.Debug("<<")
     End Sub
 
     Private Sub PictureBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
-        If Save_Before_Leaving() Then
-            Dim frm As New Frm_Step14
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save) Then Go_To(New Frm_Step14)
         log.Debug("<<")
     End Sub
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Step 13 (Protected Veterans).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Step 13 (Protected Veterans).htm")
     End Sub
 
     Private Sub Frm_Step13_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

@@ -24,6 +24,7 @@ Partial Public Class Frm_Step14
         log.Debug(">>")
         Try
             Me.WindowState = FormWindowState.Maximized
+            Hover_Images(Nothing, pictureBoxSave, pictureBoxViewReport)
             lbl_AAPName.Text = AAPFunctions.Get_AAPName
             If AAP_Registry.RenewStatus = True Then
                 Me.pictureBoxViewReport.Enabled = False
@@ -74,12 +75,12 @@ Partial Public Class Frm_Step14
     Public Sub Update_val()
         log.Debug(">>")
         Frm_Step13.Get_Narativies_Row()
-        Frm_Step13.Execute("UPDATE tblNarativies SET Total_applicants_disabled=?, Total_disabled=?, Total_hires_14=?, Total_hires_disabled=?, WorkforceTarget=?, EntireWorkforce=? WHERE PeriodID=?",
+        Execute("UPDATE tblNarativies SET Total_applicants_disabled=?, Total_disabled=?, Total_hires_14=?, Total_hires_disabled=?, WorkforceTarget=?, EntireWorkforce=? WHERE PeriodID=?",
                 CLng(txt_Total_applicants_disabled.Text), CLng(txt_Total_disabled.Text), CLng(txt_Total_hires_14.Text), CLng(txt_Total_hires_disabled.Text),
                 CDbl(txt_WorkforceTarget.Text), CDbl(txt_EntireWorkforce.Text), Frm_MDI.Period_id)
-        Frm_Step13.Execute("DELETE FROM TblStep14Jobs WHERE PeriodID=?", Frm_MDI.Period_id)
+        Execute("DELETE FROM TblStep14Jobs WHERE PeriodID=?", Frm_MDI.Period_id)
         For i As Integer = 0 To CodeArray.Count - 1
-            Frm_Step13.Execute("INSERT INTO TblStep14Jobs (JobGroupCode, Disability, PeriodID) VALUES (?,?,?)", CodeArray(i), CDbl(DisabilityBoxes(i).Text), Frm_MDI.Period_id)
+            Execute("INSERT INTO TblStep14Jobs (JobGroupCode, Disability, PeriodID) VALUES (?,?,?)", CodeArray(i), CDbl(DisabilityBoxes(i).Text), Frm_MDI.Period_id)
         Next
         Value_Status = False
         log.Debug("<<")
@@ -118,58 +119,20 @@ Partial Public Class Frm_Step14
         log.Debug("<<")
     End Sub
 
-    Private Sub pictureBoxSave_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxSave.MouseEnter
-        Me.pictureBoxSave.BackgroundImage = My.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxSave.MouseLeave
-        Me.pictureBoxSave.BackgroundImage = My.Resources.Save1
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.Click
         log.Debug(">>")
-        Try
-            If System.IO.File.Exists(Application.StartupPath & "\\images\\blank.gif") Then
-                Dim frm As New Frm_Report_DisabledIndividualsDataCollectionMetricUtilizationAnalysis
-                frm.MdiParent = Me.MdiParent
-                frm.Show()
-            Else
-                MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.")
-            End If
-        Catch ex As Exception
-            log.Error("", ex)
-            If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
-                MsgBox(AAP_Functions.PleaseInstallTheCrystalReports())
-            Else
-                MsgBox(ex.Message)
-            End If
-        End Try
+        Show_Report(Function() New Frm_Report_DisabledIndividualsDataCollectionMetricUtilizationAnalysis)
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.MouseEnter
-        Me.pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport2
-    End Sub
-
-    Private Sub pictureBoxViewReport_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxViewReport.MouseLeave
-        Me.pictureBoxViewReport.BackgroundImage = My.Resources.ViewReport1
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         log.Debug(">>")
-        If Value_Status = False OrElse MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.No OrElse Save() Then
-            Dim frm As New Frm_Step13
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
-        End If
+        If Save_Before_Leaving(Value_Status, AddressOf Save) Then Go_To(New Frm_Step13)
         log.Debug("<<")
     End Sub
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Step 14 (Disabled Individuals).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Step 14 (Disabled Individuals).htm")
     End Sub
 
     Private Sub Frm_Step14_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

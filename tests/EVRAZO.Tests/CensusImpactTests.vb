@@ -1,33 +1,10 @@
-Imports System.IO
 Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Census areas and impact-analysis rows of AAP_Functions on a plan file made by SUBDATABASE.</summary>
 Public Class CensusImpactTests
-    Implements IDisposable
+    Inherits TestPlan
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_census_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly aap As AAP_Functions
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Census.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
-        aap = New AAP_Functions(1, plan)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
-
-    Private Sub Exec(ByVal sql As String)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
+    Private ReadOnly aap As New AAP_Functions(1, plan)
 
     Private Shared Function Read(ByVal reader As OleDbDataReader, ByVal ParamArray columns() As String) As Object()
         Try

@@ -1,29 +1,12 @@
-Imports System.IO
 Imports System.Reflection
 Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Step 2 (the employee database) on a plan made by SUBDATABASE.</summary>
 Public Class EmployeeDatabaseTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_step2_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
+    Inherits TestPlan
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Plan.aap")
-        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
-        subDb.Create_Sub_AAP_Database(plan)
-        subDb.Insert_First_AAP("Plan A", plan)
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
+        MyBase.New("Plan A")
     End Sub
 
     Private Shared Function Find(ByVal frm As Form, ByVal name As String) As Control

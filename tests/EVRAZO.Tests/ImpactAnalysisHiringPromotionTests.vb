@@ -1,78 +1,8 @@
 Imports System.Drawing
-Imports System.IO
-Imports System.Reflection
-Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Steps 7 (hiring) and 8 (promotions): the job group tabs of the forms on a plan made by SUBDATABASE.</summary>
 Public Class ImpactAnalysisHiringPromotionTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_impact78_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly messages As New List(Of String)
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Impact.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
-        Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
-        ' Job group 1A: 3 white men, 1 white woman, 1 black woman, 1 hispanic man.
-        For Each emp As String() In {({"M", "W"}), ({"M", "W"}), ({"M", "W"}), ({"F", "W"}), ({"F", "B"}), ({"M", "H"})}
-            Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('e', '" & emp(0) & "', '" & emp(1) & "', '1A', 'N', 1)")
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
-
-    Private Sub Exec(ByVal sql As String)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
-
-    Private Function Stored(ByVal table As String, ByVal column As String) As String
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text("SELECT " & column & " FROM " & table & " WHERE JobGroupCode='1A' AND PeriodID=1", True)
-        Return conn.execute_scalar()
-    End Function
-
-    ''' <summary>Runs a handler of the form (private ones too); message boxes it shows are answered Yes and their texts kept.</summary>
-    Private Sub Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If f.GetType().Name = "MessageBoxForm" Then
-                                           messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                           f.DialogResult = DialogResult.Yes
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>Types a value into a box of the 1A tab and leaves it, as the user does.</summary>
-    Private Sub TypeInto(ByVal tab As Control, ByVal box As String, ByVal value As String)
-        Dim txt As Control = tab.Controls(box)
-        txt.Text = value
-        Run(txt, "OnLeave", EventArgs.Empty)
-    End Sub
-
-    Private Shared Function Tab(ByVal frm As Form) As Control
-        Return frm.Controls.Find("TabControlPanelD", True).Single()
-    End Function
+    Inherits ImpactPlan
 
     <Fact>
     Public Sub Step7_counts_left_in_a_tab_are_recomputed_against_the_most_favored_group_and_saved()
@@ -144,4 +74,33 @@ Public Class ImpactAnalysisHiringPromotionTests
         End Using
     End Sub
 
+End Class
+
+''' <summary>A plan whose job group 1A holds 3 white men, 1 white woman, 1 black woman and 1 hispanic man; boxes are answered Yes.</summary>
+Public MustInherit Class ImpactPlan
+    Inherits TestPlan
+
+    Protected Sub New()
+        MyBase.New(answer:=DialogResult.Yes)
+        Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
+        For Each emp As String() In {({"M", "W"}), ({"M", "W"}), ({"M", "W"}), ({"F", "W"}), ({"F", "B"}), ({"M", "H"})}
+            Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('e', '" & emp(0) & "', '" & emp(1) & "', '1A', 'N', 1)")
+        Next
+    End Sub
+
+    Protected Function Stored(ByVal table As String, ByVal column As String) As String
+        Return Scalar("SELECT " & column & " FROM " & table & " WHERE JobGroupCode='1A' AND PeriodID=1")
+    End Function
+
+    ''' <summary>Types counts into boxes of the 1A tab and leaves each, as the user does.</summary>
+    Protected Sub TypeInto(ByVal tab As Control, ByVal ParamArray entries() As String)
+        For i As Integer = 0 To entries.Length - 1 Step 2
+            tab.Controls(entries(i)).Text = entries(i + 1)
+            Run(tab.Controls(entries(i)), "OnLeave", EventArgs.Empty)
+        Next
+    End Sub
+
+    Protected Shared Function Tab(ByVal frm As Form) As Control
+        Return frm.Controls.Find("TabControlPanelD", True).Single()
+    End Function
 End Class

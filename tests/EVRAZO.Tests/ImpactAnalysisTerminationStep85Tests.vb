@@ -1,71 +1,16 @@
 Imports System.Drawing
-Imports System.IO
-Imports System.Reflection
 Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Steps 8.5 (competitive promotions) and 9 (terminations): the job group tabs of the forms on a plan made by SUBDATABASE.</summary>
 Public Class ImpactAnalysisTerminationStep85Tests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_impact859_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly messages As New List(Of String)
+    Inherits ImpactPlan
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Impact.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
-        Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
-        ' Job group 1A: 3 white men, 1 white woman, 1 black woman, 1 hispanic man.
-        For Each emp As String() In {({"M", "W"}), ({"M", "W"}), ({"M", "W"}), ({"F", "W"}), ({"F", "B"}), ({"M", "H"})}
-            Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('e', '" & emp(0) & "', '" & emp(1) & "', '1A', 'N', 1)")
-        Next
         Call New AAP_Functions(1, plan).InsertTerminationsJGData("1A", New Integer(11) {}, New Integer(11) {}, Enumerable.Repeat("N/A", 13).ToArray())
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
-
-    Private Sub Exec(ByVal sql As String)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
-
-    Private Function Stored(ByVal table As String, ByVal column As String) As String
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text("SELECT " & column & " FROM " & table & " WHERE JobGroupCode='1A' AND PeriodID=1", True)
-        Return CStr(conn.execute_scalar())
-    End Function
-
-    ''' <summary>Runs a handler of the form (private ones too); message boxes it shows are answered Yes and their texts kept.</summary>
-    Private Sub Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
-        Using boxes As New MsgBoxes(DialogResult.Yes)
-            target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
-            messages.AddRange(boxes.Texts)
-        End Using
-    End Sub
-
-    ''' <summary>Types counts into boxes of the tab and leaves each, as the user does.</summary>
-    Private Sub TypeInto(ByVal tab As Control, ByVal ParamArray entries() As String)
-        For i As Integer = 0 To entries.Length - 1 Step 2
-            tab.Controls(entries(i)).Text = entries(i + 1)
-            Run(tab.Controls(entries(i)), "OnLeave", EventArgs.Empty)
-        Next
     End Sub
 
     Private Shared Function Texts(ByVal tab As Control, ByVal ParamArray names() As String) As String()
         Return names.Select(Function(n) tab.Controls(n).Text).ToArray()
-    End Function
-
-    Private Shared Function Tab(ByVal frm As Form) As Control
-        Return frm.Controls.Find("TabControlPanelD", True).Single()
     End Function
 
     <Fact>

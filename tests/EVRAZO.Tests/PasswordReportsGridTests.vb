@@ -4,38 +4,11 @@ Imports EVRAZO.MAINDATABASE
 
 ''' <summary>Change password, compensation analysis and the grid's combo column (issue 10).</summary>
 Public Class PasswordReportsGridTests
-    Implements IDisposable
+    Inherits TestPlan
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_pwdrep_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String = Path.Combine(folder, "Plan.aap")
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
-        subDb.Create_Sub_AAP_Database(plan)
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
-
-    Private Sub Exec(ByVal sql As String)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
-
-    Private Shared Sub Run(ByVal target As Object, ByVal name As String)
+    ''' <summary>Runs a handler of the form; the boxes it shows go to the test's own MsgBoxes.</summary>
+    Private Shared Sub Fire(ByVal target As Object, ByVal name As String)
         target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {target, EventArgs.Empty})
-    End Sub
-
-    Private Shared Sub Fill(ByVal frm As Form, ByVal name As String, ByVal text As String)
-        frm.Controls.Find(name, True).Single().Text = text
     End Sub
 
     <Fact>
@@ -56,10 +29,10 @@ Public Class PasswordReportsGridTests
             Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_UpdatePassword()
                 Fill(frm, "txt_password", "new")
                 Fill(frm, "txt_confirm_password", "neW")
-                Run(frm, "btn_Save_Click")
+                Fire(frm, "btn_Save_Click")
                 Assert.Equal("old", New AAP_FIRST_RUN(appPath).Get_Password())
                 Fill(frm, "txt_confirm_password", "new")
-                Run(frm, "btn_Save_Click")
+                Fire(frm, "btn_Save_Click")
                 Assert.Equal({"Password and password confirmation mismatched.", "Your password has been changed."}, boxes.Texts)
             End Using
 
@@ -94,7 +67,7 @@ Public Class PasswordReportsGridTests
         Exec("UPDATE tblEmployee SET Emp_Date_CurJob='2018-12-31' WHERE EmpID='2'")
         Using boxes As New MsgBoxes(), frm As New EVRAZO.Frm_Report(1, "3")
             Assert.True(frm.dateAllEmp)
-            Run(frm, "Frm_Report_Load")
+            Fire(frm, "Frm_Report_Load")
             Dim viewer = CType(frm.Controls.Find("CrystalReportViewer1", True).Single(), CrystalDecisions.Windows.Forms.CrystalReportViewer)
             Dim rows = CType(viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Tables.Single().Rows
             Dim cells = Function(i As Integer) String.Join(" ", rows(i).ItemArray)

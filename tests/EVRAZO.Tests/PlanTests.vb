@@ -1,42 +1,28 @@
-Imports System.IO
 Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Plan, table of contents, write-ups, header and menu state on a plan made by SUBDATABASE.</summary>
 Public Class PlanTests
-    Implements IDisposable
+    Inherits TestPlan
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_plan_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly aap As AAP_Functions
+    Private ReadOnly aap As New AAP_Functions(1, plan)
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Plan.aap")
-        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
-        subDb.Create_Sub_AAP_Database(plan)
-        subDb.Insert_First_AAP("Plan A", plan)
-        aap = New AAP_Functions(1, plan)
-    End Sub
-
-    Private Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        For Each value As Object In values
-            conn.add_parameter(value)
-        Next
-        Assert.True(conn.execute_non_query(), sql)
+        MyBase.New("Plan A")
     End Sub
 
     Private Sub Add_Employee(ByVal id As String, ByVal gender As String, ByVal race As String, ByVal code As String, ByVal dept As String, Optional ByVal corporate As String = "")
         Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_Department, Emp_CorporateInit, PeriodID) VALUES (?,?,?,?,?,?,1)", id, gender, race, code, dept, corporate)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
+    ''' <summary>The values of one column the reader holds, read to the end; the reader is closed.</summary>
+    Private Shared Function Column(ByVal dtr As Jet.OleDb.OleDbDataReader, ByVal name As String) As List(Of String)
+        Dim values As New List(Of String)
+        While dtr.Read()
+            values.Add(dtr(name))
+        End While
+        dtr.Close()
+        Return values
+    End Function
 
     <Fact>
     Public Sub Table_of_contents_add_update_delete_and_duplicate_check()
@@ -75,13 +61,7 @@ Public Class PlanTests
         Add_Employee("2", "F", "B", "1A", "Sales")
         Add_Employee("3", "F", "W", "2A", "Plant")
         Add_Employee("4", "F", "W", "2A", Nothing)
-        Dim departments As New List(Of String)
-        Dim dtr As Jet.OleDb.OleDbDataReader = aap.Get_EmployeeDepartment()
-        While dtr.Read()
-            departments.Add(dtr("Emp_Dept"))
-        End While
-        dtr.Close()
-        Assert.Equal({"Plant", "Sales"}, departments)
+        Assert.Equal({"Plant", "Sales"}, Column(aap.Get_EmployeeDepartment(), "Emp_Dept"))
 
         Assert.Equal(0, aap.Get_Count_AOP_WriteUP("Sales"))
         aap.Insert_AOP_WriteUp("Sales", "Recruit at job fairs")
@@ -102,13 +82,7 @@ Public Class PlanTests
         Exec("INSERT INTO tblFeederJobs (JobGroupCode, Feedergroup, PeriodID) VALUES ('1A','3C',1)")
         Exec("INSERT INTO tblFeederJobs (JobGroupCode, Feedergroup, PeriodID) VALUES ('1A','2A',1)")
 
-        Dim codes As New List(Of String)
-        Dim dtr As Jet.OleDb.OleDbDataReader = aap.distinct_empjobgroupcode()
-        While dtr.Read()
-            codes.Add(dtr("JCode"))
-        End While
-        dtr.Close()
-        Assert.Equal({"1A", "2A"}, codes)
+        Assert.Equal({"1A", "2A"}, Column(aap.distinct_empjobgroupcode(), "JCode"))
         Assert.Equal(2, aap.distinct_empjobgroupcodeData().Tables(0).Select("Emp_JobGroupCode IN ('1A','2A')").Length)
         Assert.Equal("2A, 3C", aap.get_TblFeederJobs_Record("1A"))
         Assert.Equal("", aap.get_TblFeederJobs_Record("2A"))

@@ -1,27 +1,12 @@
-Imports System.IO
 Imports System.Reflection
 Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Step 1 (company and plan year) on a plan made by SUBDATABASE.</summary>
 Public Class PreliminaryDataTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_step1_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
+    Inherits TestPlan
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Plan.aap")
-        Dim subDb As New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap"))
-        subDb.Create_Sub_AAP_Database(plan)
-        subDb.Insert_First_AAP("Plan A", plan)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
+        MyBase.New("Plan A")
     End Sub
 
     Private Function Open(ByVal newPlan As Boolean) As EVRAZO.Frm_PreliminaryData
@@ -33,7 +18,7 @@ Public Class PreliminaryDataTests
         Return frm
     End Function
 
-    Private Shared Sub Fill(ByVal frm As Form, ByVal ParamArray values() As String)
+    Private Shared Sub FillCompany(ByVal frm As Form, ByVal ParamArray values() As String)
         Dim names() As String = {"txt_CompanyName", "txt_CompanyAddress", "txt_CompanyCity", "txt_CompanyState", "txt_CompanyZipCode"}
         For i As Integer = 0 To names.Length - 1
             frm.Controls.Find(names(i), True).Single().Text = values(i)
@@ -48,7 +33,7 @@ Public Class PreliminaryDataTests
     Public Sub Step1_company_and_plan_year_saved_are_the_report_header_and_last_year_of_the_next_plan()
         Using boxes As New MsgBoxes(), frm As EVRAZO.Frm_PreliminaryData = Open(True)
             Assert.Equal("Plan A", frm.Controls.Find("lbl_AAPName", True).Single().Text)
-            Fill(frm, "Acme Inc.", "1 Main St", "Springfield", "IL", "62701")
+            FillCompany(frm, "Acme Inc.", "1 Main St", "Springfield", "IL", "62701")
             Picker(frm, "dtp_AAPYearStarted").Value = #1/1/2023#
             Picker(frm, "dtp_AAPYearEnded").Value = #12/31/2023#
             Assert.True(frm.Save_Data())
@@ -73,7 +58,7 @@ Public Class PreliminaryDataTests
     <Fact>
     Public Sub Step1_save_with_an_empty_required_field_is_refused_and_next_stays_on_step1()
         Using boxes As New MsgBoxes(), frm As EVRAZO.Frm_PreliminaryData = Open(True)
-            Fill(frm, "Acme Inc.", "1 Main St", "Springfield", "IL", " ")
+            FillCompany(frm, "Acme Inc.", "1 Main St", "Springfield", "IL", " ")
             Assert.False(frm.Save_Data())
             GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.Controls.Find("PictureBox5", True).Single(), {EventArgs.Empty})
             Assert.Equal({"Please enter the company name, address, city, state and zip code.",

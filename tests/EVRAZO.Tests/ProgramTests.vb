@@ -209,28 +209,23 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub Census_import_reads_the_census_sheet_and_checks_the_areas_of_the_plans_job_group()
-        Dim plan As String = Path.Combine(folder, "Plan.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)", True)
-        Assert.True(conn.execute_non_query())
-        conn.command_text("INSERT INTO tblEmployee (EmpID, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('1', '1A', '', 1)", True)
-        Assert.True(conn.execute_non_query())
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
-        Dim book As String = Workbook(New KeyValuePair(Of String, Object()())("Notes", {New Object() {"x"}}),
-                                      New KeyValuePair(Of String, Object()())("Census", {New Object() {"Area", "Job Group", "Total"},
-                                          New Object() {"Dallas", "1A", 10}, New Object() {"Austin", "1A", 5}, New Object() {"Dallas", "2B", 3}}))
-        Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportCensus()
-            frm.Show()
-            Browse(book, Sub() Click(Find(Of PictureBox)(frm, "pictureBoxBrowse")))
-            Assert.Empty(boxes.Texts)
-            Assert.Equal(book, Find(Of Label)(frm, "lblSourcePath").Text)
-            Dim source As DataTable = CType(frm.GetType().GetField("dtSource", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataTable)
-            Assert.Equal({"Dallas|1A|10", "Austin|1A|5", "Dallas|2B|3"}, source.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
-            Dim groups As TreeNodeCollection = Find(Of TreeView)(frm, "tvCensus").Nodes(0).Nodes
-            Assert.Equal({"1A:True:Austin,Dallas", "2B:False:Dallas"}, groups.Cast(Of TreeNode).Select(Function(n) $"{n.Text}:{n.Checked}:" & String.Join(",", n.Nodes.Cast(Of TreeNode).Select(Function(a) a.Text))))
-            Assert.True(groups(0).Nodes(1).Checked)
+        Using plan As New TestPlan()
+            plan.Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
+            plan.Exec("INSERT INTO tblEmployee (EmpID, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('1', '1A', '', 1)")
+            Dim book As String = Workbook(New KeyValuePair(Of String, Object()())("Notes", {New Object() {"x"}}),
+                                          New KeyValuePair(Of String, Object()())("Census", {New Object() {"Area", "Job Group", "Total"},
+                                              New Object() {"Dallas", "1A", 10}, New Object() {"Austin", "1A", 5}, New Object() {"Dallas", "2B", 3}}))
+            Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportCensus()
+                frm.Show()
+                Browse(book, Sub() Click(Find(Of PictureBox)(frm, "pictureBoxBrowse")))
+                Assert.Empty(boxes.Texts)
+                Assert.Equal(book, Find(Of Label)(frm, "lblSourcePath").Text)
+                Dim source As DataTable = CType(frm.GetType().GetField("dtSource", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataTable)
+                Assert.Equal({"Dallas|1A|10", "Austin|1A|5", "Dallas|2B|3"}, source.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+                Dim groups As TreeNodeCollection = Find(Of TreeView)(frm, "tvCensus").Nodes(0).Nodes
+                Assert.Equal({"1A:True:Austin,Dallas", "2B:False:Dallas"}, groups.Cast(Of TreeNode).Select(Function(n) $"{n.Text}:{n.Checked}:" & String.Join(",", n.Nodes.Cast(Of TreeNode).Select(Function(a) a.Text))))
+                Assert.True(groups(0).Nodes(1).Checked)
+            End Using
         End Using
     End Sub
 

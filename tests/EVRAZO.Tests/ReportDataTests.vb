@@ -3,16 +3,11 @@ Imports EVRAZO.FUNCTIONS
 
 ''' <summary>Report data getters of AAP_Functions on a plan file made by SUBDATABASE.</summary>
 Public Class ReportDataTests
-    Implements IDisposable
+    Inherits TestPlan
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_reports_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly aap As AAP_Functions
+    Private ReadOnly aap As New AAP_Functions(1, plan)
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Reports.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
         ' Job group 2A feeds 1A; the X employee is a corporate initiative and counts nowhere.
         For Each e As String() In {New String() {"1", "F", "B", "2A", ""}, New String() {"2", "M", "H", "2A", ""},
                                    New String() {"3", "F", "W", "2A", ""}, New String() {"4", "M", "W", "2A", "X"},
@@ -27,23 +22,6 @@ Public Class ReportDataTests
         Exec("INSERT INTO tblCensusData (CensusID, Sex, Black, Weight) VALUES (1,'F',7,33)")
         Exec("INSERT INTO tblCensusData (CensusID, Sex, Black, Weight) VALUES (2,'F',20,67)")
         Exec("INSERT INTO tblAvlAnalysis (JobGroupCode, extFactorWeight, intFactorWeight, PeriodId) VALUES ('1A',62.5,37.5,1)")
-        aap = New AAP_Functions(1, plan)
-    End Sub
-
-    Private Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        For Each value As Object In values
-            conn.add_parameter(value)
-        Next
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
     End Sub
 
     <Fact>

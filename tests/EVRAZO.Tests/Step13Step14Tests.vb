@@ -1,70 +1,14 @@
-Imports System.IO
-Imports System.Reflection
 Imports EVRAZO.REPORTS
 
 ''' <summary>Steps 13 (protected veterans) and 14 (disabled individuals): what the forms save is what the report builders read.</summary>
 Public Class Step13Step14Tests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "evrazo_step1314_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly plan As String
-    Private ReadOnly messages As New List(Of String)
+    Inherits TestPlan
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        plan = Path.Combine(folder, "Step1314.aap")
-        Call New EVRAZO.SUBDATABASE.SUBDATABASE(Path.Combine(folder, "main.aap")).Create_Sub_AAP_Database(plan)
-        EVRAZO.Frm_MDI.DB_LOCATION = plan
-        EVRAZO.Frm_MDI.Period_id = 1
         Exec("INSERT INTO tblCompanyInfo (Company_Name, LastAAPYearStarted, LastAAPYearEnded, PeriodID) VALUES ('Acme', '01/01/2020', '12/31/2020', 1)")
         Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
         For Each code As String In {"1A", "2B"}
             Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, PeriodID) VALUES ('e" & code & "', 'F', 'W', '" & code & "', 1)")
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(folder, True)
-        Catch
-        End Try
-    End Sub
-
-    Private Sub Exec(ByVal sql As String)
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Assert.True(conn.execute_non_query(), sql)
-    End Sub
-
-    Private Function Scalar(ByVal sql As String) As String
-        Dim conn As New DB_CONNECTION(plan)
-        conn.command_text(sql, True)
-        Return conn.execute_scalar()
-    End Function
-
-    ''' <summary>Runs a handler of the form (private ones too); message boxes it shows are answered and their texts kept.</summary>
-    Private Sub Run(ByVal target As Object, ByVal name As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If f.GetType().Name = "MessageBoxForm" Then
-                                           messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                           f.DialogResult = DialogResult.OK
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, {target, EventArgs.Empty})
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-
-    Private Shared Sub Fill(ByVal frm As Form, ByVal ParamArray entries() As String)
-        For i As Integer = 0 To entries.Length - 1 Step 2
-            frm.Controls.Find(entries(i), True).Single().Text = entries(i + 1)
         Next
     End Sub
 
@@ -73,9 +17,9 @@ Public Class Step13Step14Tests
         ' The row step 12 made keeps its own columns and the step 14 ones.
         Exec("INSERT INTO tblNarativies (CurrentYear, PeriodID, Total_applicants_disabled, Total_disabled, Total_hires_14, Total_hires_disabled, WorkforceTarget, EntireWorkforce) VALUES ('2020', 1, 0, 9, 0, 0, 7, 0)")
         Using frm As New EVRAZO.Frm_Step13()
-            Run(frm, "Frm_Step13_Load")
+            RunHandler(frm, "Frm_Step13_Load")
             Fill(frm, "txt_Total_applicants", "200", "txt_Total_veterans", "20", "txt_Total_hires", "50", "txt_Total_hires_veterans", "2", "txt_VEVRAA", "5.5")
-            Run(frm, "pictureBoxSave_Click")
+            RunHandler(frm, "pictureBoxSave_Click")
             Assert.Equal({"Your work has been saved."}, messages)
 
             Dim hasdata As Boolean
@@ -87,7 +31,7 @@ Public Class Step13Step14Tests
             Assert.Equal("9", Scalar("SELECT Total_disabled FROM tblNarativies WHERE PeriodID=1"))
 
             Fill(frm, "txt_Total_hires", "")
-            Run(frm, "pictureBoxSave_Click")
+            RunHandler(frm, "pictureBoxSave_Click")
             Assert.StartsWith("Please enter whole numbers", messages.Last())
             Assert.Equal("50", Scalar("SELECT Total_hires FROM tblNarativies WHERE PeriodID=1"))
         End Using
@@ -97,14 +41,14 @@ Public Class Step13Step14Tests
     Public Sub Step14_saves_the_totals_and_one_share_per_job_group_that_the_utilization_report_reads()
         Using frm As New EVRAZO.Frm_Step14()
             ' No tblNarativies row yet: the form makes one with the upgrade defaults.
-            Run(frm, "Frm_Step14_Load")
+            RunHandler(frm, "Frm_Step14_Load")
             Assert.Equal("7", frm.Controls.Find("txt_WorkforceTarget", True).Single().Text)
             Fill(frm, "txt_Total_applicants_disabled", "300", "txt_Total_disabled", "15", "txt_Total_hires_14", "40", "txt_Total_hires_disabled", "3",
                  "txt_EntireWorkforce", "6.5", "Txt_Disability0", "3.5", "Txt_Disability1", "9")
-            Run(frm, "pictureBoxSave_Click")
+            RunHandler(frm, "pictureBoxSave_Click")
             ' A second save replaces the job group rows instead of adding to them.
             Fill(frm, "Txt_Disability1", "10")
-            Run(frm, "pictureBoxSave_Click")
+            RunHandler(frm, "pictureBoxSave_Click")
             Assert.Equal({"Your work has been saved.", "Your work has been saved."}, messages)
             Assert.Equal("2", Scalar("SELECT COUNT(*) FROM TblStep14Jobs WHERE PeriodID=1"))
 
@@ -116,7 +60,7 @@ Public Class Step13Step14Tests
             Assert.Equal({"300", "15", "40", "3", "7.0%", "6.5%"}, {"totalapplicants", "totalveteran", "totalhires", "hiresveteran", "Procenthiresveterans", "VEVRAA"}.Select(Function(c) row(c).ToString))
 
             Fill(frm, "Txt_Disability0", "")
-            Run(frm, "pictureBoxSave_Click")
+            RunHandler(frm, "pictureBoxSave_Click")
             Assert.StartsWith("Please enter whole numbers", messages.Last())
             Assert.Equal("3.5", Scalar("SELECT Disability FROM TblStep14Jobs WHERE JobGroupCode='1A' AND PeriodID=1"))
         End Using
