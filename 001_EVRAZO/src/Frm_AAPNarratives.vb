@@ -41,9 +41,8 @@ Public Class Frm_AAPNarratives
             log.Debug("<<")
             Return False
         End If
-        If Not Command("UPDATE tblNarativies SET CurrentYear=? WHERE PeriodID=?", txt_CurrentYear.Text.Trim, Period_Id).execute_non_query() Then
-            Command("INSERT INTO tblNarativies (CurrentYear, PeriodID, Total_applicants, Total_veterans, Total_hires, Total_hires_veterans, VEVRAA, Total_applicants_disabled, Total_disabled, Total_hires_14, Total_hires_disabled, WorkforceTarget, EntireWorkforce) VALUES (?, ?, 0, 0, 0, 0, 0, 0, 0, 0, 0, 7, 0)", txt_CurrentYear.Text.Trim, Period_Id).execute_non_query()
-        End If
+        Frm_Step13.Get_Narativies_Row()
+        Execute("UPDATE tblNarativies SET CurrentYear=? WHERE PeriodID=?", txt_CurrentYear.Text.Trim, Period_Id)
         Value_Status = False
         log.Debug("<<")
         Return True

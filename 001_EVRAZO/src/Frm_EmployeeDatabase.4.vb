@@ -25,9 +25,11 @@ Partial Public Class Frm_EmployeeDatabase
             For year As Integer = 1940 To Today.Year + 1
                 cmbYear.Items.Add(year)
             Next
-            For Each box As PictureBox In {pictureBoxSave, pictureBoxImport, pictureBoxViewReport, pictureBoxDelete, pictureBoxDeleteAll, pictureBoxClear, pictureBoxSearch}
+            Dim boxes() As PictureBox = {pictureBoxSave, pictureBoxImport, pictureBoxViewReport, pictureBoxDelete, pictureBoxDeleteAll, pictureBoxClear, pictureBoxSearch}
+            For Each box As PictureBox In boxes
                 SetActionImage(box, 1)
             Next
+            Hover_Images(Nothing, boxes)
             Load_Employees()
             Clear_Fields()
         Catch ex As Exception
@@ -36,19 +38,10 @@ Partial Public Class Frm_EmployeeDatabase
         log.Debug("<<")
     End Sub
 
-    Private Function Employee_Command(ByVal sql As String, ByVal ParamArray values() As Object) As DB_CONNECTION
-        Dim objDb As New DB_CONNECTION(Frm_MDI.DB_LOCATION)
-        objDb.command_text(sql, True)
-        For Each value As Object In values
-            objDb.add_parameter(value)
-        Next
-        Return objDb
-    End Function
-
     ''' <summary>Binds the period's employees to the grid and shows the employee and job group counts.</summary>
     Private Sub Load_Employees()
         log.Debug(">>")
-        Dim table As DataTable = Employee_Command("SELECT RowID, EmpID, Emp_Gender, Emp_Race, Emp_JobTitle, Emp_JobGroupCode, Emp_Department, Emp_HourlyRate, Emp_PayGrade, Emp_CorporateInit, Emp_DateofHire, Emp_Date_CurJob FROM tblEmployee WHERE PeriodID=? ORDER BY EmpID", Frm_MDI.Period_id).execute_dataset("tblEmployee").Tables(0)
+        Dim table As DataTable = Command("SELECT RowID, EmpID, Emp_Gender, Emp_Race, Emp_JobTitle, Emp_JobGroupCode, Emp_Department, Emp_HourlyRate, Emp_PayGrade, Emp_CorporateInit, Emp_DateofHire, Emp_Date_CurJob FROM tblEmployee WHERE PeriodID=? ORDER BY EmpID", Frm_MDI.Period_id).execute_dataset("tblEmployee").Tables(0)
         If DGEmployee.TableStyles.Count = 0 Then
             Dim heads() As String = {"Employee ID", "Gender", "Ethnicity", "Job Title", "Job Group Code", "Department", "Salary", "Salary Level", "Corp. Init.", "Date of Hire", "Date in Current Job"}
             Dim style As New DataGridTableStyle With {.MappingName = table.TableName}
@@ -123,20 +116,20 @@ Partial Public Class Frm_EmployeeDatabase
         End If
         Dim rowId As Integer = CInt(Val(EmpLoyeeID))
         Dim jobGroup As String = TxtJobGroupCode.Text.Trim.ToUpper
-        If CInt(Employee_Command("SELECT COUNT(*) FROM tblEmployee WHERE EmpID=? AND PeriodID=? AND RowID<>?", txtEmpID.Text.Trim, Frm_MDI.Period_id, rowId).execute_scalar()) > 0 Then
+        If CInt(Command("SELECT COUNT(*) FROM tblEmployee WHERE EmpID=? AND PeriodID=? AND RowID<>?", txtEmpID.Text.Trim, Frm_MDI.Period_id, rowId).execute_scalar()) > 0 Then
             MsgBox(MsgStr.Message("EMP_PRESENT"), MsgBoxStyle.Exclamation, "EVRAZO")
             Return False
         End If
         ' As in the import, one job title belongs to one job group.
-        If CInt(Employee_Command("SELECT COUNT(*) FROM tblEmployee WHERE Emp_JobTitle=? AND Emp_JobGroupCode<>? AND PeriodID=? AND RowID<>?", txtJobTitle.Text.Trim, jobGroup, Frm_MDI.Period_id, rowId).execute_scalar()) > 0 Then
+        If CInt(Command("SELECT COUNT(*) FROM tblEmployee WHERE Emp_JobTitle=? AND Emp_JobGroupCode<>? AND PeriodID=? AND RowID<>?", txtJobTitle.Text.Trim, jobGroup, Frm_MDI.Period_id, rowId).execute_scalar()) > 0 Then
             MsgBox("Employees with the same Job title of [" & txtJobTitle.Text.Trim & "] are not in the same Job group", MsgBoxStyle.Exclamation, "EVRAZO")
             Return False
         End If
         Sqlqry = If(rowId = 0, "INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobTitle, Emp_JobGroupCode, Emp_Department, Emp_HourlyRate, Emp_PayGrade, Emp_CorporateInit, Emp_DateofHire, Emp_Date_CurJob, PeriodID) VALUES (?,?,?,?,?,?,?,?,?,?,?,?)",
             "UPDATE tblEmployee SET EmpID=?, Emp_Gender=?, Emp_Race=?, Emp_JobTitle=?, Emp_JobGroupCode=?, Emp_Department=?, Emp_HourlyRate=?, Emp_PayGrade=?, Emp_CorporateInit=?, Emp_DateofHire=?, Emp_Date_CurJob=?, PeriodID=? WHERE RowID=?")
-        Dim saved As Boolean = Employee_Command(Sqlqry, txtEmpID.Text.Trim, Emp_Gen, EmpEthnicCode, txtJobTitle.Text.Trim, jobGroup, TxtDept.Text.Trim, salary, txtsalGrade.Text.Trim,
+        Dim saved As Boolean = Execute(Sqlqry, txtEmpID.Text.Trim, Emp_Gen, EmpEthnicCode, txtJobTitle.Text.Trim, jobGroup, TxtDept.Text.Trim, salary, txtsalGrade.Text.Trim,
             If(chkCarporate.Checked, "X", ""), If(IsDate(TxtDateofHire.Text), CObj(CDate(TxtDateofHire.Text)), DBNull.Value),
-            If(IsDate(txtdateCurJob.Text), CObj(CDate(txtdateCurJob.Text)), DBNull.Value), Frm_MDI.Period_id, rowId).execute_non_query()
+            If(IsDate(txtdateCurJob.Text), CObj(CDate(txtdateCurJob.Text)), DBNull.Value), Frm_MDI.Period_id, rowId)
         If saved Then
             Load_Employees()
             Clear_Fields()
@@ -166,7 +159,7 @@ Partial Public Class Frm_EmployeeDatabase
             If EmpLoyeeID = "" Then
                 MsgBox(MsgStr.Message("EMP_SELECT"), MsgBoxStyle.Exclamation, "EVRAZO")
             ElseIf MsgBox("Are you sure you want to delete this record?", MsgBoxStyle.OkCancel, "EVRAZO") = MsgBoxResult.Ok Then
-                Employee_Command("DELETE FROM tblEmployee WHERE RowID=?", CInt(EmpLoyeeID)).execute_non_query()
+                Execute("DELETE FROM tblEmployee WHERE RowID=?", CInt(EmpLoyeeID))
                 Load_Employees()
                 Clear_Fields()
             End If
@@ -214,7 +207,7 @@ Partial Public Class Frm_EmployeeDatabase
                 strLastIDSelected = String.Empty
             End If
             Dim pattern As String = "%" & text & "%"
-            Dtr_Serch = Employee_Command("SELECT EmpID FROM tblEmployee WHERE PeriodID=? AND EmpID>? AND (EmpID LIKE ? OR Emp_JobTitle LIKE ? OR Emp_JobGroupCode LIKE ? OR Emp_Department LIKE ?) ORDER BY EmpID",
+            Dtr_Serch = Command("SELECT EmpID FROM tblEmployee WHERE PeriodID=? AND EmpID>? AND (EmpID LIKE ? OR Emp_JobTitle LIKE ? OR Emp_JobGroupCode LIKE ? OR Emp_Department LIKE ?) ORDER BY EmpID",
                 Frm_MDI.Period_id, strLastIDSelected, pattern, pattern, pattern, pattern).execute_data_reader()
             Dim found As Boolean = Dtr_Serch.Read()
             If found Then strLastIDSelected = Dtr_Serch("EmpID").ToString

@@ -111,14 +111,6 @@ Partial Public Class Frm_EmployeeDatabase
 
 #Region "Action images, help and navigation"
 
-    Private Sub Action_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseEnter, pictureBoxImport.MouseEnter, pictureBoxViewReport.MouseEnter, pictureBoxDelete.MouseEnter, pictureBoxDeleteAll.MouseEnter, pictureBoxClear.MouseEnter, pictureBoxSearch.MouseEnter
-        SetActionImage(CType(sender, PictureBox), 2)
-    End Sub
-
-    Private Sub Action_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseLeave, pictureBoxImport.MouseLeave, pictureBoxViewReport.MouseLeave, pictureBoxDelete.MouseLeave, pictureBoxDeleteAll.MouseLeave, pictureBoxClear.MouseLeave, pictureBoxSearch.MouseLeave
-        SetActionImage(CType(sender, PictureBox), 1)
-    End Sub
-
     Private Sub pictureBoxViewReport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxViewReport.Click
         Dim p As Point = Me.PointToScreen(panelAction.Location)
         p.X += pictureBoxViewReport.Location.X + 20
@@ -127,26 +119,19 @@ Partial Public Class Frm_EmployeeDatabase
     End Sub
 
     Private Sub Help_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxInformation.Click, Pic_Help.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 2 (The Employee Database).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 2 (The Employee Database).htm")
     End Sub
 
     ''' <summary>Back to step 1 or on to step 3, after offering to save the record being edited.</summary>
     Private Sub PictureBox4_5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox4.Click, PictureBox5.Click
         log.Debug(">>")
         Try
-            If KEY_CHANGED = True AndAlso MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
-                If Not Save_Employee() Then Exit Sub
-            End If
+            If Not Save_Before_Leaving(KEY_CHANGED, AddressOf Save_Employee) Then Exit Sub
             If sender Is PictureBox5 AndAlso Total_No_of_Employee = 0 Then
                 MsgBox("Please enter or import your employees before going to the next step.", MsgBoxStyle.Exclamation, "EVRAZO")
                 Exit Sub
             End If
-            Dim frm As Form = If(sender Is PictureBox4, CType(New Frm_PreliminaryData, Form), New Frm_FeederDatabase)
-            frm.MdiParent = Me.MdiParent
-            Me.Close()
-            frm.Show()
+            Go_To(If(sender Is PictureBox4, CType(New Frm_PreliminaryData, Form), New Frm_FeederDatabase))
         Catch ex As Exception
             log.Error("", ex)
         End Try

@@ -1,5 +1,4 @@
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO_CONNECTION
 
 ''' <summary>
 ''' Step 1: the company and the plan year (tblCompanyInfo of the period), which every report
@@ -18,6 +17,7 @@ Public Class Frm_PreliminaryData
         log.Debug(">>")
         Me.WindowState = FormWindowState.Maximized
         Try
+            Hover_Images(Nothing, pictureBoxSave)
             lbl_AAPName.Text = New AAP_Functions(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION).Get_AAPName()
             dtp_AAPYearStarted.Value = New Date(Today.Year, 1, 1)
             dtp_AAPYearEnded.Value = New Date(Today.Year, 12, 31)
@@ -70,15 +70,6 @@ Public Class Frm_PreliminaryData
         Return saved
     End Function
 
-    Private Function Execute(ByVal sql As String, ByVal values() As Object) As Boolean
-        Dim objDb As New DB_CONNECTION(Frm_MDI.DB_LOCATION)
-        objDb.command_text(sql, True)
-        For Each value As Object In values
-            objDb.add_parameter(value)
-        Next
-        Return objDb.execute_non_query()
-    End Function
-
     Private Sub Field_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles txt_CompanyName.TextChanged, txt_CompanyAddress.TextChanged, txt_CompanyCity.TextChanged, txt_CompanyState.TextChanged, txt_CompanyZipCode.TextChanged, txt_LogoPath.TextChanged, dtp_AAPYearStarted.ValueChanged, dtp_AAPYearEnded.ValueChanged
         Value_Status = True
     End Sub
@@ -91,14 +82,6 @@ Public Class Frm_PreliminaryData
             log.Error("", ex)
         End Try
         log.Debug("<<")
-    End Sub
-
-    Private Sub pictureBoxSave_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseEnter
-        pictureBoxSave.BackgroundImage = My.Resources.Resources.Save2
-    End Sub
-
-    Private Sub pictureBoxSave_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxSave.MouseLeave
-        pictureBoxSave.BackgroundImage = My.Resources.Resources.Save1
     End Sub
 
     Private Sub pictureBoxBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxBrowse.Click
@@ -114,18 +97,11 @@ Public Class Frm_PreliminaryData
     Private Sub PictureBox5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox5.Click
         log.Debug(">>")
         Try
-            If Value_Status = True Then
-                If MsgBox("You have made changes to your AAP. Do you want to save them?", MsgBoxStyle.YesNo, "EVRAZO") = MsgBoxResult.Yes Then
-                    Save_Data()
-                End If
-            End If
+            Save_Before_Leaving(Value_Status, AddressOf Save_Data)
             If New AAP_Functions(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION).Get_TblCompanyInfo_Count = 0 Then
                 MsgBox("Please complete and save the company information before going to the next step.", MsgBoxStyle.Exclamation, "EVRAZO")
             Else
-                Dim frm_ED As New Frm_EmployeeDatabase
-                frm_ED.MdiParent = Me.MdiParent
-                Me.Close()
-                frm_ED.Show()
+                Go_To(New Frm_EmployeeDatabase)
             End If
         Catch ex As Exception
             log.Error("", ex)
@@ -134,9 +110,7 @@ Public Class Frm_PreliminaryData
     End Sub
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pictureBoxInformation.Click
-        log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 1 (The Preliminary Data).htm")
-        log.Debug("<<")
+        Show_Help("Pages\Completing Step 1 (The Preliminary Data).htm")
     End Sub
 
     Private Sub LinkLabelStep_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)

@@ -1,5 +1,4 @@
 Imports EVRAZO.FUNCTIONS
-Imports EVRAZO_CONNECTION
 Imports log4net
 Imports log4net.Config
 
@@ -21,10 +20,7 @@ Public Class Frm_Report
         log.Debug(">>")
         Period_ID = periodId
         Try
-            Dim conn As New DB_CONNECTION(Frm_MDI.DB_LOCATION)
-            conn.command_text("SELECT Emp_JobGroupCode, Emp_Gender, Emp_Race, Emp_HourlyRate, Emp_DateofHire, Emp_Date_CurJob FROM tblEmployee WHERE PeriodID=?", True)
-            conn.add_parameter(periodId)
-            employees = conn.execute_dataset("tblEmployee").Tables(0)
+            employees = Command("SELECT Emp_JobGroupCode, Emp_Gender, Emp_Race, Emp_HourlyRate, Emp_DateofHire, Emp_Date_CurJob FROM tblEmployee WHERE PeriodID=?", periodId).execute_dataset("tblEmployee").Tables(0)
             dateAllEmp = True
             For Each emp As DataRow In employees.Rows
                 If Convert.ToString(emp("Emp_DateofHire")).Trim = "" Or Convert.ToString(emp("Emp_Date_CurJob")).Trim = "" Then dateAllEmp = False
