@@ -236,21 +236,11 @@ Partial Public Class Frm_ImpactAnalysisPromotion
     End Sub
 
     Private Sub pictureBox_MouseEnter(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseEnter, pictureBoxImport.MouseEnter, pictureBoxViewReport.MouseEnter, pictureBoxUseJobGroupCount.MouseEnter, pictureBoxConductCompetitivePromoIRA.MouseEnter
-        ShowButtonImage(sender, 2)
+        SetActionImage(CType(sender, PictureBox), 2)
     End Sub
 
     Private Sub pictureBox_MouseLeave(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseLeave, pictureBoxImport.MouseLeave, pictureBoxViewReport.MouseLeave, pictureBoxUseJobGroupCount.MouseLeave, pictureBoxConductCompetitivePromoIRA.MouseLeave
-        ShowButtonImage(sender, 1)
-    End Sub
-
-    ''' <summary>
-    ''' Gives a pictureBoxX button the resource image X1 (normal) or X2 (pointer over it), e.g.
-    ''' Save1/Save2; a button without such an image keeps the one it has.
-    ''' </summary>
-    Friend Shared Sub ShowButtonImage(ByVal sender As Object, ByVal state As Integer)
-        Dim button As Control = CType(sender, Control)
-        Dim image As Object = My.Resources.ResourceManager.GetObject(button.Name.Substring("pictureBox".Length) & state, My.Resources.Culture)
-        If image IsNot Nothing Then button.BackgroundImage = CType(image, Image)
+        SetActionImage(CType(sender, PictureBox), 1)
     End Sub
 
     Private Sub ImportNoOfEmpPerJobGroupsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportNoOfEmpPerJobGroupsToolStripMenuItem.Click, ImportNoOfPromotionsToolStripMenuItem.Click

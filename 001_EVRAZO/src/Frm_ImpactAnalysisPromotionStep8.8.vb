@@ -159,11 +159,11 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
     End Sub
 
     Private Sub pictureBox_MouseEnter(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseEnter, pictureBoxImport.MouseEnter, pictureBoxViewReport.MouseEnter, pictureBoxUseJobGroupCount.MouseEnter, pictureBoxConductCompetitivePromoIRA.MouseEnter
-        Frm_ImpactAnalysisPromotion.ShowButtonImage(sender, 2)
+        SetActionImage(CType(sender, PictureBox), 2)
     End Sub
 
     Private Sub pictureBox_MouseLeave(sender As Object, e As EventArgs) Handles pictureBoxSave.MouseLeave, pictureBoxImport.MouseLeave, pictureBoxViewReport.MouseLeave, pictureBoxUseJobGroupCount.MouseLeave, pictureBoxConductCompetitivePromoIRA.MouseLeave
-        Frm_ImpactAnalysisPromotion.ShowButtonImage(sender, 1)
+        SetActionImage(CType(sender, PictureBox), 1)
     End Sub
 
     Private Sub ImportNoOfEmpPerJobGroupsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportNoOfEmpPerJobGroupsToolStripMenuItem.Click, ImportNoOfPromotionsToolStripMenuItem.Click

@@ -58,9 +58,10 @@ Public Class MDIChild
         frm.Show()
     End Sub
 
-    ''' <summary>pictureBoxSave takes Save1 (normal) or Save2 (hover), and so on for each action.</summary>
+    ''' <summary>pictureBoxSave takes Save1 (normal) or Save2 (hover), and so on for each action; a box with no such image keeps its own.</summary>
     Protected Sub SetActionImage(ByVal box As PictureBox, ByVal state As Integer, Optional ByVal image As String = Nothing)
-        box.BackgroundImage = CType(My.Resources.ResourceManager.GetObject(If(image, box.Name.Substring("pictureBox".Length)) & state), Image)
+        Dim picture As Object = My.Resources.ResourceManager.GetObject(If(image, box.Name.Substring("pictureBox".Length)) & state)
+        If picture IsNot Nothing Then box.BackgroundImage = CType(picture, Image)
     End Sub
 
     ''' <summary>Swaps each box's image (named after the box, or image) for its hover image while the mouse is on it.</summary>
