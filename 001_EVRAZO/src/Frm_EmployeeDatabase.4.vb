@@ -131,6 +131,10 @@ Partial Public Class Frm_EmployeeDatabase
             If(chkCarporate.Checked, "X", ""), If(IsDate(TxtDateofHire.Text), CObj(CDate(TxtDateofHire.Text)), DBNull.Value),
             If(IsDate(txtdateCurJob.Text), CObj(CDate(txtdateCurJob.Text)), DBNull.Value), Frm_MDI.Period_id, rowId)
         If saved Then
+            ' As the employee import: a new job group joins tblJobGroups (titled from its history),
+            ' then steps 8 and 9 take the new head counts.
+            If CInt(Command("SELECT COUNT(*) FROM tblJobGroups WHERE JobGroupCode=?", jobGroup).execute_scalar()) = 0 Then Execute("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES (?,?,?)", jobGroup, AAPFunction.FormattedjobGroupName(jobGroup, ""), Frm_MDI.Period_id)
+            AAPFunction.UpdateDataStep89()
             Load_Employees()
             Clear_Fields()
             MsgBox("Your data has been successfully saved.", 64, "EVRAZO")

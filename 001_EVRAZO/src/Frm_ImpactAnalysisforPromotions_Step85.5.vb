@@ -162,13 +162,13 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
         log.Debug(">>")
         frmImportPromotions = New frmImportImpactAnalysisForHiring()
         frmImportPromotions.Owner = Me
-        ' True titles the dialog "Import the Competitive Pool" and sets bPromotion True; False
+        ' True titles the dialog "Import Competitive Promotions" and sets bPromotion True; False
         ' gives the other title and False.
         If isPromotions Then
-            frmImportPromotions.Text = "Import the Competitive Pool"
+            frmImportPromotions.Text = "Import Competitive Promotions"
             Me.bPromotion = True
         Else
-            frmImportPromotions.Text = "Import Competitive Promotions"
+            frmImportPromotions.Text = "Import the Competitive Pool"
             Me.bPromotion = False
         End If
 
@@ -195,7 +195,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
 
     Private Sub ImportTheCompetitivePoolToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportTheCompetitivePoolToolStripMenuItem.Click
         log.Debug(">>")
-        ' False here gives the dialog the title "Import Competitive Promotions" and clears
+        ' False here gives the dialog the title "Import the Competitive Pool" and clears
         ' bPromotion.
         Import(False)
         log.Debug("<<")

@@ -220,12 +220,12 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
         frmImportPromotions = New frmImportImpactAnalysisForHiring
         frmImportPromotions.Owner = Me
         If isPromotions Then
-            frmImportPromotions.Text = "Import the Competitive Pool"
+            frmImportPromotions.Text = "Import Competitive Promotions"
             ' bPromotion is public and set before ShowDialog, so it already holds the chosen kind
             ' for the whole time the dialog is open.
             bPromotion = True
         Else
-            frmImportPromotions.Text = "Import Competitive Promotions"
+            frmImportPromotions.Text = "Import the Competitive Pool"
             bPromotion = False
         End If
         ' The dialog calls back into this form through ImportProc to do the import itself.

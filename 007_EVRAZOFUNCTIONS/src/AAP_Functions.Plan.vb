@@ -84,6 +84,7 @@ Partial Public Class AAP_Functions
 
     ''' <summary>ContentID, Description and the narrative it belongs to, in file order (step 11 report).</summary>
     Public Function Report_TOC() As DataSet
+        _Check_Insert_Period_ID()
         Return Query("SELECT ContentID, Description, Description_File FROM tblContents WHERE PeriodID=?", Period_ID).execute_dataset("tblContents")
     End Function
 

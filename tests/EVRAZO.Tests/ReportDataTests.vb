@@ -80,4 +80,31 @@ Public Class ReportDataTests
         Assert.Equal(File.ReadAllBytes(blank), ds.Tables(0).Rows(0)("Image"))
     End Sub
 
+    <Fact>
+    Public Sub Employees_saved_in_step_2_get_their_step_8_and_9_rows_so_the_executive_summary_builds()
+        ' One employee typed in for each job group of the plan, saved as the Step 2 form saves.
+        Using frm As New EVRAZO.Frm_EmployeeDatabase()
+            frm.Show()
+            For Each e As String() In {New String() {"8", "Clerk", "2a"}, New String() {"9", "Manager", "1A"}}
+                Fill(frm, "txtEmpID", e(0), "txtJobTitle", e(1), "TxtJobGroupCode", e(2), "TxtDept", "Office", "txtsalGrade", "A")
+                CType(frm.Controls.Find("cmbGender", True)(0), ComboBox).SelectedIndex = 2
+                CType(frm.Controls.Find("CmbEthnicCode", True)(0), ComboBox).SelectedIndex = 6
+                Assert.Equal({"Your data has been successfully saved."}, RunHandler(frm, "pictureBoxSave_Click"))
+            Next
+        End Using
+        Using boxes As New MsgBoxes()
+            Dim summary As DataTable = New EVRAZO.REPORTS.ReportExecutiveSummary(1, plan).Generate_ReportReportExecutiveSummary_MostFavored().Tables(0)
+            Assert.Empty(boxes.Texts)
+            Assert.Equal({"1A", "2A"}, summary.Rows.Cast(Of DataRow).Select(Function(r) r("JobGroup").ToString().Trim()))
+            Assert.Equal({"0", "0"}, summary.Rows.Cast(Of DataRow).Select(Function(r) r("TotalTerminationsAllEmps").ToString()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Table_of_contents_report_lists_the_stock_entries_before_step_11_is_opened()
+        Dim toc As DataTable = CType(New EVRAZO.REPORTS.ReportStep11(1, plan).Generate_ReportStep11(), DataSet).Tables(0)
+        Assert.Equal(20, toc.Rows.Count)
+        Assert.Equal("a. Confidentiality and Preliminary Statement", toc.Rows(1)("Description").ToString().Trim())
+    End Sub
+
 End Class
