@@ -37,7 +37,7 @@ Public Class AdversImpactAnalyzer_Hiring_RacialGroupsMostFavored
     End Property
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
+        MyBase.New()
     End Sub
 
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _

@@ -9,7 +9,7 @@ Public Class CRept_TableContents
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5)
+        MyBase.New
     End Sub
 
     Public Overrides Property ResourceName() As String

@@ -16,7 +16,7 @@ Public Class Crpt_AOP_Dept_Plan
     Inherits ReportClass
     
     Public Sub New()
-        MyBase.New(7, "CompanyName", "CompanyAddress", "CompanyCSZ")
+        MyBase.New
     End Sub
     
     Public Overrides Property ResourceName() As String

@@ -16,7 +16,7 @@ Public Class Crpt_Availability_Utilization_Summery
     Inherits ReportClass
     
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
+        MyBase.New
     End Sub
     
     Public Overrides Property ResourceName() As String

@@ -15,7 +15,7 @@ Public Class Crpt_Censusdata
     Inherits ReportClass
     
     Public Sub New()
-        MyBase.New(7, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
+        MyBase.New
     End Sub
     
     Public Overrides Property ResourceName() As String

@@ -7,6 +7,6 @@ Public Class Crpt_CompensationAnalysis
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
+        MyBase.New
     End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class Crpt_DisabledIndividualsDataCollectionMetricUtilizationAnalysis
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ")
+        MyBase.New
     End Sub
 
     Public Overrides Property ResourceName() As String

@@ -9,7 +9,7 @@ Public Class Crpt_ExecutiveSummary_MostFavored
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE", "CompanyName1", "CompanyAddress1", "CompanyCSZ1", "CompanyLAYE1")
+        MyBase.New
     End Sub
 
     Public Overrides Property ResourceName() As String

@@ -9,7 +9,7 @@ Public Class Crpt_Impact_Analysis_Termination
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE")
+        MyBase.New
     End Sub
 
     Public Overrides Property ResourceName() As String

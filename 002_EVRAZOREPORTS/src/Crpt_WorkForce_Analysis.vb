@@ -9,7 +9,7 @@ Public Class Crpt_WorkForce_Analysis
     Inherits ReportClass
 
     Public Sub New()
-        MyBase.New(5, "CompanyName", "CompanyAddress", "CompanyCSZ", "CompanyLAYE", "txtWorkFootnote")
+        MyBase.New
     End Sub
 
     Public Overrides Property ResourceName() As String

@@ -1,5 +1,5 @@
-// Stands in for the Crystal Reports engine (CrystalDecisions.CrystalReports.Engine): a report is the text
-// objects and sections its typed class declares plus the DataSet given to SetDataSource; no .rpt is read.
+// Stands in for the Crystal Reports engine (CrystalDecisions.CrystalReports.Engine): a report is the sections its
+// typed class declares, the text objects the code names and the DataSet given to SetDataSource; no .rpt is read.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -17,9 +17,10 @@ namespace CrystalDecisions.CrystalReports.Engine
     {
         DataSet data;
 
-        protected ReportDocument(int sectionCount, params string[] textObjectNames)
+        // The sections are the typed class's SectionN properties.
+        public ReportDocument()
         {
-            ReportDefinition = new ReportDefinition(sectionCount, textObjectNames);
+            ReportDefinition = new ReportDefinition(GetType().GetProperties().Count(p => p.PropertyType == typeof(Section) && p.Name.StartsWith("Section")));
         }
 
         public ReportDefinition ReportDefinition { get; }
@@ -97,8 +98,6 @@ namespace CrystalDecisions.CrystalReports.Engine
 
     public class ReportClass : ReportDocument
     {
-        protected ReportClass(int sectionCount, params string[] textObjectNames) : base(sectionCount, textObjectNames) { }
-
         public virtual string ResourceName { get; set; }
         public virtual bool NewGenerator { get; set; }
         public virtual string FullResourceName { get; set; }
@@ -106,23 +105,30 @@ namespace CrystalDecisions.CrystalReports.Engine
 
     public class ReportDefinition
     {
-        internal ReportDefinition(int sectionCount, string[] textObjectNames)
+        internal ReportDefinition(int sectionCount)
         {
-            ReportObjects = new ReportObjects(textObjectNames.Select(n => new TextObject(n)));
             Sections = new Sections(Enumerable.Range(0, sectionCount).Select(i => new Section()));
         }
 
-        public ReportObjects ReportObjects { get; }
+        public ReportObjects ReportObjects { get; } = new ReportObjects();
         public Sections Sections { get; }
     }
 
     public class ReportObjects : IEnumerable<ReportObject>
     {
-        readonly List<ReportObject> items;
-        internal ReportObjects(IEnumerable<ReportObject> objects) { items = objects.ToList(); }
+        readonly List<ReportObject> items = new List<ReportObject>();
+        internal ReportObjects() { }
 
-        public ReportObject this[string name] =>
-            items.FirstOrDefault(o => o.Name == name) ?? throw new ArgumentException("Invalid report object name: " + name);
+        // A text object is made the first time the code names it; they stay in that order.
+        public ReportObject this[string name]
+        {
+            get
+            {
+                var o = items.FirstOrDefault(i => i.Name == name);
+                if (o == null) items.Add(o = new TextObject(name));
+                return o;
+            }
+        }
 
         public IEnumerator<ReportObject> GetEnumerator() => items.GetEnumerator();
         System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => items.GetEnumerator();
