@@ -107,7 +107,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
 
     Private Sub PictureBox2_Click(sender As Object, e As System.EventArgs) Handles PictureBox2.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
         log.Debug("<<")
     End Sub
 
@@ -262,7 +262,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
     Private Sub pictureBoxInformation_Click(sender As Object, e As System.EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
         ' This opens the same help topic as PictureBox2.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
         log.Debug("<<")
     End Sub
 

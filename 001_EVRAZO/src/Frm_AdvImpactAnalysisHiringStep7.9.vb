@@ -70,7 +70,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
         log.Debug("<<")
     End Sub
 
@@ -217,7 +217,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
         log.Debug(">>")
         ' Same help topic as PictureBox2. The .chm file is expected in the application startup
         ' folder.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 7 (Adverse Impact Analysis For Hiring).htm")
         log.Debug("<<")
     End Sub
 

@@ -1690,7 +1690,7 @@ Public Class Frm_CensusDatabase
 
     Private Sub Pic_Help1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Pic_Help1.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 4 (The Census Database).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 4 (The Census Database).htm")
         log.Debug("<<")
     End Sub
 
@@ -1799,7 +1799,7 @@ Public Class Frm_CensusDatabase
 
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 4 (The Census Database).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 4 (The Census Database).htm")
         log.Debug("<<")
     End Sub
 

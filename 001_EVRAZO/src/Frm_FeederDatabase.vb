@@ -470,7 +470,7 @@ Partial Public Class Frm_FeederDatabase
 
     Private Sub PictureBox7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox7.Click
         log.Debug(">>")
-        System.Windows.Forms.Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 3 (The Feeder Pool Analysis).htm")
+        System.Windows.Forms.Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", "Pages\Completing Step 3 (The Feeder Pool Analysis).htm")
         log.Debug("<<")
     End Sub
 
@@ -653,7 +653,7 @@ Partial Public Class Frm_FeederDatabase
 
     Private Sub pictureBoxInformation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
-        System.Windows.Forms.Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 3 (The Feeder Pool Analysis).htm")
+        System.Windows.Forms.Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", "Pages\Completing Step 3 (The Feeder Pool Analysis).htm")
         log.Debug("<<")
     End Sub
 

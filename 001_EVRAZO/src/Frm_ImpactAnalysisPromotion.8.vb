@@ -195,7 +195,7 @@ Partial Public Class Frm_ImpactAnalysisPromotion
 
     Private Sub img_Help_Click(sender As Object, e As EventArgs) Handles img_Help.Click, pictureBoxInformation.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
         log.Debug("<<")
     End Sub
 

@@ -278,7 +278,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
         log.Debug(">>")
         ' The help file must sit in the application startup folder. The topic path is relative to
         ' the inside of the .chm.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
         log.Debug("<<")
     End Sub
 

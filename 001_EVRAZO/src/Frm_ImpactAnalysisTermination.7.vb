@@ -45,7 +45,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
         log.Debug(">>")
         ' The help file is looked up beside the executable. The topic string is a page path inside
         ' that CHM, so renaming the page breaks this link.
-        Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString() + "\EVRAZO.chm", "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
         log.Debug("<<")
     End Sub
 

@@ -62,7 +62,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     Private Sub Pic_Help_Click(sender As Object, e As EventArgs) Handles Pic_Help.Click
         log.Debug(">>")
         ' Display a topic in the help file
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
         log.Debug("<<")
     End Sub
     'Added to move to next field if the Return button is clicked.
@@ -173,7 +173,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
         ' Display a topic in the help file
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 9 (Impact Analysis for Terminations).htm")
         log.Debug("<<")
     End Sub
 

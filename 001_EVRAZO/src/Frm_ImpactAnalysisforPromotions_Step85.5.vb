@@ -11,7 +11,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
         log.Debug(">>")
         'DESCRIPTION: This event handler will show the help.
         ' Open the Help page for this section.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
         log.Debug("<<")
     End Sub
     Private Sub DotNetBarManager1_MouseDown(sender As Object, e As MouseEventArgs) Handles DotNetBarManager1.MouseDown
@@ -211,7 +211,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
         log.Debug(">>")
         'DESCRIPTION: This event handler will show the help.
         ' Open the Help page for this section.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Completing Step 8 (Impact Analysis for Promotions).htm")
         log.Debug("<<")
     End Sub
 

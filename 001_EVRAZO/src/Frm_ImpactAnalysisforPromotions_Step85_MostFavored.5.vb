@@ -22,7 +22,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
 
         ' The help file is looked up next to the executable, and the topic path is relative to the
         ' inside of the .chm. The information button opens the same topic.
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\" & "Completing Step 8 (Impact Analysis for Promotions).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\" & "Completing Step 8 (Impact Analysis for Promotions).htm")
         log.Debug("<<")
     End Sub
 
@@ -262,7 +262,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
 
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\" & "Completing Step 8 (Impact Analysis for Promotions).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\" & "Completing Step 8 (Impact Analysis for Promotions).htm")
         log.Debug("<<")
     End Sub
 

@@ -202,7 +202,7 @@ Public Class Frm_Table_Contents
 
     Private Sub PictureBox7_Click(sender As Object, e As EventArgs) Handles PictureBox7.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Step 11 (The Table of Contents).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Step 11 (The Table of Contents).htm")
         log.Debug("<<")
     End Sub
 
@@ -288,7 +288,7 @@ Public Class Frm_Table_Contents
 
     Private Sub pictureBoxInformation_Click(sender As Object, e As EventArgs) Handles pictureBoxInformation.Click
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, "Pages\Step 11 (The Table of Contents).htm")
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", "Pages\Step 11 (The Table of Contents).htm")
         log.Debug("<<")
     End Sub
 

@@ -75,7 +75,7 @@ Public Class MDIChild
 
     Protected Sub Show_Help(ByVal topic As String)
         log.Debug(">>")
-        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", HelpNavigator.Topic, topic)
+        Help.ShowHelp(Me, Application.StartupPath.ToString & "\EVRAZO.chm", topic)
         log.Debug("<<")
     End Sub
 End Class
