@@ -44,11 +44,11 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
             cmbMatchRace = Frm_importHiring.cmbMatchRace
             cmbMatchGender = Frm_importHiring.cmbMatchGender
 
-            frm.pbImportProgress.Minimum = 0
+            Me.Invoke(Sub() frm.pbImportProgress.Minimum = 0)
             ' The maximum equals the number of grid rows, so each job group advances the bar one
             ' step.
-            frm.pbImportProgress.Maximum = i_Rows + 1
-            frm.pbImportProgress.Step = 1
+            Me.Invoke(Sub() frm.pbImportProgress.Maximum = i_Rows + 1)
+            Me.Invoke(Sub() frm.pbImportProgress.Step = 1)
 
             ' Cleared first so a run that fails validation or throws before any save leaves it
             ' False.
@@ -67,8 +67,8 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                     ' The sheet name is wrapped in brackets after special characters are replaced.
                     objCmdSelect.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(cmbTables.SelectedValue) & "]"
                     If AAP_IMPORTDATA.ExecuteExcelAdapter(objCmdSelect, dt_Import, True) = False Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        frm.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() frm.Close())
                         frm = Nothing
                         Exit Sub
                     End If
@@ -92,7 +92,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                     ' F or M, or its job group is blank. Rows blank in all three columns are
                     ' skipped. The method exits before anything is saved.
                     If dt_Import.Select("((trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('F','M') or trim([" & cmbMatchJG.SelectedItem & "]) IN ('')) and (trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchJG.SelectedItem & "]) NOT IN ('')))" & s_SqlWhere).Length <> 0 Then
-                        MsgBox("You must know the race, gender and job group of everyone hired.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone hired."))
                         Exit Sub
                     End If
 
@@ -110,7 +110,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                     ' Applicants may also use U for race and gender, so sex-unknown and
                     ' race-unknown counts can be nonzero.
                     If dt_Import.Select("((trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T','U') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('F','M','U') or trim([" & cmbMatchJG.SelectedItem & "]) IN ('')) and (trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchJG.SelectedItem & "]) NOT IN ('')))" & s_SqlWhere).Length <> 0 Then
-                        MsgBox("Your data has errors. Please use valid codes for race, gender and job groups.")
+                        Me.Invoke(Sub() MsgBox("Your data has errors. Please use valid codes for race, gender and job groups."))
                         Exit Sub
                     End If
                 End If
@@ -119,7 +119,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                     ' The stop flag is checked once per job group; groups already processed stay
                     ' saved.
                     If frm.Stopped Then
-                        MsgBox("The import process has been aborted")
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                         Return
                     End If
                     dataRow = DataTableGridView.Rows.Item(ir)
@@ -245,7 +245,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                         Frm_importHiring.bImported = True
                         AAPFunctions.UpdateHiringJGData(s_JobGroupMatch, ia_HiredNumbers, ia_HiredNumbersRemaining, s_RaceMatch)
                     End If
-                    frm.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() frm.pbImportProgress.PerformStep())
                     ' The reset gives the next group, especially an unmapped one, zero counts.
                     ' ia_HiredNumbersRemaining(13) is only ever set to zero, in the no-reader
                     ' branch.
@@ -258,14 +258,14 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                 Next
             End If
 
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
         Finally
             ' The progress form closes on every path, including validation exits and abort. If the
             ' source load failed, frm was already closed and cleared.
-            If frm IsNot Nothing Then frm.Close()
+            If frm IsNot Nothing Then Me.Invoke(Sub() frm.Close())
             frm = Nothing
             System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = True
         End Try

@@ -242,6 +242,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
         End If
 
         ' The dialog is kept in the field only while this method runs.
+        Frm_importHiring.Dispose()
         Frm_importHiring = Nothing
     End Sub
 

@@ -51,11 +51,11 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             cmbMatchRaceHiring = Frm_importHiring.cmbMatchRace
             cmbMatchGenderHiring = Frm_importHiring.cmbMatchGender
 
-			myForm.pbImportProgress.Minimum = 0
+			Me.Invoke(Sub() myForm.pbImportProgress.Minimum = 0)
 			' The maximum equals the row count, but a step is taken only for matched rows. Rows
 			' left as "- None -" keep the bar short of full.
-			myForm.pbImportProgress.Maximum = nRowsCount + 1
-			myForm.pbImportProgress.Step = 1
+			Me.Invoke(Sub() myForm.pbImportProgress.Maximum = nRowsCount + 1)
+			Me.Invoke(Sub() myForm.pbImportProgress.Step = 1)
 
             ' This is set True only once a job group has been inserted or updated. It stays False
             ' when validation fails or every row is "- None -".
@@ -72,8 +72,8 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 				Else
 					cmdSelect.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(CStr(cmbTables.SelectedValue)) & "]"
 					If Not AAP_IMPORTDATA.ExecuteExcelAdapter(cmdSelect, dsCurrent, True) Then
-						MsgBox("A fatal error has occurred while loading data from source file", MsgBoxStyle.OkOnly)
-						myForm.Close()
+						Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file", MsgBoxStyle.OkOnly))
+						Me.Invoke(Sub() myForm.Close())
 						myForm = Nothing
 						Exit Sub
 					End If
@@ -116,7 +116,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 					' padded codes still match.
 					Dim resultSearch As DataRow() = dsCurrent.Select("((trim([" & cmbMatchRaceHiring.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & cmbMatchGenderHiring.SelectedItem & "]) NOT IN ('F','M') or trim([" & cmbMatchJobGroupHiring.SelectedItem & "]) IN ('')) and (trim([" & cmbMatchRaceHiring.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchGenderHiring.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchJobGroupHiring.SelectedItem & "]) NOT IN (''))) " & txt_where_current)
 					If resultSearch.Length <> 0 Then
-						MsgBox("You must know the race, gender and job group of everyone hired.")
+						Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone hired."))
 						Exit Sub
 					End If
 				Else
@@ -156,7 +156,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 					Dim resultSearch As DataRow() = dsCurrent.Select("((trim([" & cmbMatchRaceHiring.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T','U') or trim([" & cmbMatchGenderHiring.SelectedItem & "]) NOT IN ('F','M','U') or trim([" & cmbMatchJobGroupHiring.SelectedItem & "]) IN ('')) and (trim([" & cmbMatchRaceHiring.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchGenderHiring.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchJobGroupHiring.SelectedItem & "]) NOT IN (''))) " & txt_where_current)
 
 					If resultSearch.Length <> 0 Then
-						MsgBox("Your data has errors. Please use valid codes for race, gender and job groups.")
+						Me.Invoke(Sub() MsgBox("Your data has errors. Please use valid codes for race, gender and job groups."))
 						Exit Sub
 					End If
 				End If
@@ -166,7 +166,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 					' This is checked once per job group. Groups already saved before the stop
 					' stay saved.
 					If myForm.Stopped Then
-						MsgBox("The import process has been aborted", MsgBoxStyle.OkOnly)
+						Me.Invoke(Sub() MsgBox("The import process has been aborted", MsgBoxStyle.OkOnly))
 						Exit Sub
 					End If
 					row = dt.Rows(i)
@@ -305,7 +305,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
                             Frm_importHiring.bImported = True
                             AAPFunctions.UpdateHiringJGData(ID, totals, appsHir, insertInto)
                         End If
-						myForm.pbImportProgress.PerformStep()
+						Me.Invoke(Sub() myForm.pbImportProgress.PerformStep())
 
                         ' Both arrays are cleared so the next matched job group starts from zero.
                         For k = 0 To 13
@@ -319,15 +319,15 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 
 			End If
 
-			MsgBox("The import process has completed successfully", MsgBoxStyle.OkOnly)
+			Me.Invoke(Sub() MsgBox("The import process has completed successfully", MsgBoxStyle.OkOnly))
 		Catch ex As Exception
 			log.Error("", ex)
-			MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
+			Me.Invoke(Sub() MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception"))
 		Finally
 			' The load-failure path has already closed the form and cleared the variable, so it is
 			' closed here only when still set.
 			If myForm IsNot Nothing Then
-				myForm.Close()
+				Me.Invoke(Sub() myForm.Close())
 			End If
 			myForm = Nothing
 			Control.CheckForIllegalCrossThreadCalls = True

@@ -201,6 +201,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             Frm_AdvImpactHiring.Show()
         End If
         ' Drops the dialog reference so a later import always starts with a new dialog.
+        Frm_importHiring.Dispose()
         Frm_importHiring = Nothing
     End Sub
     Private Sub ImportApplicantsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportApplicantsToolStripMenuItem.Click

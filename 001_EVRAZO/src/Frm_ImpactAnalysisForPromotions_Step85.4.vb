@@ -37,9 +37,9 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
             raceCombo = frmImportPromotions.cmbMatchRace
             genderCombo = frmImportPromotions.cmbMatchGender
 
-            pbprogress.pbImportProgress.Minimum = 0
-            pbprogress.pbImportProgress.Maximum = jobgroupscount + 1
-            pbprogress.pbImportProgress.Step = 1
+            Me.Invoke(Sub() pbprogress.pbImportProgress.Minimum = 0)
+            Me.Invoke(Sub() pbprogress.pbImportProgress.Maximum = jobgroupscount + 1)
+            Me.Invoke(Sub() pbprogress.pbImportProgress.Step = 1)
 
             ' Reset before the loop and set once any job group is written, so callers can tell
             ' whether the stored data changed.
@@ -68,8 +68,8 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                     ' The table name is bracketed so names with spaces work as an identifier.
                     jobgroupscommand.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(CStr(tablescombo.SelectedValue)) & "]"
                     If Not AAP_IMPORTDATA.ExecuteExcelAdapter(jobgroupscommand, exceldatarows, True) Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        pbprogress.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() pbprogress.Close())
                         pbprogress = Nothing
                         Exit Sub
                     End If
@@ -99,9 +99,9 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                 ' match stops the import before anything is written.
                 If Not exceldatarows.Select("((trim([" & raceCombo.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & genderCombo.SelectedItem & "]) NOT IN ('F','M') or trim([" & JGCombo.SelectedItem & "]) IN ('')) and (trim([" & raceCombo.SelectedItem & "]) NOT IN ('') or trim([" & genderCombo.SelectedItem & "]) NOT IN ('') or trim([" & JGCombo.SelectedItem & "]) NOT IN ('')))" & strWhere).Length = 0 Then
                     If bPromotion Then
-                        MsgBox("You must know the race, gender and job group of everyone promoted.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone promoted."))
                     Else
-                        MsgBox("You must know the race, gender and job group information of all employees.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group information of all employees."))
                     End If
                     ' Exit Sub inside Try still runs Finally, which closes the progress form.
                     Exit Sub
@@ -111,7 +111,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                     ' Checked before each job group. Groups already written stay written when the
                     ' user stops.
                     If pbprogress.Stopped Then
-                        MsgBox("The import process has been aborted")
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                         Exit Sub
                     End If
                     jobgrouprow = jobgroups.Rows(rowscount)
@@ -271,16 +271,16 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                             AAPFunctions.UpdatePromotionsJGData85(jg, race, promotion, validationresults)
                         End If
                     End If
-                    pbprogress.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() pbprogress.pbImportProgress.PerformStep())
                 Next
             End If
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
         Finally
             If Not pbprogress Is Nothing Then
-                pbprogress.Close()
+                Me.Invoke(Sub() pbprogress.Close())
             End If
             pbprogress = Nothing
 

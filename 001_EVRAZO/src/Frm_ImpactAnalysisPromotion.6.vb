@@ -50,9 +50,9 @@ Partial Public Class Frm_ImpactAnalysisPromotion
             cmbMatchGender = frmImportPromotions.cmbMatchGender
 
             With importProgressForm
-                .pbImportProgress.Minimum = 0
-                .pbImportProgress.Maximum = rowCount + 1
-                .pbImportProgress.Step = 1
+                Me.Invoke(Sub() .pbImportProgress.Minimum = 0)
+                Me.Invoke(Sub() .pbImportProgress.Maximum = rowCount + 1)
+                Me.Invoke(Sub() .pbImportProgress.Step = 1)
             End With
 
             ' Stays False unless at least one job group row is written.
@@ -83,8 +83,8 @@ Partial Public Class Frm_ImpactAnalysisPromotion
                     ' with spaces can be used in the query.
                     objCmdSelect.CommandText = "SELECT * FROM [" + AAP_Functions.ReplaceSpecialCaracters(cmbTables.SelectedValue) + "]"
                     If Not AAP_IMPORTDATA.ExecuteExcelAdapter(objCmdSelect, dtExcel, True) Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        importProgressForm.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() importProgressForm.Close())
                         ' Set to Nothing so the Finally block does not close the form a second
                         ' time.
                         importProgressForm = Nothing
@@ -115,9 +115,9 @@ Partial Public Class Frm_ImpactAnalysisPromotion
                 ' lines and pass, unless strWhere catches them.
                 If dtExcel.Select("((trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('F','M') or trim([" & cmbMatchJG.SelectedItem & "]) IN ('')) and (trim([" & cmbMatchRace.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchGender.SelectedItem & "]) NOT IN ('') or trim([" & cmbMatchJG.SelectedItem & "]) NOT IN ('')))" & strWhere).Length <> 0 Then
                     If bPromotion Then
-                        MsgBox("You must know the race, gender and job group of everyone promoted.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone promoted."))
                     Else
-                        MsgBox("You must know the race, gender and job group information of all employees.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group information of all employees."))
                     End If
                     Exit Sub
                 End If
@@ -128,7 +128,7 @@ Partial Public Class Frm_ImpactAnalysisPromotion
                     ' Checked before each job group. Groups already written stay saved when the
                     ' user stops.
                     If importProgressForm.Stopped Then
-                        MsgBox("The import process has been aborted")
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                         Exit Sub
                     End If
                     row = dt.Rows(ics)
@@ -292,18 +292,18 @@ Partial Public Class Frm_ImpactAnalysisPromotion
                     End If
                     ' Steps once per mapping row, matched or not, so the bar reaches its maximum
                     ' at the end.
-                    importProgressForm.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() importProgressForm.pbImportProgress.PerformStep())
                 Next
             End If
 
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
 
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
         Finally
             If importProgressForm IsNot Nothing Then
-                importProgressForm.Close()
+                Me.Invoke(Sub() importProgressForm.Close())
             End If
             importProgressForm = Nothing
             ' Runs on every exit, including the early Exit Sub paths and exceptions, so the

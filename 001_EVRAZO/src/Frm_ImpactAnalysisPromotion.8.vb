@@ -258,6 +258,7 @@ Partial Public Class Frm_ImpactAnalysisPromotion
             Me.Close()
             NextForm.Show()
         End If
+        frmImportPromotions.Dispose()
         frmImportPromotions = Nothing
         log.Debug("<<")
     End Sub

@@ -28,11 +28,11 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                 Dim cmbGenderMatch As ComboBox = .cmbMatchGender
                 With frmImportProgress
                     Dim k As Integer
-                    .pbImportProgress.Minimum = 0
+                    Me.Invoke(Sub() .pbImportProgress.Minimum = 0)
                     ' Maximum equals the grid's row count, so one PerformStep per row, mapped or
                     ' not, fills the bar.
-                    .pbImportProgress.Maximum = iNumItems + 1
-                    .pbImportProgress.Step = 1
+                    Me.Invoke(Sub() .pbImportProgress.Maximum = iNumItems + 1)
+                    Me.Invoke(Sub() .pbImportProgress.Step = 1)
                     ' Stays False unless at least one job group is written.
                     frmImportPromotions.bImported = False
                     If dt IsNot Nothing Then
@@ -58,8 +58,8 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                             ' a table name.
                             command.CommandText = "SELECT * FROM [" & AAP_Functions.ReplaceSpecialCaracters(cmbTable.SelectedValue) & "]"
                             If (Not AAP_IMPORTDATA.ExecuteExcelAdapter(command, dtExcel, True)) Then
-                                MsgBox("A fatal error has occurred while loading data from source file")
-                                frmImportProgress.Close()
+                                Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                                Me.Invoke(Sub() frmImportProgress.Close())
                                 ' Cleared here so Finally does not close the form a second time.
                                 frmImportProgress = Nothing
                                 Exit Sub
@@ -88,9 +88,9 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                         ' and pass, unless the extra clause built above catches them.
                         If dtExcel.Select("((trim([" & cmbRaceMatch.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & cmbGenderMatch.SelectedItem & "]) NOT IN ('F','M') or trim([" & cmbJGMatch.SelectedItem & "]) IN ('')) and (trim([" & cmbRaceMatch.SelectedItem & "]) NOT IN ('') or trim([" & cmbGenderMatch.SelectedItem & "]) NOT IN ('') or trim([" & cmbJGMatch.SelectedItem & "]) NOT IN ('')))" & cmbSelection).Length <> 0 Then
                             If Me.bPromotion Then
-                                MsgBox("You must know the race, gender and job group of everyone promoted.")
+                                Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone promoted."))
                             Else
-                                MsgBox("You must know the race, gender and job group information of all employees.")
+                                Me.Invoke(Sub() MsgBox("You must know the race, gender and job group information of all employees."))
                             End If
                             Exit Sub
                         End If
@@ -98,7 +98,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                             ' Job groups handled before the stop stay saved. Stopping does not
                             ' undo them.
                             If .Stopped Then
-                                MsgBox("The import process has been aborted")
+                                Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                                 Exit Sub
                             End If
                             row = dt.Rows.Item(recNum)
@@ -266,20 +266,20 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
 
                             End If
 
-                            .pbImportProgress.PerformStep()
+                            Me.Invoke(Sub() .pbImportProgress.PerformStep())
 
                         Next
                     End If
 
-                    MsgBox("The import process has completed successfully")
+                    Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
                 End With
             End With
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
         Finally
             If frmImportProgress IsNot Nothing Then
-                frmImportProgress.Close()
+                Me.Invoke(Sub() frmImportProgress.Close())
             End If
             frmImportProgress = Nothing
             Control.CheckForIllegalCrossThreadCalls = True

@@ -181,6 +181,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
             Me.Close()
             NextForm.Show()
         End If
+        frmImportPromotions.Dispose()
         frmImportPromotions = Nothing
         log.Debug("<<")
     End Sub

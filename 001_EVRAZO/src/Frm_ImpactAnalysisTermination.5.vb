@@ -234,6 +234,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
                     Me.Close()
                     tfrm.Show()
                 End If
+                frmImportTermination.Dispose()
                 frmImportTermination = Nothing
 
             ElseIf TButton.Name = "btn_Report" Then

@@ -38,9 +38,9 @@ Partial Public Class Frm_ImpactAnalysisTermination
             Dim cmbGenderMatch As ComboBox = frmImportTermination.cmbMatchGender
             Dim cmbJobGroupMatch As ComboBox = frmImportTermination.cmbMatchJG
 
-            pf.pbImportProgress.Minimum = 0
-            pf.pbImportProgress.Maximum = objDatatable.Rows.Count
-            pf.pbImportProgress.Step = 1
+            Me.Invoke(Sub() pf.pbImportProgress.Minimum = 0)
+            Me.Invoke(Sub() pf.pbImportProgress.Maximum = objDatatable.Rows.Count)
+            Me.Invoke(Sub() pf.pbImportProgress.Step = 1)
             frmImportTermination.bImported = False
             Dim i As Integer
 
@@ -63,8 +63,8 @@ Partial Public Class Frm_ImpactAnalysisTermination
                 Else
                     objCmdSelect.CommandText = "SELECT * FROM [" & FUNCTIONS.AAP_Functions.ReplaceSpecialCaracters(cmbSheetList.SelectedValue) & "]"
                     If FUNCTIONS.AAP_IMPORTDATA.ExecuteExcelAdapter(objCmdSelect, DatatableTerminationLevel, True) = False Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        pf.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() pf.Close())
                         pf = Nothing
                         Exit Sub
                     End If
@@ -98,7 +98,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
                                                          cmbRaceMatch.SelectedItem & "]) NOT IN ('') or trim([" & _
                                                          cmbGenderMatch.SelectedItem & "]) NOT IN ('') or trim([" & _
                                                          cmbJobGroupMatch.SelectedItem & "]) NOT IN ('')))" & strFiltro).Length <> 0 Then
-                    MsgBox("You must know the race, gender and job group of everyone terminated.")
+                    Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone terminated."))
                     Exit Sub
                 Else
 
@@ -107,7 +107,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
 
                         ' Stopping here leaves the job groups already written in the database.
                         If pf.Stopped Then
-                            MsgBox("The import process has been aborted")
+                            Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                             Exit Sub
                         End If
 
@@ -202,20 +202,20 @@ Partial Public Class Frm_ImpactAnalysisTermination
                             AAPFunctions.UpdateTerminationsJGData(FieldsNames, TerminationJGMatch, TerminationSubTotalNewEmpMatch, HourlyRateNames)
                             frmImportTermination.bImported = True
                         End If
-                        pf.pbImportProgress.PerformStep()
+                        Me.Invoke(Sub() pf.pbImportProgress.PerformStep())
                     Next i
 
                 End If
 
             End If
 
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception"))
         Finally
             ' The progress dialog is closed on success, failure and every early exit.
-            If pf IsNot Nothing Then pf.Close()
+            If pf IsNot Nothing Then Me.Invoke(Sub() pf.Close())
             pf = Nothing
             Windows.Forms.Control.CheckForIllegalCrossThreadCalls = True
         End Try
@@ -347,6 +347,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
         End If
         ' Clearing the field leaves ImportImpactAnalysisTermination with a dialog to use only
         ' while one is open.
+        frmImportTermination.Dispose()
         frmImportTermination = Nothing
         log.Debug("<<")
     End Sub

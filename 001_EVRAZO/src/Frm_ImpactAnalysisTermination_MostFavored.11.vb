@@ -43,6 +43,7 @@ Partial Class Frm_ImpactAnalysisTermination_MostFavored
             Me.Close()
             newWindow.Show()
         End If
+        frmImportTermination.Dispose()
         frmImportTermination = Nothing
     End Sub
 

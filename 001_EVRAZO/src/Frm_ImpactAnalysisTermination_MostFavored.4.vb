@@ -366,6 +366,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
 
                 End If
 
+                frmImportTermination.Dispose()
                 frmImportTermination = Nothing
 
             ElseIf m_BaseItem.Name = "btn_Report" Then

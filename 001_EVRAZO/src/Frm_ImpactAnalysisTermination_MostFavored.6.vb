@@ -24,9 +24,9 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
             Dim cmbMatchJG As ComboBox = frmImportTermination.cmbMatchJG
             Dim cmbMatchRace As ComboBox = frmImportTermination.cmbMatchRace
             Dim cmbMatchGender As ComboBox = frmImportTermination.cmbMatchGender
-            frmImportProg.pbImportProgress.Minimum = 0
-            frmImportProg.pbImportProgress.Maximum = nbRows + 1
-            frmImportProg.pbImportProgress.Step = 1
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Minimum = 0)
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Maximum = nbRows + 1)
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Step = 1)
             ' Set back to True after each saved job group. If the user stops midway, the groups
             ' already processed stay saved and the flag stays True.
             frmImportTermination.bImported = False
@@ -47,8 +47,8 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
                     ' names with spaces or symbols still form a valid table reference.
                     cmd.CommandText = "SELECT * FROM [" + AAP_Functions.ReplaceSpecialCaracters(cmbTables.SelectedValue) + "]"
                     If (Not AAP_IMPORTDATA.ExecuteExcelAdapter(cmd, objDbjgData, True)) Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        frmImportProg.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() frmImportProg.Close())
                         ' Cleared so the Finally block does not close the progress form a second
                         ' time.
                         frmImportProg = Nothing
@@ -83,9 +83,9 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
                     ' The wording follows the import mode. Both messages are shown before any row
                     ' is written.
                     If Me.bTermination = True Then
-                        MsgBox("You must know the race, gender and job group of everyone terminated.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone terminated."))
                     Else
-                        MsgBox("You must know the race, gender and job group information of all employees.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group information of all employees."))
                     End If
                     Return
                 End If
@@ -93,7 +93,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
                     ' Stopping returns between job groups. Rows already written are not rolled
                     ' back.
                     If frmImportProg.Stopped Then
-                        MsgBox("The import process has been aborted")
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                         Return
                     End If
                     Dim dataRow As DataRow = dataTable.Rows(currentRow)
@@ -222,18 +222,18 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
                     End If
 
 
-                    frmImportProg.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() frmImportProg.pbImportProgress.PerformStep())
                 Next
             End If
 
 
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
         Finally
             If frmImportProg IsNot Nothing Then
-                frmImportProg.Close()
+                Me.Invoke(Sub() frmImportProg.Close())
             End If
             frmImportProg = Nothing
             Control.CheckForIllegalCrossThreadCalls = True

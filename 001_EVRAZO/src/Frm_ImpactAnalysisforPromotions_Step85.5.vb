@@ -189,6 +189,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
         End If
 
         ' Dropped in every case, whether or not data was imported.
+        Me.frmImportPromotions.Dispose()
         Me.frmImportPromotions = Nothing
         log.Debug("<<")
     End Sub

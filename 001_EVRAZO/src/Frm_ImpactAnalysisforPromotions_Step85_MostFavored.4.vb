@@ -45,10 +45,10 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
             cmbRace = frmImportPromotions.cmbMatchRace
             cmbGender = frmImportPromotions.cmbMatchGender
 
-            myImportProgress.pbImportProgress.Minimum = 0
+            Me.Invoke(Sub() myImportProgress.pbImportProgress.Minimum = 0)
             ' One step per job group row, including unmatched ones, so the bar ends full.
-            myImportProgress.pbImportProgress.Maximum = iLastRow + 1
-            myImportProgress.pbImportProgress.Step = 1
+            Me.Invoke(Sub() myImportProgress.pbImportProgress.Maximum = iLastRow + 1)
+            Me.Invoke(Sub() myImportProgress.pbImportProgress.Step = 1)
 
             ' Stays False unless at least one job group is saved.
             frmImportPromotions.bImported = False
@@ -63,8 +63,8 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
                     Command.CommandText = "SELECT * FROM [" & EVRAZO.FUNCTIONS.AAP_Functions.ReplaceSpecialCaracters(cmbTable.SelectedValue) & "]"
 
                     If Not ExecuteExcelAdapter(Command, dtSource, True) Then
-                        MsgBox("A fatal error has occurred while loading data from source file")
-                        myImportProgress.Close()
+                        Me.Invoke(Sub() MsgBox("A fatal error has occurred while loading data from source file"))
+                        Me.Invoke(Sub() myImportProgress.Close())
                         myImportProgress = Nothing
                         Return
                     End If
@@ -91,9 +91,9 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
                 ' saves nothing.
                 If dtSource.Select("((trim([" & cmbRace.SelectedItem & "]) NOT IN ('A','B','N','H','P','W','T') or trim([" & cmbGender.SelectedItem & "]) NOT IN ('F','M') or trim([" & cmbJG.SelectedItem & "]) IN ('')) and (trim([" & cmbRace.SelectedItem & "]) NOT IN ('') or trim([" & cmbGender.SelectedItem & "]) NOT IN ('') or trim([" & cmbJG.SelectedItem & "]) NOT IN ('')))" & strFilter).Length <> 0 Then
                     If bPromotion Then
-                        MsgBox("You must know the race, gender and job group of everyone promoted.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group of everyone promoted."))
                     Else
-                        MsgBox("You must know the race, gender and job group information of all employees.")
+                        Me.Invoke(Sub() MsgBox("You must know the race, gender and job group information of all employees."))
                     End If
                     Return
                 End If
@@ -102,7 +102,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
 
                     ' Stop if we are told to stop
                     If myImportProgress.Stopped Then
-                        MsgBox("The import process has been aborted")
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
                         Return
                     End If
 
@@ -268,18 +268,18 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
                             AAPFunctions.UpdatePromotionsJGData85(rowJG, headpromotion, head, strt)
                         End If
                     End If
-                    myImportProgress.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() myImportProgress.pbImportProgress.PerformStep())
                 Next
             End If
             ' Also shown when there is no job group table and so nothing was imported.
-            MsgBox("The import process has completed successfully")
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
+            Me.Invoke(Sub() MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception"))
         Finally
             ' Runs on every Return inside the Try as well, so the progress form is closed on each
             ' exit path.
-            myImportProgress.Close()
+            If myImportProgress IsNot Nothing Then Me.Invoke(Sub() myImportProgress.Close())
             myImportProgress = Nothing
             Control.CheckForIllegalCrossThreadCalls = True
         End Try

@@ -244,6 +244,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
         End If
 
         ' The dialog reference is dropped whether or not the import succeeded.
+        frmImportPromotions.Dispose()
         frmImportPromotions = Nothing
         log.Debug("<<")
     End Sub
