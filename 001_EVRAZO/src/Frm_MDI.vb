@@ -404,6 +404,7 @@ new_aap:
                     GlobalForm.DotNetBarManager1.GetItem("menu_SaveAAP").Enabled = True
                     GlobalForm.DotNetBarManager1.GetItem("menu_RenameAAP").Enabled = True
                     GlobalForm.DotNetBarManager1.GetItem("menu_GoTo").Enabled = True
+                    GlobalForm.DotNetBarManager1.GetItem("menu_Report").Enabled = Not REGISTRY.AAP_Registry.RenewStatus
                     GlobalForm.DotNetBarManager1.GetItem("menu_Help").Enabled = True
 
                     Dim Objframe As New Frm_PreliminaryData()
@@ -479,8 +480,8 @@ new_aap:
             log.Debug(">>")
 
         ElseIf (item.Name = "menu_Exit") Then
-            ' The flag is set before Application.Exit. The Closing handler sets it again when exit
-            ' closes this form.
+            ' The flag is set before Application.Exit, so the Closing handler does not start the exit
+            ' again when exit closes this form.
             isTimeToExitTheApplication = True
 
             Application.Exit()
@@ -1415,10 +1416,19 @@ new_aap:
         Next
     End Sub
     Private Sub Frm_MDI_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' The exit starts once: Mono's Application.Exit raises Closing of this form again, and the
+        ' callers that set the flag have started it already. An exit from the licence forms comes
+        ' while Load runs START; Mono would dispose this form inside its Load and Application.Run
+        ' would then fail on it, so the program ends there.
+        If isTimeToExitTheApplication AndAlso APPLICATION_LOAD.Application_Start Then Environment.Exit(0)
+        If isTimeToExitTheApplication Then Exit Sub
         isTimeToExitTheApplication = True
         ' Closing the main window ends the whole application, including any dialogs or child forms
         ' still open.
         Application.Exit()
+        ' Application.Exit has closed this form already; on Mono the close that raised this event
+        ' would go on to raise Closed of its disposed children.
+        e.Cancel = True
 
     End Sub
 

@@ -41,7 +41,7 @@ Public Class Frm_OpenExistingAAP
                     End If
                     Frm_MDI.GlobalForm.DotNetBarManager1.GetItem("menu_Help").Enabled = True
                     For Each child As Form In Frm_MDI.GlobalForm.MdiChildren
-                        child.Close()
+                        CloseDisabled(child)
                     Next
                     Dim frm As Frm_WelcomeScreen = New Frm_WelcomeScreen()
                     frm.MdiParent = Frm_MDI.GlobalForm
@@ -56,6 +56,8 @@ Public Class Frm_OpenExistingAAP
                     ' Set before Show, because Show runs the new form's Load.
                     Fill_Data = True
                     AAP_Frm.Show()
+                    ' The file dialog has disabled this form, and Mono ignores Close() on a disabled form.
+                    Me.Enabled = True
                     Me.Close()
                 Else
                     MsgBox("Not a valid database file.", MsgBoxStyle.Critical, "EVRAZO")
@@ -138,7 +140,7 @@ Public Class Frm_OpenExistingAAP
     Private Sub lst_OpenExisting_DoubleClick(sender As Object, e As EventArgs) Handles lst_OpenExisting.DoubleClick
         log.Debug(">>")
         For Each child As Form In Frm_MDI.GlobalForm.MdiChildren
-            child.Close()
+            CloseDisabled(child)
         Next
         Frm_MDI.New_AAP = False
         Open()
@@ -191,6 +193,19 @@ Public Class Frm_OpenExistingAAP
         log.Debug("<<")
     End Sub
 
+    ''' <summary>
+    ''' Closes a child of the main window while a modal dialog is up. Mono disables the other forms
+    ''' during a modal dialog and ignores Close() on a disabled form, so the child and the main
+    ''' window are enabled for the close and the main window is then set back.
+    ''' </summary>
+    Private Sub CloseDisabled(ByVal frm As Form)
+        Dim mdiEnabled As Boolean = Frm_MDI.GlobalForm.Enabled
+        Frm_MDI.GlobalForm.Enabled = True
+        frm.Enabled = True
+        frm.Close()
+        Frm_MDI.GlobalForm.Enabled = mdiEnabled
+    End Sub
+
     Private Sub lst_OpenExisting_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lst_OpenExisting.SelectedIndexChanged
         log.Debug(">>")
         ' Open can be clicked only while a list entry is selected.
@@ -217,7 +232,7 @@ Public Class Frm_OpenExistingAAP
     Private Sub pictureBoxOpen_Click(sender As Object, e As EventArgs) Handles pictureBoxOpen.Click
         log.Debug(">>")
         For Each child As Form In Frm_MDI.GlobalForm.MdiChildren
-            child.Close()
+            CloseDisabled(child)
         Next
         Frm_MDI.New_AAP = False
         Open()

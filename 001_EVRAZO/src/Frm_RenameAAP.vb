@@ -23,7 +23,7 @@ Public Class Frm_RenameAAP
             If txt_NewAAPName.Text.Length > 0 Then
                 ' The folder part keeps everything up to and including the last "\" or "/", e.g.
                 ' "dir\old.aap" gives "dir\".
-                If Not IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text) Then
+                If Not IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap") Then
                     AAPFunctions.UpdateAAPNAME(txt_NewAAPName.Text)
                     AAPSUBDB.Update_AAPName_SubAAPLocation(oldAAPName, txt_NewAAPName.Text, Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
                     If IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap") Then

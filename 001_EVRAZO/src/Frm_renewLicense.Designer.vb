@@ -95,7 +95,6 @@ Partial Class Frm_renewLicense
         'Btn_Close
         '
         Me.Btn_Close.BackColor = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(243, Byte), Integer), CType(CType(244, Byte), Integer))
-        Me.Btn_Close.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Btn_Close.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Btn_Close.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Btn_Close.ForeColor = System.Drawing.SystemColors.ControlText

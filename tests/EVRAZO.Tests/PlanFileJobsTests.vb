@@ -48,6 +48,22 @@ Public Class PlanFileJobsTests
     End Sub
 
     <Fact>
+    Public Sub Rename_onto_another_plan_of_the_folder_is_refused_and_renames_nothing()
+        EVRAZO.Frm_MDI.Period_id = 1
+        Dim other As String = Plan(folder, "PlanOne")
+        Dim open As String = Plan(folder, "PlanRenamed")
+        EVRAZO.Frm_MDI.DB_LOCATION = open
+        Using frm As New EVRAZO.Frm_RenameAAP(), boxes As New MsgBoxes(DialogResult.No)
+            Find(Of TextBox)(frm, "txt_NewAAPName").Text = "PlanOne"
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(Of Button)(frm, "btn_Rename"), {EventArgs.Empty})
+            Assert.Equal({"You Cannot rename this AAP because a AAP with this name is already present. "}, boxes.Texts)
+        End Using
+        Assert.Equal(open, EVRAZO.Frm_MDI.DB_LOCATION)
+        Assert.Equal("PlanRenamed", New EVRAZO.FUNCTIONS.AAP_Functions(1, open).Get_AAPName())
+        Assert.Equal("PlanOne", New EVRAZO.FUNCTIONS.AAP_Functions(1, other).Get_AAPName())
+    End Sub
+
+    <Fact>
     Public Sub Delete_lists_the_plans_of_the_documents_folder_by_name()
         Directory.CreateDirectory(plans)
         Dim name As String = "T" & Guid.NewGuid().ToString("N").Substring(0, 12)

@@ -120,6 +120,50 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub Main_window_closed_while_the_exit_is_under_way_does_not_start_the_exit_again()
+        Dim mdi As EVRAZO.Frm_MDI = Start()
+        Using other As New Form()
+            other.Show()
+            ' As File > Exit and the login forms set it before Application.Exit, which then closes the main window.
+            EVRAZO.Frm_MDI.isTimeToExitTheApplication = True
+            Try
+                mdi.Close()
+            Finally
+                EVRAZO.Frm_MDI.isTimeToExitTheApplication = False
+            End Try
+            Assert.True(mdi.IsDisposed)
+            Assert.False(other.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Trial_on_the_renewal_form_of_an_expired_licence_goes_on_as_the_expired_copy()
+        ' An expired licence, stored as the licence tests store one (dates in the past).
+        Dim enc As New EVRAZO.ENCRYPTION.Encryption()
+        Dim day = Function(d As Integer) Date.Today.AddDays(d).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+        Dim hadSetup As Boolean = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\EvraZoSetup") IsNot Nothing
+        Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\EvraZoSetup\EVRAZO")
+            k.SetValue("AAPSD", enc.EncodeEncryption(day(-400)))
+            k.SetValue("AAPED", enc.EncodeEncryption(day(-30)))
+            k.SetValue("AAPCD", enc.EncodeEncryption(day(-31)))
+            k.SetValue("AAPSK", enc.EncodeEncryption("0000000000000000"))
+            k.SetValue("AAPLT", enc.EncodeEncryption("Acme"))
+        End Using
+        Try
+            Assert.Equal("RENEWLICENSE", New EVRAZO.REGISTRY.AAP_Registry().REGISTRY_STATUS())
+            Using renew As New EVRAZO.Frm_renewLicense()
+                Assert.Equal(1, Answering("Frm_renewLicense", Sub(f) Find(Of Button)(f, "Btn_Close").PerformClick(), Sub() renew.ShowDialog()))
+            End Using
+            Assert.True(EVRAZO.REGISTRY.AAP_Registry.RenewStatus)
+            Assert.False(EVRAZO.Frm_MDI.isTimeToExitTheApplication)
+        Finally
+            EVRAZO.REGISTRY.AAP_Registry.RenewStatus = False
+            EVRAZO.Frm_MDI.isTimeToExitTheApplication = False
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(If(hadSetup, "SOFTWARE\EvraZoSetup\EVRAZO", "SOFTWARE\EvraZoSetup"), False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Login_refuses_a_wrong_password_and_opens_the_last_registered_plan()
         Dim plan() As String = Registered("Plan A", "Plan B")
         Dim mdi As EVRAZO.Frm_MDI = Start()
