@@ -1298,24 +1298,24 @@ Public Class Frm_CensusDatabase
         Dim bIsExternalDBBlank As Boolean = False
         Dim bIsCensusAreaAdded As Boolean = False
         Dim isDifferent As Boolean = False
-        ' This runs on the worker thread started by SaveData and touches the progress form
-        ' directly. SaveData turns off cross-thread checks for that.
-        frmSaveProgress.pbImportProgress.Minimum = 0
-        frmSaveProgress.pbImportProgress.Maximum = dt.Rows.Count
-        frmSaveProgress.pbImportProgress.Step = 1
+        ' This runs on the worker thread started by SaveData and hands the progress form to the
+        ' UI thread through Invoke.
+        Me.Invoke(Sub() frmSaveProgress.pbImportProgress.Minimum = 0)
+        Me.Invoke(Sub() frmSaveProgress.pbImportProgress.Maximum = dt.Rows.Count)
+        Me.Invoke(Sub() frmSaveProgress.pbImportProgress.Step = 1)
         For Each workRow As DataRow In dt.Rows
             ' Stopped is checked once per row, so an abort takes effect between rows. Rows already
             ' written stay in the database.
             If frmSaveProgress.Stopped Then
                 Me.Invoke(Sub() MsgBox("The saving process has been aborted"))
-                frmSaveProgress.Close()
+                Me.Invoke(Sub() frmSaveProgress.Close())
                 Exit Sub
             End If
             'First we need to find the current item
             If workRow("strArea").ToString.Trim = "" Then
                 If Me.Invoke(Function() MsgBox("The job group panel " & workRow("JobGroup").ToString & " contains one or more empty census areas. Do you wish to ignore them ?", MsgBoxStyle.YesNo, "Message")) = MsgBoxResult.No Then
                     Me.Invoke(Sub() MsgBox("The saving process has been aborted"))
-                    frmSaveProgress.Close()
+                    Me.Invoke(Sub() frmSaveProgress.Close())
                     Exit Sub
                 End If
             Else
@@ -1405,11 +1405,11 @@ Public Class Frm_CensusDatabase
             End If
             ' Progress also advances for skipped rows, so the bar reaches dt.Rows.Count at the
             ' end.
-            frmSaveProgress.pbImportProgress.PerformStep()
+            Me.Invoke(Sub() frmSaveProgress.pbImportProgress.PerformStep())
         Next
         ' Closing the dialog ends ShowDialog in SaveData and lets it continue.
         Me.Invoke(Sub() MsgBox("Your work has been saved."))
-        frmSaveProgress.Close()
+        Me.Invoke(Sub() frmSaveProgress.Close())
         log.Debug("<<")
     End Sub
 
@@ -1463,8 +1463,8 @@ Public Class Frm_CensusDatabase
     Private Sub SaveData()
         log.Debug(">>")
         Try
-            ' The worker thread updates the progress bar and closes the dialog from outside the UI
-            ' thread. The check is turned back on after the dialog returns.
+            ' The worker thread hands the progress bar and the dialog's Close to the UI thread. The
+            ' check is turned back on after the dialog returns.
             Control.CheckForIllegalCrossThreadCalls = False
             ' frmSaveProgress has to exist before the thread starts, because the worker reads it
             ' at once.
@@ -1740,6 +1740,7 @@ Public Class Frm_CensusDatabase
         import.Owner = Me
         import.strCensusSource = Me.txt_Censource.Text
         import.ShowDialog()
+        import.Dispose()
         ' After an import, the form is replaced by a new instance so Load reads the imported data
         ' again. Unsaved edits here are not carried into the new form.
         If import.bImported = True Then

@@ -261,6 +261,7 @@ Partial Public Class Frm_EmployeeDatabase
         Try
             Dim import As New FrmImportEmployeeDatabase
             import.ShowDialog(Me)
+            import.Dispose()
             Load_Employees()
             Clear_Fields()
         Catch ex As Exception

@@ -46,7 +46,7 @@ Public Class Frm_Table_Contents
 
     Private Sub ThreadTask()
         System.Threading.Thread.Sleep(100)
-        grid_TOC.Invalidate()
+        If Me.IsHandleCreated Then Me.BeginInvoke(Sub() grid_TOC.Invalidate())
     End Sub
 
     ''' <summary>

@@ -557,8 +557,8 @@ Public Class frmImportCensus
         log.Debug(">>")
 
         Try
-            ' The worker thread reads tvCensus and drives the progress bar, so the cross-thread
-            ' check is turned off until the end of the method.
+            ' The worker thread reads tvCensus and hands the progress bar, its message boxes and
+            ' Close to the UI thread; the cross-thread check is off until the end of the method.
             System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
             Dim jobIdx As Integer
             Dim maxcen As Integer
@@ -578,12 +578,12 @@ Public Class frmImportCensus
             ReDim fld(11)
             ReDim fldact(29)
 
-            frmImportProg.pbImportProgress.Minimum = 0
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Minimum = 0)
             ' There is one step per pair of database job group and source job group; for example,
             ' 4 database groups and 5 source groups give 20 steps. PerformStep runs even when a
             ' pair has no checked area.
-            frmImportProg.pbImportProgress.Maximum = tvCensus.Nodes(0).Nodes.Count * lstDBJobGroups.Items.Count
-            frmImportProg.pbImportProgress.Step = 1
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Maximum = tvCensus.Nodes(0).Nodes.Count * lstDBJobGroups.Items.Count)
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Step = 1)
 
             bImported = True
 
@@ -600,8 +600,8 @@ Public Class frmImportCensus
                     ' This is checked once per source job group, so a stop request takes effect
                     ' only after that group's areas are written.
                     If frmImportProg.Stopped Then
-                        MsgBox("The import process has been aborted")
-                        frmImportProg.Close()
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
+                        Me.Invoke(Sub() frmImportProg.Close())
                         Exit Sub
                     End If
 
@@ -646,8 +646,8 @@ Public Class frmImportCensus
                                     ' block of nine in fldact. A fourth row ends the whole import
                                     ' with this message.
                                     If ic > 2 Then
-                                        MsgBox("Your census data is not properly arranged. Please review instructions, then import.")
-                                        frmImportProg.Close()
+                                        Me.Invoke(Sub() MsgBox("Your census data is not properly arranged. Please review instructions, then import."))
+                                        Me.Invoke(Sub() frmImportProg.Close())
                                         Exit Sub
                                     End If
 
@@ -699,8 +699,8 @@ Public Class frmImportCensus
                                 ic = 0
                                 For Each dr As DataRow In dCurrentRows
                                     If ic > 2 Then
-                                        MsgBox("Your census data is not properly arranged. Please review instructions, then import.")
-                                        frmImportProg.Close()
+                                        Me.Invoke(Sub() MsgBox("Your census data is not properly arranged. Please review instructions, then import."))
+                                        Me.Invoke(Sub() frmImportProg.Close())
                                         Exit Sub
                                     End If
 
@@ -754,20 +754,20 @@ Public Class frmImportCensus
                         End If
                     Next
 
-                    frmImportProg.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() frmImportProg.pbImportProgress.PerformStep())
                 Next
             Next
 
-            MsgBox("The import process has completed successfully")
-            frmImportProg.Close()
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
+            Me.Invoke(Sub() frmImportProg.Close())
         Catch ex As InvalidCastException
             log.Error("", ex)
-            MsgBox("There is an error in the Excel data file. Please fix it and re-import the data.")
-            frmImportProg.Close()
+            Me.Invoke(Sub() MsgBox("There is an error in the Excel data file. Please fix it and re-import the data."))
+            Me.Invoke(Sub() frmImportProg.Close())
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
-            frmImportProg.Close()
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
+            Me.Invoke(Sub() frmImportProg.Close())
         End Try
 
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = True
@@ -798,9 +798,9 @@ Public Class frmImportCensus
             ReDim fld(11)
             ReDim fldact(29)
 
-            frmImportProg.pbImportProgress.Minimum = 0
-            frmImportProg.pbImportProgress.Maximum = tvCensus.Nodes(0).Nodes.Count * lstDBJobGroups.Items.Count
-            frmImportProg.pbImportProgress.Step = 1
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Minimum = 0)
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Maximum = tvCensus.Nodes(0).Nodes.Count * lstDBJobGroups.Items.Count)
+            Me.Invoke(Sub() frmImportProg.pbImportProgress.Step = 1)
 
             bImported = True
 
@@ -812,8 +812,8 @@ Public Class frmImportCensus
 
                 For Each n1 As TreeNode In tvCensus.Nodes(0).Nodes
                     If frmImportProg.Stopped Then
-                        MsgBox("The import process has been aborted")
-                        frmImportProg.Close()
+                        Me.Invoke(Sub() MsgBox("The import process has been aborted"))
+                        Me.Invoke(Sub() frmImportProg.Close())
                         Exit Sub
                     End If
 
@@ -891,16 +891,16 @@ Public Class frmImportCensus
 
                     Next
 
-                    frmImportProg.pbImportProgress.PerformStep()
+                    Me.Invoke(Sub() frmImportProg.pbImportProgress.PerformStep())
                 Next
             Next
 
-            MsgBox("The import process has completed successfully")
-            frmImportProg.Close()
+            Me.Invoke(Sub() MsgBox("The import process has completed successfully"))
+            Me.Invoke(Sub() frmImportProg.Close())
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
-            frmImportProg.Close()
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
+            Me.Invoke(Sub() frmImportProg.Close())
         End Try
 
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = True

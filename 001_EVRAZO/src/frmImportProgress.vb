@@ -279,8 +279,8 @@ Public Class frmImportProgress
 
     Private Sub ImportData()
         log.Debug(">>")
-        ' The worker sets Me.Text, the progress bar and Close directly, which needs the
-        ' cross-thread check switched off.
+        ' The worker hands Me.Text, the progress bar, its message boxes and Close to the UI thread
+        ' through Invoke; the cross-thread check is off while it runs.
         Control.CheckForIllegalCrossThreadCalls = False
 
         Dim strError As String
@@ -330,12 +330,12 @@ Public Class frmImportProgress
             Db_Conn.command_text("Select RowID,EmpID,Emp_JobTitle,Emp_JobGroupCode from tblEmployee order by EmpID asc", True)
             Dim rs_Employee_Temp As DataSet = Db_Conn.execute_dataset("temp")
 
-            Me.Text = "Import progress - Validate source data"
+            Me.Invoke(Sub() Me.Text = "Import progress - Validate source data")
             '-----   Step one:  checks to see if all the data in the excel sheet are valid.
             For index = 0 To tblSource.Rows.Count - 1
                 If bStop Then
-                    MsgBox("The import operation has been aborted")
-                    Me.Close()
+                    Me.Invoke(Sub() MsgBox("The import operation has been aborted"))
+                    Me.Invoke(Sub() Me.Close())
                     Exit Sub
                 End If
                 ' A row counts as empty only when every mapped cell is blank or null. Empty rows
@@ -411,13 +411,13 @@ Public Class frmImportProgress
                 Else
                     intEmpty += 1
                 End If
-                pbImportProgress.PerformStep()
+                Me.Invoke(Sub() pbImportProgress.PerformStep())
             Next
 
             '-----   if there are any errors in data, then STOP and leave function.
             If colErrors.Count > 0 Then
-                MsgBox("Your data is invalid. See import status section for details. Please correct your data before importing it.")
-                Me.Close()
+                Me.Invoke(Sub() MsgBox("Your data is invalid. See import status section for details. Please correct your data before importing it."))
+                Me.Invoke(Sub() Me.Close())
                 Exit Sub
             End If
 
@@ -444,13 +444,13 @@ Public Class frmImportProgress
 
             Dim strCensusSource As String = AAPFunction.Census_Source_Data
 
-            Me.Text = "Import progress - Import data"
+            Me.Invoke(Sub() Me.Text = "Import progress - Import data")
             ' The bar is reused for the second pass, stepping once per source row in each pass.
-            pbImportProgress.Value = 0
+            Me.Invoke(Sub() pbImportProgress.Value = 0)
             For index = 0 To tblSource.Rows.Count - 1
                 If bStop Then
-                    MsgBox("The import operation has been aborted")
-                    Me.Close()
+                    Me.Invoke(Sub() MsgBox("The import operation has been aborted"))
+                    Me.Invoke(Sub() Me.Close())
                     Exit Sub
                 End If
                 _Empty = True
@@ -711,7 +711,7 @@ Public Class frmImportProgress
                     End If
 
                 End If
-                pbImportProgress.PerformStep()
+                Me.Invoke(Sub() pbImportProgress.PerformStep())
 
             Next
 
@@ -727,12 +727,12 @@ Public Class frmImportProgress
             ' Updates the Fields 89 in the database and reclassifies promotions and transfers
             AAPFunction.UpdateDataStep89()
 
-            Me.Close()
+            Me.Invoke(Sub() Me.Close())
 
         Catch ex As Exception
             log.Error("", ex)
-            MsgBox(ex.Message, , "Exception")
-            Me.Close()
+            Me.Invoke(Sub() MsgBox(ex.Message, , "Exception"))
+            Me.Invoke(Sub() Me.Close())
         End Try
 
         Control.CheckForIllegalCrossThreadCalls = True
