@@ -27,9 +27,11 @@ Public Class APPLICATION_LOAD
             If objRegistry.REGISTRY_STATUS() = "RENEWLICENSE" Then
                 Dim obj_renewLicense As New Frm_renewLicense
                 obj_renewLicense.ShowDialog()
+                obj_renewLicense.Dispose()
             ElseIf objRegistry.REGISTRY_STATUS() <> "REGISTEROK" Then
                 Dim obj_keyRegister As New Frm_KeyRegister
                 obj_keyRegister.ShowDialog()
+                obj_keyRegister.Dispose()
             End If
             If Frm_MDI.isTimeToExitTheApplication Then Exit Sub
 

@@ -628,6 +628,7 @@ Public Class FrmImportEmployeeDatabase
                     Next
                     txtState.Text += strError
                 End If
+                frmProgress.Dispose()
             Else
                 MsgBox("A fatal error has occurred while importing data")
             End If

@@ -150,6 +150,7 @@ Public Class Frm_ActionOrientedPrograms
         log.Debug(">>")
         Dim FWriteUp As New Frm_ActionOrientedProgramWriteUp
         FWriteUp.ShowDialog(Me)
+        FWriteUp.Dispose()
         log.Debug("<<")
     End Sub
 

@@ -1475,6 +1475,7 @@ Public Class Frm_CensusDatabase
             ' ShowDialog blocks here until the worker closes the dialog, so callers continue only
             ' after the save has ended or been aborted.
             frmSaveProgress.ShowDialog()
+            frmSaveProgress.Dispose()
             frmSaveProgress = Nothing
             ' A blank source is not written by this method.
             If Me.txt_Censource.Text.Trim.Length > 0 Then

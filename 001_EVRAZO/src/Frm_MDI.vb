@@ -269,6 +269,7 @@ new_aap:
         ElseIf (item.Name = "menu_OpenAAP") Then
             Dim openExistingAAP As New Frm_OpenExistingAAP
             openExistingAAP.ShowDialog()
+            openExistingAAP.Dispose()
             log.Debug(">>")
 
         ElseIf (item.Name = "menu_SaveAAP") Then
@@ -352,6 +353,7 @@ new_aap:
 
             Dim OpenEXistingAAP As New Frm_RenameAAP
             OpenEXistingAAP.ShowDialog()
+            OpenEXistingAAP.Dispose()
             log.Debug(">>")
 
         ElseIf (item.Name = "btnOpenDemoAAP") Then
@@ -419,6 +421,7 @@ new_aap:
         ElseIf (item.Name = "menu_Password") Then
             Dim OpenEXistingAAP As New Frm_UpdatePassword
             OpenEXistingAAP.ShowDialog()
+            OpenEXistingAAP.Dispose()
             log.Debug(">>")
 
         ElseIf (item.Name = "menu_DeleteAAP") Then
@@ -433,6 +436,7 @@ new_aap:
 
             Dim DeleteExistingAAP As New Frm_DeleteExistingAAP
             DeleteExistingAAP.ShowDialog()
+            DeleteExistingAAP.Dispose()
 
             ' File.Exists gives False for Nothing, so this branch also runs when no plan was open.
             ' Otherwise it runs when the dialog removed the current plan.
@@ -462,6 +466,7 @@ new_aap:
                     GlobalForm.DotNetBarManager1.GetItem("menu_Help").Enabled = True
                     Dim OpenEXistingAAP As New Frm_OpenExistingAAP
                     OpenEXistingAAP.ShowDialog()
+                    OpenEXistingAAP.Dispose()
                 End If
                 log.Debug(">>")
             Else
@@ -1107,6 +1112,7 @@ new_aap:
                 If (Not (DB_LOCATION Is Nothing)) Then
                     Dim PrintAll As New Frm_Report_All_Steps
                     PrintAll.ShowDialog()
+                    PrintAll.Dispose()
                 Else
                     System.Windows.Forms.MessageBox.Show("Please open an AAP first")
                 End If
@@ -1121,6 +1127,7 @@ new_aap:
 
                 Dim TechSupport As New Frm_TechSupport
                 TechSupport.ShowDialog()
+                TechSupport.Dispose()
                 log.Debug(">>")
 
 
@@ -1171,14 +1178,17 @@ new_aap:
                 If (obj_Registry.REGISTRY_STATUS() = "KEYREGISTER") Then
                     Dim obj_keyRegister As New Frm_KeyRegister
                     obj_keyRegister.ShowDialog()
+                    obj_keyRegister.Dispose()
                     log.Debug(">>")
                 ElseIf (obj_Registry.REGISTRY_STATUS() = "RENEWLICENSE") Then
                     Dim obj_renewLicense As New Frm_renewLicense
                     obj_renewLicense.ShowDialog()
+                    obj_renewLicense.Dispose()
                     log.Debug(">>")
                 Else
                     Dim obj_keyRegister As New Frm_KeyRegister
                     obj_keyRegister.ShowDialog()
+                    obj_keyRegister.Dispose()
                     log.Debug(">>")
                     Exit Sub
 
@@ -1187,6 +1197,7 @@ new_aap:
             ElseIf (item.Name = "menu_AboutUs") Then
                 Dim objAboutUs As New Frm_About
                 objAboutUs.ShowDialog()
+                objAboutUs.Dispose()
 
                 log.Debug(">>")
 

@@ -98,6 +98,7 @@ BACK:
 
         Dim openAAP As New Frm_OpenExistingAAP
         openAAP.ShowDialog()
+        openAAP.Dispose()
 
         log.Debug("<<")
     End Sub
@@ -118,6 +119,7 @@ BACK:
         If Frm_MDI.DB_LOCATION IsNot Nothing Then
             Dim printDialog = New Frm_Report_All_Steps()
             printDialog.ShowDialog()
+            printDialog.Dispose()
         Else
             MessageBox.Show("Please open an AAP first")
         End If
@@ -130,6 +132,7 @@ BACK:
 
         Dim aboutAPP As New Frm_About
         aboutAPP.ShowDialog()
+        aboutAPP.Dispose()
 
         log.Debug("<<")
     End Sub

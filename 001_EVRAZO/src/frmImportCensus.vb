@@ -1082,6 +1082,7 @@ Public Class frmImportCensus
                 Dim t = New Threading.Thread(AddressOf ImportCensusData)
                 t.Start()
                 frmImportProg.ShowDialog()
+                frmImportProg.Dispose()
                 frmImportProg = Nothing
             Else
                 If isExcelDataReader = False Then
@@ -1096,6 +1097,7 @@ Public Class frmImportCensus
                 Dim t = New Threading.Thread(AddressOf ImportCensusDataFile)
                 t.Start()
                 frmImportProg.ShowDialog()
+                frmImportProg.Dispose()
                 frmImportProg = Nothing
             End If
         Catch ex As Exception

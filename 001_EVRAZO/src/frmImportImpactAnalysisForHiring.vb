@@ -765,6 +765,7 @@ Public Class frmImportImpactAnalysisForHiring
                 Dim importThread As New Threading.Thread(ImportProc)
                 importThread.Start()
                 frmImportProg.ShowDialog()
+                frmImportProg.Dispose()
                 frmImportProg = Nothing
             End If
 
