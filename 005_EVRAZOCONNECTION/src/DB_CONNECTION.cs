@@ -35,8 +35,8 @@ namespace EVRAZO_CONNECTION
             DB_LOCATION = DBLOCATION;
             CREATENEW = false;
             CHECK_DB_FILE_LOCATION();
-            // CHKLOCATION is never set true anywhere in this class, so this exit branch never
-            // runs.
+            // CHKLOCATION is set true when the file is missing and no new one is created, so this
+            // exit branch runs then.
             if (CHKLOCATION)
             {
                 Dispose();
@@ -81,6 +81,10 @@ namespace EVRAZO_CONNECTION
                     catalog.Create(CONNECTIONSTRING);
                     CONNECTION = new OleDbConnection(CONNECTIONSTRING);
                     COMMAND = CONNECTION.CreateCommand();
+                }
+                else
+                {
+                    CHKLOCATION = true;
                 }
             }
         }

@@ -37,6 +37,12 @@ Public Class PlanFileJobsTests
     Public Sub Rename_keeps_the_plan_in_its_folder()
         EVRAZO.Frm_MDI.Period_id = 1
         EVRAZO.Frm_MDI.DB_LOCATION = Plan(folder, "Old")
+        ' The rename also updates the main database, which the program creates at start.
+        Dim appPath As String = Application.UserAppDataPath.Replace(Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), "")
+        If Not File.Exists(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap")) Then
+            Call New EVRAZO.MAINDATABASE.AAP_FIRST_RUN(appPath).Create_Main_Database()
+            made.Add(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap"))
+        End If
         Using frm As New EVRAZO.Frm_RenameAAP(), boxes As New MsgBoxes()
             Find(Of TextBox)(frm, "txt_NewAAPName").Text = "New"
             GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(Of Button)(frm, "btn_Rename"), {EventArgs.Empty})
