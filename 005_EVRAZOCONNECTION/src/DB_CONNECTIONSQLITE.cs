@@ -68,6 +68,10 @@ namespace EVRAZO_CONNECTION
                     CONNECTION = new SQLiteConnection(CONNECTIONSTRING);
                     COMMAND = CONNECTION.CreateCommand();
                 }
+                else
+                {
+                    CHKLOCATION = true;
+                }
             }
         }
 
@@ -94,9 +98,11 @@ namespace EVRAZO_CONNECTION
                 if (CONNECTION.State != ConnectionState.Closed)
                 {
                     CONNECTION.Close();
-                    // The connection is disposed after every call. Whether the same object can be
-                    // reopened by the next call depends on the provider.
+                    // The connection is disposed after every call, and a fresh one is created for
+                    // the next call.
                     CONNECTION.Dispose();
+                    CONNECTION = new SQLiteConnection(CONNECTIONSTRING);
+                    COMMAND.Connection = CONNECTION;
                 }
             }
             catch (Exception ex)
