@@ -2,7 +2,6 @@ using System;
 using System.Data;
 using Jet.OleDb;
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace EVRAZO_CONNECTION
 {
@@ -39,13 +38,10 @@ namespace EVRAZO_CONNECTION
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception x = ex;
                 // On failure the caller gets null, not an empty DataSet, and the user has already
                 // been shown a message box.
                 DS = null;
-                Interaction.MsgBox("While populating the record from the database following error occurred :" + x.Message, MsgBoxStyle.Critical, "EVRAZO");
-                ProjectData.ClearProjectError();
+                Interaction.MsgBox("While populating the record from the database following error occurred :" + ex.Message, MsgBoxStyle.Critical, "EVRAZO");
             }
             finally
             {
@@ -72,10 +68,7 @@ namespace EVRAZO_CONNECTION
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception x = ex;
-                Interaction.MsgBox("While inserting the record to the database following error occurred : " + x.Message, MsgBoxStyle.OkOnly, null);
-                ProjectData.ClearProjectError();
+                Interaction.MsgBox("While inserting the record to the database following error occurred : " + ex.Message, MsgBoxStyle.OkOnly, null);
             }
             finally
             {
@@ -99,10 +92,7 @@ namespace EVRAZO_CONNECTION
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception x = ex;
-                Interaction.MsgBox("While deleting the record to the database following error occurred : " + x.Message, MsgBoxStyle.OkOnly, null);
-                ProjectData.ClearProjectError();
+                Interaction.MsgBox("While deleting the record to the database following error occurred : " + ex.Message, MsgBoxStyle.OkOnly, null);
             }
             finally
             {
@@ -124,10 +114,7 @@ namespace EVRAZO_CONNECTION
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception x = ex;
-                Interaction.MsgBox("While saving the record to the database following error occurred : " + x.Message, MsgBoxStyle.OkOnly, null);
-                ProjectData.ClearProjectError();
+                Interaction.MsgBox("While saving the record to the database following error occurred : " + ex.Message, MsgBoxStyle.OkOnly, null);
             }
             finally
             {

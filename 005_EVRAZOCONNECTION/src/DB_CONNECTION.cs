@@ -102,19 +102,14 @@ namespace EVRAZO_CONNECTION
             }
             catch (InvalidOperationException ex)
             {
-                ProjectData.SetProjectError(ex);
-                InvalidOperationException ex2 = ex;
                 if (firstuse)
                 {
                     firstuse = false;
-                    Interaction.MsgBox(ex2.Message, MsgBoxStyle.OkOnly, null);
+                    Interaction.MsgBox(ex.Message, MsgBoxStyle.OkOnly, null);
                 }
-                ProjectData.ClearProjectError();
             }
-            catch (Exception ex3)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex3);
-                ProjectData.ClearProjectError();
             }
         }
 
@@ -127,10 +122,8 @@ namespace EVRAZO_CONNECTION
                     CONNECTION.Close();
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
         }
 
@@ -167,14 +160,11 @@ namespace EVRAZO_CONNECTION
                 Conn_Open();
                 // CloseConnection makes closing the reader close the connection. The caller must
                 // close the reader, and null is returned on failure.
-                OleDbDataReader reader = COMMAND.ExecuteReader(CommandBehavior.CloseConnection);
-                result = reader;
+                result = COMMAND.ExecuteReader(CommandBehavior.CloseConnection);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
                 Conn_Close();
-                ProjectData.ClearProjectError();
             }
             return result;
         }
@@ -190,10 +180,8 @@ namespace EVRAZO_CONNECTION
                 Adapter.Fill(dataset, tableName);
                 result = dataset;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -210,17 +198,14 @@ namespace EVRAZO_CONNECTION
         public object execute_updatedataset(DataTable datatable)
         {
             object result = null;
-            DataSet value = new DataSet();
             try
             {
                 Conn_Open();
                 Adapter.Update(datatable);
-                result = value;
+                result = new DataSet();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -231,22 +216,18 @@ namespace EVRAZO_CONNECTION
 
         public bool execute_non_query()
         {
-            bool b = false;
+            bool changed = false;
             try
             {
                 Conn_Open();
                 // True when at least one row was affected. A statement that affects zero rows
                 // returns false, just like a failure.
-                b = COMMAND.ExecuteNonQuery() != 0;
-                bool result = b;
-                return result;
+                changed = COMMAND.ExecuteNonQuery() != 0;
+                return changed;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                bool result = b;
-                ProjectData.ClearProjectError();
-                return result;
+                return changed;
             }
             finally
             {
@@ -260,22 +241,17 @@ namespace EVRAZO_CONNECTION
         /// </summary>
         public bool execute_non_query(ref string strError)
         {
-            bool b = false;
+            bool changed = false;
             try
             {
                 Conn_Open();
-                b = COMMAND.ExecuteNonQuery() != 0;
-                bool result = b;
-                return result;
+                changed = COMMAND.ExecuteNonQuery() != 0;
+                return changed;
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                bool result = b;
-                strError = ex2.Message;
-                ProjectData.ClearProjectError();
-                return result;
+                strError = ex.Message;
+                return changed;
             }
             finally
             {
@@ -291,13 +267,10 @@ namespace EVRAZO_CONNECTION
                 Conn_Open();
                 // A null result makes ToString throw, and that is caught, so no row and failure
                 // both return null.
-                string text = COMMAND.ExecuteScalar().ToString();
-                result = text;
+                result = COMMAND.ExecuteScalar().ToString();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -317,20 +290,18 @@ namespace EVRAZO_CONNECTION
                 COMMAND.Transaction = oleDbTransaction;
                 // "True" or "False" is returned by affected-row count, and null means the
                 // statement failed and was rolled back.
-                bool v = COMMAND.ExecuteNonQuery() != 0;
+                bool changed = COMMAND.ExecuteNonQuery() != 0;
                 oleDbTransaction.Commit();
-                result = Conversions.ToString(v);
+                result = Conversions.ToString(changed);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
                 if (oleDbTransaction != null)
                 {
                     // The transaction is set on the shared COMMAND and is never cleared, so it
                     // stays attached to later commands.
                     oleDbTransaction.Rollback();
                 }
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -355,15 +326,13 @@ namespace EVRAZO_CONNECTION
                 oleDbTransaction.Commit();
                 result = true;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
                 if (oleDbTransaction != null)
                 {
                     oleDbTransaction.Rollback();
                 }
                 result = false;
-                ProjectData.ClearProjectError();
             }
             finally
             {

@@ -84,10 +84,8 @@ namespace EVRAZO_CONNECTION
                     CONNECTION.Open();
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
         }
 
@@ -105,10 +103,8 @@ namespace EVRAZO_CONNECTION
                     COMMAND.Connection = CONNECTION;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
         }
 
@@ -135,14 +131,11 @@ namespace EVRAZO_CONNECTION
                 Conn_Open();
                 // Closing the reader closes the connection. Conn_Close, which disposes it, runs
                 // only on the failure path here.
-                SQLiteDataReader reader = COMMAND.ExecuteReader(CommandBehavior.CloseConnection);
-                result = reader;
+                result = COMMAND.ExecuteReader(CommandBehavior.CloseConnection);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
                 Conn_Close();
-                ProjectData.ClearProjectError();
             }
             return result;
         }
@@ -158,10 +151,8 @@ namespace EVRAZO_CONNECTION
                 Adapter.Fill(dataset, tableName);
                 result = dataset;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -177,17 +168,14 @@ namespace EVRAZO_CONNECTION
         public object execute_updatedataset(DataTable datatable)
         {
             object result = null;
-            DataSet value = new DataSet();
             try
             {
                 Conn_Open();
                 Adapter.Update(datatable);
-                result = value;
+                result = new DataSet();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -198,21 +186,17 @@ namespace EVRAZO_CONNECTION
 
         public bool execute_non_query()
         {
-            bool b = false;
+            bool changed = false;
             try
             {
                 Conn_Open();
                 // Zero affected rows returns false, the same as a failure.
-                b = COMMAND.ExecuteNonQuery() != 0;
-                bool result = b;
-                return result;
+                changed = COMMAND.ExecuteNonQuery() != 0;
+                return changed;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                bool result = b;
-                ProjectData.ClearProjectError();
-                return result;
+                return changed;
             }
             finally
             {
@@ -222,22 +206,17 @@ namespace EVRAZO_CONNECTION
 
         public bool execute_non_query(ref string strError)
         {
-            bool b = false;
+            bool changed = false;
             try
             {
                 Conn_Open();
-                b = COMMAND.ExecuteNonQuery() != 0;
-                bool result = b;
-                return result;
+                changed = COMMAND.ExecuteNonQuery() != 0;
+                return changed;
             }
             catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                bool result = b;
-                strError = ex2.Message;
-                ProjectData.ClearProjectError();
-                return result;
+                strError = ex.Message;
+                return changed;
             }
             finally
             {
@@ -253,13 +232,10 @@ namespace EVRAZO_CONNECTION
                 Conn_Open();
                 // A missing first column or NULL value makes ToString throw, so the result is
                 // null.
-                string text = COMMAND.ExecuteScalar().ToString();
-                result = text;
+                result = COMMAND.ExecuteScalar().ToString();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
             }
             finally
             {
@@ -280,18 +256,16 @@ namespace EVRAZO_CONNECTION
                 Conn_Open();
                 transaction = CONNECTION.BeginTransaction();
                 COMMAND.Transaction = transaction;
-                bool v = COMMAND.ExecuteNonQuery() != 0;
+                bool changed = COMMAND.ExecuteNonQuery() != 0;
                 transaction.Commit();
-                result = Conversions.ToString(v);
+                result = Conversions.ToString(changed);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
                 if (transaction != null)
                 {
                     transaction.Rollback();
                 }
-                ProjectData.ClearProjectError();
             }
             finally
             {
