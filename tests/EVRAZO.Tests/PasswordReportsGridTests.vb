@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports EVRAZO.MAINDATABASE
 
-''' <summary>Change password, compensation analysis and the grid's combo column (issue 10).</summary>
+''' <summary>Change password, compensation analysis and the grid's combo column.</summary>
 Public Class PasswordReportsGridTests
     Inherits TestPlan
 

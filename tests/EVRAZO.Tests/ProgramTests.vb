@@ -6,7 +6,7 @@ Imports System.Text.RegularExpressions
 Imports DevComponents.DotNetBar
 Imports EVRAZO.MAINDATABASE
 
-''' <summary>Start behind the licence, login, a new plan, the main menus and the workbook imports (issues 7 and 9).</summary>
+''' <summary>Start behind the licence, login, a new plan, the main menus and the workbook imports.</summary>
 Public Class ProgramTests
     Implements IDisposable
 
