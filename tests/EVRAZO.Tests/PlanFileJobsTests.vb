@@ -39,9 +39,10 @@ Public Class PlanFileJobsTests
         EVRAZO.Frm_MDI.DB_LOCATION = Plan(folder, "Old")
         ' The rename also updates the main database, which the program creates at start.
         Dim appPath As String = Application.UserAppDataPath.Replace(Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), "")
-        If Not File.Exists(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap")) Then
+        Dim mainDb As String = Path.Combine(appPath, "Database", "AAP_Maker_Main.aap")
+        If Not File.Exists(mainDb) Then
             Call New EVRAZO.MAINDATABASE.AAP_FIRST_RUN(appPath).Create_Main_Database()
-            made.Add(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap"))
+            made.Add(mainDb)
         End If
         Using frm As New EVRAZO.Frm_RenameAAP(), boxes As New MsgBoxes()
             Find(Of TextBox)(frm, "txt_NewAAPName").Text = "New"
