@@ -204,9 +204,14 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                 frmReport.Show()
             Catch ex As Exception
                 Dim errorMessage As String = ex.Message
-                ' A message is shown only when the error text is recognised as a Crystal Reports
-                ' engine error. Any other exception leaves the handler without a message.
-                If CrystalReportesEngineMessageError(errorMessage) Then MsgBox(PleaseInstallTheCrystalReports(), MsgBoxStyle.OkOnly)
+                ' The install message is shown only when the error text is recognised as a Crystal
+                ' Reports engine error. Any other exception is logged and its message is shown.
+                If CrystalReportesEngineMessageError(errorMessage) Then
+                    MsgBox(PleaseInstallTheCrystalReports(), MsgBoxStyle.OkOnly)
+                Else
+                    log.Error(ex.ToString())
+                    MsgBox(errorMessage, MsgBoxStyle.OkOnly)
+                End If
             End Try
         Else
             ' The path in this message uses single backslashes, while the check above uses doubled
@@ -229,7 +234,12 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                 frmReport.Show()
             Catch ex As Exception
                 Dim errorMessage As String = ex.Message
-                If CrystalReportesEngineMessageError(errorMessage) Then MsgBox(PleaseInstallTheCrystalReports(), MsgBoxStyle.OkOnly)
+                If CrystalReportesEngineMessageError(errorMessage) Then
+                    MsgBox(PleaseInstallTheCrystalReports(), MsgBoxStyle.OkOnly)
+                Else
+                    log.Error(ex.ToString())
+                    MsgBox(errorMessage, MsgBoxStyle.OkOnly)
+                End If
             End Try
         Else
             MsgBox("File '" & Application.StartupPath & "\images\blank.gif' does not exist at its original location. Please restart application.", MsgBoxStyle.OkOnly)
