@@ -149,6 +149,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 
             lbl_Male_ApplicantPool.Text = DRHiring("Applicant_Pool_Male")
             lbl_female_ApplicantPool.Text = DRHiring("Applicant_Pool_Females")
+            lbl_Sunknown_ApplicantPool.Text = "N/A"
             lbl_NonMin_ApplicantPool.Text = DRHiring("Applicant_Pool_NonMinorities")
             lbl_Min_ApplicantPool.Text = DRHiring("Applicant_Pool_Minorities")
             lbl_Runknown_ApplicantPool.Text = DRHiring("Applicant_Pool_RaceUnknown")
@@ -170,6 +171,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             lbl_Female_FisherExactTest.Text = "N/A"
             lbl_Min_FisherExactTest.Text = "N/A"
 
+            txt_Whites_Applicant.Text = DRHiring("Applicant_Job_NonMinorities")
             txt_Blacks_Applicant.Text = DRHiring("Applicant_BlackorAfricanAmerican_B_1")
             txt_Hisp_Applicant.Text = DRHiring("Applicant_HispanicorLatino_H_1")
             txt_AsianPI_Applicant.Text = DRHiring("Applicant_AsianPacificIslander_A_1")
@@ -177,6 +179,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             txt_Native_Applicant.Text = DRHiring("Applicant_AmericanIndian_AlaskanNative_N_1")
             txt_TwoorMore_Applicant.Text = DRHiring("Applicant_TwoorMoreRaces_T_1")
 
+            txt_Whites_ExtHire.Text = DRHiring("External_Hires_NonMinorities")
             txt_Blacks_ExtHire.Text = DRHiring("Hire_BlackorAfricanAmerican_B_1")
             txt_Hisp_ExtHire.Text = DRHiring("Hire_HispanicorLatino_H_1")
             txt_AsianPI_ExtHire.Text = DRHiring("Hire_AsianPacificIslander_A_1")
@@ -224,9 +227,12 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             Catch ex As Exception
                 ' An exception from creating or showing the report is reported only when its
                 ' message is recognised as a Crystal Reports engine error. Any other exception is
-                ' dropped without a message.
+                ' logged and its message shown.
                 If CrystalReportesEngineMessageError(ex.Message) Then
                     MsgBox(PleaseInstallTheCrystalReports)
+                Else
+                    log.Error(ex.Message, ex)
+                    MsgBox(ex.Message)
                 End If
             End Try
         Else
@@ -247,10 +253,13 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
                 FRM_Info.MdiParent = Me.MdiParent
                 FRM_Info.Show()
             Catch ex As Exception
-                ' Only Crystal Reports engine errors produce a message. Other exceptions are
-                ' dropped.
+                ' Crystal Reports engine errors produce the install message. Other exceptions are
+                ' logged and their message shown.
                 If CrystalReportesEngineMessageError(ex.Message) Then
                     MsgBox(PleaseInstallTheCrystalReports)
+                Else
+                    log.Error(ex.Message, ex)
+                    MsgBox(ex.Message)
                 End If
             End Try
         Else
