@@ -1992,6 +1992,7 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
             ' attached, so the loaded values go through Change_Color here.
             Change_Color(lbl_Female_ImpctRatio)
             Change_Color(lbl_Min_ImpctRatio)
+            Change_Color(lbl_ImpctRatio)
             Change_Color(lbl_ImpctRatio_Blacks)
             Change_Color(lbl_ImpctRatio_Hisp)
             Change_Color(lbl_ImpctRatio_AsianPI)
