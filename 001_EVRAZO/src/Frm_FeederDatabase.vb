@@ -181,10 +181,8 @@ Partial Public Class Frm_FeederDatabase
         Do Until (index = LastYearFeeder.Length)
             If Me.chk_jobcode.Items.IndexOf(LastYearFeeder.GetValue(index)) <> -1 Then
                 Me.chk_jobcode.SetItemChecked(Me.chk_jobcode.Items.IndexOf(LastYearFeeder.GetValue(index)), True)
-                index += 1
-            Else
-                Exit Do
             End If
+            index += 1
         Loop
 
         ' The row's own code is removed only after the checks are set. While checking, the list
