@@ -209,8 +209,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                             dr.Close()
                         Else
                             For i = 0 To 11
-                                promotion(i) = 0
-                                race(i) = 0
+                                If bPromotion Then race(i) = 0 Else promotion(i) = 0
                             Next
                         End If
 
@@ -232,11 +231,29 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                             'when is empty, we need to compare the current values, just in case they wasn't cleared, and 
                             ' leaves the job group half cleared.
                             For i = 0 To 11
-                                ' An employee import clears both sides, so no stale counts are
-                                ' left on a job group that no longer maps to anything.
                                 promotion(i) = 0
                                 race(i) = 0
                             Next
+                            ' An employee import zeroes the employees but keeps the stored
+                            ' promotion counts.
+                            dr = AAPFunctions.GetPromotionsJGInfo85(jg)
+                            If Not dr Is Nothing Then
+                                If dr.Read Then
+                                    promotion(0) = dr("totalpromotion")
+                                    promotion(1) = dr("malepromotion")
+                                    promotion(2) = dr("femalepromotion")
+                                    promotion(3) = dr("nonminoritypromotion")
+                                    promotion(4) = dr("minoritypromotion")
+                                    promotion(5) = dr("Promoted_White_W_2")
+                                    promotion(6) = dr("Promoted_BlackorAfricanAmerican_B_2")
+                                    promotion(7) = dr("Promoted_HispanicorLatino_H_2")
+                                    promotion(8) = dr("Promoted_AsianPacificIslander_A_2")
+                                    promotion(9) = dr("Promoted_NativeHawaiian_I_2")
+                                    promotion(10) = dr("Promoted_AmericanIndian_AlaskanNative_N_2")
+                                    promotion(11) = dr("Promoted_TwoorMoreRaces_T_2")
+                                End If
+                                dr.Close()
+                            End If
                             AAPFunctions.CalculateJGAnalysisForPromotion(race, promotion, validationresults)
                             AAPFunctions.UpdatePromotionsJGData85(jg, race, promotion, validationresults)
                             frmImportPromotions.bImported = True
