@@ -29,9 +29,9 @@ Partial Public Class Frm_ImpactAnalysisPromotion
 
                     ' Doubles any single quote so the code is a valid string literal inside the
                     ' DataTable.Select filter expression below.
-                    strJOBGROUPCode = Replace(strJOBGROUPCode, "'", "''")
+                    Dim strFilterCode As String = Replace(strJOBGROUPCode, "'", "''")
 
-                    DRPromotionData = DSPromotionData.Tables(0).Select("JobGroupCode = '" & strJOBGROUPCode & "'", "")(0)
+                    DRPromotionData = DSPromotionData.Tables(0).Select("JobGroupCode = '" & strFilterCode & "'", "")(0)
 
                     For Each dc As DataColumn In DSPromotionData.Tables(0).Columns
                         If IsDBNull(DRPromotionData.Item(dc)) Then
@@ -43,9 +43,9 @@ Partial Public Class Frm_ImpactAnalysisPromotion
 
                     AddPromotionDataSegment(strJOBGROUPCode & " - " & AAPFunctions.FormattedjobGroupName(strJOBGROUPCode, DRPromotionData.Item("JobGroupName")), DRPromotionData)
                 Next
+                IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
             End If
         End If
-        IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
 
         AAPFunctions.UpadateFirstRowtblImpactAnalysisTermination()
 
@@ -60,11 +60,12 @@ Partial Public Class Frm_ImpactAnalysisPromotion
     Private Sub Write_Procent(ByVal sender As Object)
         log.Debug(">>")
 
-        ' "N/A" is left as it is, because CDbl would fail on it.
+        ' "N/A" is left as it is, because it cannot be read as a number.
+        Dim dblValue As Double
         If sender.Text = strNaN Then
-        Else
+        ElseIf Double.TryParse(Replace(sender.Text, "%", ""), dblValue) Then
             ' Keeps one decimal, so "12.345%" becomes "12.3%" and "5" becomes "5.0%".
-            sender.Text = String.Format("{0:0.0}", CDbl(Replace(sender.Text, "%", ""))) & "%"
+            sender.Text = String.Format("{0:0.0}", dblValue) & "%"
         End If
 
         log.Debug("<<")
