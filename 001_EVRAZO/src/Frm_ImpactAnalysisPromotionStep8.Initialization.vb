@@ -33,12 +33,12 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                                 DRPromotionData.Item(DataColumn) = 0
                             End If
                         Next
-                        AddPromotionDataSegment(strFilterJobGroupCode & " - " & AAPFunctions.FormattedjobGroupName(strFilterJobGroupCode, DRPromotionData("JobGroupName")), DRPromotionData)
+                        AddPromotionDataSegment(CStr(DRPromotionData.Item("JobGroupCode")) & " - " & AAPFunctions.FormattedjobGroupName(CStr(DRPromotionData.Item("JobGroupCode")), DRPromotionData("JobGroupName")), DRPromotionData)
                     Next
                 End With
+                IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
             End If
         End If
-        IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
 
         ' Both labels are sized to end at the panel's left edge; Label2 stops 5 pixels short.
         Label1.Size = New Size(pnlMain.Location.X, Label1.Size.Height)
@@ -50,11 +50,12 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
 
     Private Sub Write_Procent(ByVal sender As Object)
         log.Debug(">>")
+        Dim dblValue As Double
         If sender.Text = strNaN Then
-        Else
-            ' Text "12.34%" becomes "12.3%". Text that is neither "N/A" nor numeric makes CDbl
-            ' throw.
-            sender.Text = String.Format("{0:0.0}", CDbl(Replace(sender.Text, "%", ""))) & "%"
+        ElseIf Double.TryParse(Replace(sender.Text, "%", ""), dblValue) Then
+            ' Text "12.34%" becomes "12.3%". Text that is neither "N/A" nor numeric is left as it
+            ' is.
+            sender.Text = String.Format("{0:0.0}", dblValue) & "%"
         End If
         log.Debug("<<")
     End Sub
