@@ -180,7 +180,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                                 ' non-minority, to match FillValueInControl's parameter order.
                                 ' Employee and race totals come from the query, while promotion
                                 ' counts come from the stored row.
-                                FillValueInControl(str, inc, dr("Emptotal"), dr("MalTotal"), dr("FemTotal"), dr("NMiTotal"), dr("MinTotal"), dr1("totalpromotion"), dr1("femalepromotion"), dr1("malepromotion"), dr1("minoritypromotion"), dr1("nonminoritypromotion"), dr1("Promoted_BlackorAfricanAmerican_B_2"), dr1("Promoted_HispanicorLatino_H_2"), dr1("Promoted_AsianPacificIslander_A_2"), dr1("Promoted_NativeHawaiian_I_2"), dr1("Promoted_AmericanIndian_AlaskanNative_N_2"), dr1("Promoted_TwoorMoreRaces_T_2"), dr("B_Total"), dr("H_Total"), dr("A_Total"), dr("I_Total"), dr("N_Total"), dr("T_Total"))
+                                FillValueInControl(dr1("JobGroupCode"), inc, dr("Emptotal"), dr("MalTotal"), dr("FemTotal"), dr("NMiTotal"), dr("MinTotal"), dr1("totalpromotion"), dr1("femalepromotion"), dr1("malepromotion"), dr1("minoritypromotion"), dr1("nonminoritypromotion"), dr1("Promoted_BlackorAfricanAmerican_B_2"), dr1("Promoted_HispanicorLatino_H_2"), dr1("Promoted_AsianPacificIslander_A_2"), dr1("Promoted_NativeHawaiian_I_2"), dr1("Promoted_AmericanIndian_AlaskanNative_N_2"), dr1("Promoted_TwoorMoreRaces_T_2"), dr("B_Total"), dr("H_Total"), dr("A_Total"), dr("I_Total"), dr("N_Total"), dr("T_Total"))
                             End If
                             Inc += 1
                         Next
