@@ -203,8 +203,8 @@ Partial Public Class Frm_ImpactAnalysisTermination
         log.Debug(">>")
         ' The unsaved-changes flag is cleared here so the navigation prompts do not ask again
         ' after a save.
-        impact_Termination = False
         ITerminationYearDataConnection.UPDATE_DATASET(DSTerminations.Tables(0))
+        impact_Termination = False
 
         ' This runs after the terminations table has been written.
         AAPFunctions.UpadateFirstRowtblImpactAnalysisPromotions()
@@ -255,9 +255,11 @@ Partial Public Class Frm_ImpactAnalysisTermination
             log.Error("", ex)
             Dim msg As String = ex.Message
             ' Only errors whose message matches a Crystal Reports engine failure get the install
-            ' prompt. Any other error is logged only.
+            ' prompt. Any other error is shown with its message.
             If AAP_Functions.CrystalReportesEngineMessageError(msg) = True Then
                 MsgBox(AAP_Functions.PleaseInstallTheCrystalReports)
+            Else
+                MsgBox(msg)
             End If
         End Try
         log.Debug("<<")
