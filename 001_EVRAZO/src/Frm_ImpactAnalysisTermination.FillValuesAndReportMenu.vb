@@ -139,6 +139,19 @@ Partial Public Class Frm_ImpactAnalysisTermination
         JobGroupTerminatedAmericanIndianAlaskaNative_Total.Text = NTotal
         JobGroupTerminatedTwoorMoreRaces_Total.Text = TTotal
 
+        JobGroupBlackorAfricanAmericanTotal.Text = totalTerminated
+        JobGroupHispanicorLatinoTotal.Text = maleTerminated
+        JobGroupAsianPacificIslanderTotal.Text = femaleTerminated
+        JobGroupNativeHawaiianTotal.Text = nonminorityTerminated
+        JobGroupAmericanIndianAlaskaTotal.Text = minorityTerminated
+
+        JobGroup_BtoH_Under_4_5_Rule_B_H.Text = Terminated_BlackorAfricanAmerican_B_3
+        JobGroup_SdTerm_B_H.Text = Terminated_HispanicorLatino_H_3
+        JobGroup_Bto_H_FourByFiveRule_Racial_B_H.Text = Terminated_AsianPacificIslander_A_3
+        JobGroupTerminated_I_Count.Text = Terminated_NativeHawaiian_I_3
+        JobGroupTerminated_N_Count.Text = Terminated_AmericanIndian_AlaskanNative_N_3
+        JobGroupTerminated_T_Count.Text = Terminated_TwoorMoreRaces_T_3
+
         ' The male and non-minority counts are recalculated from the Text just written above. This
         ' replaces the values set from maleemployee and nonminorityemployee. For example, total 40
         ' and female 15 gives male 25, and total 40 and minority 12 gives non-minority 28. The
