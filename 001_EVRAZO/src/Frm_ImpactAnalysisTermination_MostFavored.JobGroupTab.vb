@@ -442,7 +442,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
             lbl_lblblackwhitetermination.Name = txt_Whites_nooftermination_Name
             lbl_lblblackwhitetermination.Size = New System.Drawing.Size(56, 18)
             lbl_lblblackwhitetermination.TabIndex = 42
-            lbl_lblblackwhitetermination.Text = DRTermination(lbl_minority_noofemployee_Name)
+            lbl_lblblackwhitetermination.Text = DRTermination("Terminated_NonMinorities")
             lbl_lblblackwhitetermination.TextAlign = System.Drawing.ContentAlignment.TopCenter
             AddHandler lbl_lblblackwhitetermination.Leave, AddressOf txt_Leave
             AddHandler lbl_lblblackwhitetermination.Enter, AddressOf txt_Enter
