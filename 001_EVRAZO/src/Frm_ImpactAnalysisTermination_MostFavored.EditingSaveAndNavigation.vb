@@ -321,14 +321,14 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
 
         log.Debug(">>")
 
-        ' Clears the unsaved-changes flag that the navigation handlers check before leaving the
-        ' screen.
-        impact_Termination = False
-
         ' Writes the pending changes of the whole terminations table, covering every job group and
         ' not just the one last edited. SaveData has no handler of its own; when it is called from
-        ' the toolbar, ItemClick logs any failure.
+        ' the toolbar, ItemClick logs and shows any failure.
         ITerminationYearDataConnection.UPDATE_DATASET(DSTerminations.Tables(0))
+
+        ' Once the update succeeds, clears the unsaved-changes flag that the navigation handlers
+        ' check before leaving the screen.
+        impact_Termination = False
 
         log.Debug("<<")
 
@@ -396,10 +396,12 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
             log.Error("", ex)
 
             ' Checked after logging. Only errors that CrystalReportesEngineMessageError recognises
-            ' from the message text produce the install prompt; other failures are logged
-            ' silently.
+            ' from the message text produce the install prompt; other failures show their error
+            ' message.
             If CrystalReportesEngineMessageError(ex.Message) Then
                 MsgBox(PleaseInstallTheCrystalReports())
+            Else
+                MsgBox(ex.Message)
             End If
 
         End Try
