@@ -55,7 +55,7 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
     Private Sub Frm_ImpactAnalysisTermination_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         Me.Label1.Size = New Size(pnlMain.Location.X, Me.Label1.Size.Height)
-        Me.Label2.Size = New Size(pnlMain.Location.X - 5, Me.Label2.Size.Height - 100)
+        Me.Label2.Size = New Size(pnlMain.Location.X - 5, Me.Label2.Size.Height)
 
     End Sub
 
