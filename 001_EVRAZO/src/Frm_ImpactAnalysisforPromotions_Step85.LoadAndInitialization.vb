@@ -54,14 +54,13 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                     ' With duplicate job group codes, Select returns several rows and the first
                     ' match is the one shown.
                     DRPromotionData = DSPromotionData.Tables(0).Select("JobGroupCode = '" & strJobGroupCode & "'")(0)
-                    AddPromotionDataSegment(strJobGroupCode & " - " & AAPFunctions.FormattedjobGroupName(strJobGroupCode, DRPromotionData("JobGroupName")), DRPromotionData)
+                    AddPromotionDataSegment(CStr(DRPromotionData("JobGroupCode")) & " - " & AAPFunctions.FormattedjobGroupName(CStr(DRPromotionData("JobGroupCode")), DRPromotionData("JobGroupName")), DRPromotionData)
                 Next
 
+                ' This writes the zero-filled values back.
+                IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
             End If
         End If
-
-        ' This writes the zero-filled values back.
-        IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
         ' Label widths follow the panel's left edge, so the labels stop where the panel starts.
         Label1.Size = New System.Drawing.Size(pnlMain.Location.X, Label1.Size.Height)
 
