@@ -72,15 +72,15 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored : Inheri
                     ' duplicate job group codes it may not be the current row.
                     DRPromotionData = DSPromotionData.Tables(0).Select("JobGroupCode = '" & SnapshotCode & "'")(0)
 
-                    AddPromotionDataSegment(SnapshotCode & " - " & AAPFunctions.FormattedjobGroupName(SnapshotCode, DRPromotionData("JobGroupName")), DRPromotionData)
+                    AddPromotionDataSegment(CStr(DRPromotionData("JobGroupCode")) & " - " & AAPFunctions.FormattedjobGroupName(CStr(DRPromotionData("JobGroupCode")), DRPromotionData("JobGroupName")), DRPromotionData)
 
                 Next
+
+                IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
 
             End If
 
         End If
-
-        IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
 
         ' Both labels take their width from pnlMain's X, ending at the panel's left edge; Label2
         ' ends 5 pixels short of it.
