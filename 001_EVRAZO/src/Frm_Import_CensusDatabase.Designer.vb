@@ -107,7 +107,7 @@ Partial Class Frm_Import_CensusDatabase
         Me.txt_FilePath.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txt_FilePath.Font = New System.Drawing.Font("Verdana", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.txt_FilePath.Location = New System.Drawing.Point(20, 41)
-        Me.txt_FilePath.MaxLength = 20
+        Me.txt_FilePath.MaxLength = 32767
         Me.txt_FilePath.Name = "txt_FilePath"
         Me.txt_FilePath.Size = New System.Drawing.Size(220, 18)
         Me.txt_FilePath.TabIndex = 7
