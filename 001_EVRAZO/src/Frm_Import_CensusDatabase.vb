@@ -11,6 +11,7 @@ Public Class Frm_Import_CensusDatabase
     Inherits EVRAZO.MDIChild
     'EROR LOGING
     Private FileName As String
+    Private Import_Failed As Boolean
     Private conn_String As String
     Private AAP_Import As New AAP_EXCEL()
     Private AAPFunctions As New AAP_Functions(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
@@ -35,13 +36,13 @@ Public Class Frm_Import_CensusDatabase
                     Dim fileextension() As String
                     Dim n As Short
                     Dim mystring As String 'To Store extension as text'
-                    ' The text after the last dot must be exactly "xls", and case counts.
+                    ' The text after the last dot must be "xls", in any case.
                     ' "a.b.xls" gives "xls" and is accepted, "census.XLS" gives "XLS" and is
-                    ' rejected, and a name with no dot is compared whole.
+                    ' accepted, and a name with no dot is compared whole.
                     fileextension = Split(FileName, ".")
                     n = fileextension.Length
                     mystring = fileextension(n - 1)
-                    If mystring <> "xls" Then
+                    If Not String.Equals(mystring, "xls", StringComparison.OrdinalIgnoreCase) Then
                         MsgBox("Please select census database file(.xls)")
                         txt_FilePath.Text = ""
                         Exit Sub
@@ -83,14 +84,17 @@ Public Class Frm_Import_CensusDatabase
             Exit Sub
         Catch ex As Exception
             log.Error("", ex)  'EROR LOGING
-            ' The messages are matched by exact text. Any other error is only logged and the user
-            ' sees nothing.
+            ' The messages are matched by exact text. Any other error is shown to the user and
+            ' marks the import as failed.
             If ex.Message.ToString = "COM object with CLSID {00024500-0000-0000-C000-000000000046} is either not valid or not registered." Then
                 MsgBox("EvraZo requires MS-OFFICE2000 or a higher version.", MsgBoxStyle.Information, "EVRAZO")
                 Exit Sub
             ElseIf ex.Message.ToString = "QueryInterface for interface Excel._Application failed." Then
                 MsgBox("EvraZo requires MS-OFFICE2000 or a higher version.", MsgBoxStyle.Information, "EVRAZO")
                 Exit Sub
+            Else
+                MsgBox(ex.Message, MsgBoxStyle.Information, "EVRAZO")
+                Import_Failed = True
             End If
         End Try
         log.Debug("<<")
@@ -100,7 +104,9 @@ Public Class Frm_Import_CensusDatabase
         log.Debug(">>")
         If txt_FilePath.Text.Length > 0 Then
             If File.Exists(txt_FilePath.Text) = True Then
+                Import_Failed = False
                 Fill_Value_InDataset_From_ExcelFile()
+                If Import_Failed Then Exit Sub
                 ' Owner must be a Frm_CensusDatabase or this cast throws. The reload shows
                 ' whatever the shared dataset now holds.
                 CType(Me.Owner, Frm_CensusDatabase).Frm_CensusDatabase_Load(sender, e)
