@@ -46,10 +46,9 @@ Public Class Frm_Import_Promotion
         Dim Str() As String = Split(FileName, ".")
         Dim Loc As Int16 = Str.Length
         ' The extension is the text after the last dot, so "a.b.xls" gives "xls". The comparison
-        ' is case sensitive, so "FILE.XLS" is rejected, and a name with no dot is rejected as
-        ' well.
+        ' ignores case, so "FILE.XLS" is accepted, and a name with no dot is rejected.
         Dim Ext As String = Str(Loc - 1)
-        If Ext <> "xls" Then
+        If Not String.Equals(Ext, "xls", StringComparison.OrdinalIgnoreCase) Then
             MsgBox("Please select Microsoft excel (*.xls) file.")
             lbl_FilePath.Text = ""
             Return
@@ -71,6 +70,9 @@ Public Class Frm_Import_Promotion
                 ElseIf ex.Message.ToString = "QueryInterface for interface Excel._Application failed." Then
                     MsgBox("EvraZo requires MS-OFFICE2000 or a higher version.", MsgBoxStyle.Information, "EVRAZO")
                     Exit Sub
+                Else
+                    Combo_SheetName.Items.Clear()
+                    MsgBox("Unable to read the selected excel file." & vbCrLf & ex.Message, MsgBoxStyle.Information, "EVRAZO")
                 End If
             End Try
         End With
@@ -165,6 +167,7 @@ Public Class Frm_Import_Promotion
             btn_Fill.Enabled = False
         Catch ex As Exception
             log.Error("", ex)
+            MsgBox("Unable to read the selected sheet." & vbCrLf & ex.Message, MsgBoxStyle.Information, "EVRAZO")
         End Try
         log.Debug("<<")
     End Sub
