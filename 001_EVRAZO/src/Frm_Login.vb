@@ -93,13 +93,14 @@ Public Class Frm_Login
 
         Try
 
-            ' Enter (13) logs in like the button; here, errors are only logged.
+            ' Enter (13) logs in like the button; here, errors are logged and shown.
             If ChrW(13) = e.KeyChar Then
                 Call check_User_Login()
             End If
 
         Catch ex As Exception
             log.Error("", ex)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, StrAPPMsg)
         End Try
         log.Debug("<<")
 
