@@ -109,7 +109,7 @@ Partial Class Frm_MDI
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.DefaultExt = "EvraZo Database File (*.aap)|*.aap"
+        Me.SaveFileDialog1.DefaultExt = "aap"
         Me.SaveFileDialog1.Filter = "EvraZo Database File (*.aap)|*.aap|All Files (*.*)|*.*"
         Me.SaveFileDialog1.Title = "Save As...."
         '
