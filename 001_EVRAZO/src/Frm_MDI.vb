@@ -38,9 +38,9 @@ Public Class Frm_MDI
     ''' </summary>
     Dim AAPFunctions As New AAP_Functions(Period_id, DB_LOCATION)
 
-    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As Long) As Long
+    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As IntPtr) As IntPtr
 
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As Long, ByVal wMsg As Long, ByVal wParam As Long, ByVal lParam As Long) As Long
+    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
 
     Public Sub New()
 
@@ -192,7 +192,7 @@ Public Class Frm_MDI
             SaveFileDialog1.ValidateNames = True
             SaveFileDialog1.OverwritePrompt = True
             SaveFileDialog1.CheckPathExists = True
-            SaveFileDialog1.DefaultExt = "EvraZo Database File (*.aap)|*.aap"
+            SaveFileDialog1.DefaultExt = "aap"
             SaveFileDialog1.Filter = "EvraZo Database File (*.aap)|*.aap|All Files (*.*)|*.*"
             SaveFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
@@ -300,6 +300,8 @@ new_aap:
                                 If DB_LOCATION = SaveFileDialog1.FileName Then Exit Try
                                 File.Delete(SaveFileDialog1.FileName)
                                 File.Copy(DB_LOCATION, SaveFileDialog1.FileName)
+                            Else
+                                lastLocation = String.Empty
                             End If
 
                         Else
@@ -938,11 +940,14 @@ new_aap:
                             ObjReport.MdiParent = Me
                             ObjReport.Show()
                         Catch ex As Exception
+                            log.Error("", ex)
                             Dim MessageError As String = ex.Message
-                            ' Only a Crystal Reports engine error message gives the user feedback.
-                            ' Any other error here is dropped without a message.
+                            ' A Crystal Reports engine error gives the install message; any other
+                            ' error shows its own message.
                             If AAP_Functions.CrystalReportesEngineMessageError(MessageError) = True Then
                                 MsgBox(AAP_Functions.PleaseInstallTheCrystalReports)
+                            Else
+                                MsgBox(MessageError)
                             End If
                         End Try
 
@@ -1096,12 +1101,14 @@ new_aap:
                 End If
 
             Catch ex As Exception
-                ' Errors from the report branches are logged. A message is shown only when the
-                ' text matches the Crystal Reports engine check.
+                ' Errors from the report branches are logged. A Crystal Reports engine error gives
+                ' the install message; any other error shows its own message.
                 log.Error("", ex)
                 Dim MessageError As String = ex.Message
                 If AAP_Functions.CrystalReportesEngineMessageError(MessageError) = True Then
                     MsgBox(AAP_Functions.PleaseInstallTheCrystalReports)
+                Else
+                    MsgBox(MessageError)
                 End If
             End Try
 
@@ -1242,14 +1249,14 @@ new_aap:
     End Sub
 
     Public Sub DetectExcel()
-        Dim WndHandle As Long
+        Dim WndHandle As IntPtr
         ' FindWindow returns 0 when no window of class XLMAIN exists. SendMessage is sent only to
         ' a found window.
-        WndHandle = FindWindow("XLMAIN", 0)
-        If WndHandle = 0 Then
+        WndHandle = FindWindow("XLMAIN", IntPtr.Zero)
+        If WndHandle = IntPtr.Zero Then
             Exit Sub
         Else
-            SendMessage(WndHandle, 1042, 0, 0)
+            SendMessage(WndHandle, 1042, IntPtr.Zero, IntPtr.Zero)
         End If
     End Sub
 
@@ -1540,7 +1547,7 @@ new_aap:
         End Set
     End Property
 
-    <DefaultValue(GetType(Color), "CornflowerBlue"), Category("Gradient")>
+    <DefaultValue(GetType(Color), "White"), Category("Gradient")>
     Public Property BackColor2() As Color
         Get
             Return _backColor2
