@@ -33,9 +33,10 @@ Public Class Frm_NewAAP
 
     Private Sub btn_Create_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Create.Click
         log.Debug(">>")
-        ' Only an empty name is refused here; the box caps input at 20 characters, and a name of
-        ' spaces still passes.
-        If txt_New_AAP.Text.Length > 0 Then
+        ' Only an empty name or one with characters not allowed in file names (or a "\", which the
+        ' paths below use as separator) is refused here; the box caps input at 20 characters, and
+        ' a name of spaces still passes.
+        If txt_New_AAP.Text.Length > 0 AndAlso txt_New_AAP.Text.IndexOfAny(Path.GetInvalidFileNameChars()) < 0 AndAlso Not txt_New_AAP.Text.Contains("\") Then
             If System.IO.File.Exists(MyDocLocation & "\EVRAZO\" & txt_New_AAP.Text & ".aap") = True Then
                 Dim str As MsgBoxResult = MsgBox("There is already an AAP exists with same name. Are you sure you won’t to replace it. ", MsgBoxStyle.YesNo, "EVRAZO")
                 If str = MsgBoxResult.Yes Then
@@ -93,7 +94,7 @@ jmp:
 
 
         Else
-            MsgBox("Please provide a name for your new AAP", MsgBoxStyle.Critical, "EVRAZO")
+            MsgBox("Please provide a valid name for your new AAP", MsgBoxStyle.Critical, "EVRAZO")
             Me.txt_New_AAP.Focus()
 
         End If
