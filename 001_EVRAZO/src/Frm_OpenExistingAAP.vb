@@ -19,10 +19,10 @@ Public Class Frm_OpenExistingAAP
     Private Sub OpenFileDialog1_FileOk(ByVal sender As Object, ByVal e As CancelEventArgs) Handles OpenFileDialog1.FileOk
         log.Debug(">>")
         Dim FileArr() As String
-        ' The extension is the text after the last dot, compared case-sensitively, so "Plan.AAP"
-        ' is rejected. A name with no dot is compared as a whole.
+        ' The extension is the text after the last dot, compared ignoring case, so "Plan.AAP"
+        ' is accepted. A name with no dot is compared as a whole.
         FileArr = Split(OpenFileDialog1.FileName, ".")
-        If FileArr(FileArr.Length - 1) = "aap" Then
+        If String.Equals(FileArr(FileArr.Length - 1), "aap", StringComparison.OrdinalIgnoreCase) Then
             ' Check_Db_File returning Nothing means the file is not a readable database; the
             ' version is checked only after that.
             If AAPSUBDB.Check_Db_File(Trim(OpenFileDialog1.FileName)) IsNot Nothing Then
