@@ -69,7 +69,7 @@ Public Class Frm_Preview_Import_ExtHiring
             TotalNonMinority = Drow.Length
             Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And Race in ('B','A','N','H')")
             TotalMinority = Drow.Length
-            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And Race not in('B','A','N','H','W')")
+            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And (Race not in('B','A','N','H','W') Or Race Is Null)")
             TotalRaceUnknown = Drow.Length
 
             InsertRow = Dtable.NewRow
@@ -99,7 +99,11 @@ Public Class Frm_Preview_Import_ExtHiring
         log.Debug(">>")
         Dtr = AAPFunctions.distinct_empjobgroupcode
         While Dtr.Read()
-            JobGroupCodeString = Dtr.Item("JCode") & "','" & JobGroupCodeString
+            If JobGroupCodeString = "" Then
+                JobGroupCodeString = Dtr.Item("JCode")
+            Else
+                JobGroupCodeString = Dtr.Item("JCode") & "','" & JobGroupCodeString
+            End If
         End While
         JobGroupCodeString = "'" & JobGroupCodeString & "'"
 
