@@ -68,9 +68,9 @@ Public Class Frm_Preview_Import_Hiring
             TotalMinority = Drow.Length
             ' Any Gender besides F and M goes to TotalSexUnknown, so the gender counts are
             ' disjoint. For M, F, F, U the counts are 1 male, 2 female and 1 unknown.
-            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And Gender not in('F','M')")
+            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And (Gender is null Or Gender not in('F','M'))")
             TotalSexUnknown = Drow.Length
-            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And Race not in('B','A','N','H','W')")
+            Drow = ChangedDS.Tables(0).Select("JobGroupCode='" & JobCode & "' And (Race is null Or Race not in('B','A','N','H','W'))")
             TotalRaceUnknown = Drow.Length
 
             InsertRow = Dtable.NewRow
@@ -101,7 +101,11 @@ Public Class Frm_Preview_Import_Hiring
         log.Debug(">>")
         Dtr = AAPFunctions.distinct_empjobgroupcode
         While Dtr.Read()
-            JobGroupCodeString = Dtr.Item("JCode") & "','" & JobGroupCodeString
+            If JobGroupCodeString = "" Then
+                JobGroupCodeString = Dtr.Item("JCode")
+            Else
+                JobGroupCodeString = Dtr.Item("JCode") & "','" & JobGroupCodeString
+            End If
         End While
         JobGroupCodeString = "'" & JobGroupCodeString & "'"
 
