@@ -3,12 +3,13 @@ Public Class Frm_Report_Availability_Analysis
     Inherits MDIChild
    
     ''' <summary>
-    ''' This is set only by the constructor that takes a period and stays 0 otherwise.
+    ''' The period given to the constructor, or else Frm_MDI's period when the form is created.
     ''' </summary>
     Private Period_Id As Integer
     Dim log As ILog = LogManager.GetLogger((System.Reflection.MethodBase.GetCurrentMethod().DeclaringType))
 
     Sub New()
+        Period_Id = Frm_MDI.Period_id
         InitializeComponent()
     End Sub
 
@@ -48,8 +49,8 @@ Public Class Frm_Report_Availability_Analysis
 
         End If
 
-        ' The report is built from the period and database location held by Frm_MDI.
-        Dim reportes As New EVRAZO.REPORTS.AAP_REPORT(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
+        ' The report is built from the form's period and the database location held by Frm_MDI.
+        Dim reportes As New EVRAZO.REPORTS.AAP_REPORT(Period_Id, Frm_MDI.DB_LOCATION)
 
         Me.CrystalReportViewer1.ReportSource = reportes.Report1_Step5()
 
