@@ -29,6 +29,9 @@ Public Class Frm_Report_Availability_Excluding_White
     ''' <remarks></remarks>
     Sub New()
 
+        'Set object data
+        Period_Id = Frm_MDI.Period_id
+
         ''Initialize componants
         InitializeComponent()
 
@@ -82,8 +85,8 @@ Public Class Frm_Report_Availability_Excluding_White
         End If
 
         'Report
-        Dim aapr As New REPORTS.AAP_REPORT(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
-        ' The report period is read from Frm_MDI.Period_id when the form loads.
+        Dim aapr As New REPORTS.AAP_REPORT(Period_Id, Frm_MDI.DB_LOCATION)
+        ' The report period is the one set by the constructor.
         CrystalReportViewer1.ReportSource = aapr.Report2_Step5()
 
         log.Debug("<<")
