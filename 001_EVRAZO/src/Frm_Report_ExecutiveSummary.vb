@@ -9,6 +9,7 @@ Public Class Frm_Report_ExecutiveSummary
     Dim log As log4net.ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod.DeclaringType)
 
     Sub New()
+        period_id = Frm_MDI.Period_id
         InitializeComponent()
     End Sub
     Sub New(periodid As Integer)
@@ -34,8 +35,8 @@ Public Class Frm_Report_ExecutiveSummary
             pictureBoxExport.Enabled = False
         End If
 
-        Dim AAP_REPORT As New REPORTS.AAP_REPORT(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
-        ' The report is built for the MDI parent's current period and database location.
+        Dim AAP_REPORT As New REPORTS.AAP_REPORT(period_id, Frm_MDI.DB_LOCATION)
+        ' The report is built for the form's period and the MDI parent's database location.
         CRV_ExecutiveSummary.ReportSource = AAP_REPORT.Report_ExecutiveSummary_MostFavored
         log.Debug("<<")
     End Sub
