@@ -9,6 +9,7 @@ Public Class Frm_Report_TableContents 'Requires extension for Crystal Report Vie
     Dim Period_ID As Int16
 
     Sub New()
+        Period_ID = Frm_MDI.Period_id
 
         ' Llamada necesaria para el Diseñador de Windows Forms.
         InitializeComponent()
@@ -78,9 +79,9 @@ Public Class Frm_Report_TableContents 'Requires extension for Crystal Report Vie
         End If
 
         'EXECUTE REPORT 1
-        Dim myReport As New REPORTS.AAP_REPORT(Frm_MDI.Period_id, Frm_MDI.DB_LOCATION)
-        ' The report is built from Frm_MDI.Period_id and Frm_MDI.DB_LOCATION as they are when the
-        ' form loads.
+        Dim myReport As New REPORTS.AAP_REPORT(Period_ID, Frm_MDI.DB_LOCATION)
+        ' The report is built from the form's period and Frm_MDI.DB_LOCATION as it is when the form
+        ' loads.
         CrystalReportViewer1.ReportSource = myReport.Report_Step11
         log.Debug("<<")
     End Sub
