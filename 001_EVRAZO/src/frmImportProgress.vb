@@ -584,7 +584,7 @@ Public Class frmImportProgress
 
                         dr = Nothing
                         dr = rs_tblJobGroups.Tables(0).NewRow
-                        dr("JobGroupCode") = strTemp
+                        dr("JobGroupCode") = Data(4).ToUpper
                         dr("JobGroupName") = JGTitle
 
                         dr("PeriodID") = Frm_MDI.Period_id
@@ -638,7 +638,7 @@ Public Class frmImportProgress
                                         ' For example, starting at 42 with two history rows gives
                                         ' IDs 42 and 43 and six CensusData rows.
                                         dr("CensusID") = CensusID
-                                        dr("JobGroupCode") = strTemp
+                                        dr("JobGroupCode") = Data(4).ToUpper
                                         dr("Area") = CStr(r_cdh(2))
                                         dr("CensusSource") = strCensusSource
 
