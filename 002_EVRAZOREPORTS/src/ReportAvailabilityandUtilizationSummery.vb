@@ -69,8 +69,8 @@ Public Class ReportAvailabilityandUtilizationSummery
                     dt1 = ds.Tables(0)
                     For Each drow As DataRow In dt1.Rows
                         dr = dt.NewRow
-                        dr("JobGroup") = IIf(IsDBNull(drow("JCode")), "", CStr(drow("JCode")))
-                        dr("JobGroupName") = IIf(IsDBNull(drow("JobGroupName")), "", CStr(drow("JobGroupName")))
+                        dr("JobGroup") = If(IsDBNull(drow("JCode")), "", CStr(drow("JCode")))
+                        dr("JobGroupName") = If(IsDBNull(drow("JobGroupName")), "", CStr(drow("JobGroupName")))
 
 
                         ' A null count falls back to 1 so that it can serve as the divisor below.
@@ -177,7 +177,7 @@ Public Class ReportAvailabilityandUtilizationSummery
             End If
 
             Dim ds1 = New DataSet
-            ds1.Tables.Add(dt)
+            ds1.Tables.Add(dt.Copy())
             aap.InsertImageDataSet(ds1)
             log.Debug("<<")
             Return ds1
@@ -200,11 +200,12 @@ Public Class ReportAvailabilityandUtilizationSummery
     End Function
 
     ''' <summary>
-    ''' Clearing the columns first lets the table be rebuilt on a reused instance without duplicate
+    ''' Clearing the rows and columns first lets the table be rebuilt on a reused instance without duplicate
     ''' column names. Every column is String, so numbers are stored as text and read back with CDbl.
     ''' </summary>
     Private Sub Create_Table()
         log.Debug(">>")
+        dt.Rows.Clear()
         dt.Columns.Clear()
         ' With As New, each variable in this list gets its own DataColumn.
         Dim dc_section1, dc1_2, dc2_3, dc3_4, dc4_5, dc5_6, dc6_7, dc7_8, dc8_9, dc9_10, dc10_11, dc11_12 As New DataColumn()
