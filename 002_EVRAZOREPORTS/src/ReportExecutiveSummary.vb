@@ -483,6 +483,7 @@ Public Class ReportExecutiveSummary
                 Next
             End If
             ds = New DataSet
+            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             ds.Tables.Add(dt)
             log.Debug("<<")
             Return ds
@@ -784,7 +785,7 @@ Public Class ReportExecutiveSummary
                         Call calculateSSMostFavored(SD_Minorities_Promotion, dr("PromotionSSMinorities"), Fishers_exact_test_promotion_minorities, MostFavored_Minorities_promotion_str, AAP_Functions.minoritiesName, dr1("totalemployee85"), AAP_Functions)
                         Call calculateSSMostFavored(SD_nonMinorities_Promotion, dr("PromotionSSNonMinorities"), Fishers_exact_test_promotion_nonminorities, MostFavored_Minorities_promotion_str, AAP_Functions.nonMinoritiesName, dr1("totalemployee85"), AAP_Functions)
                     End If
-                    ' As in the standard report, the termination columns are used without a Null
+                    ' As in the standard report, the termination columns are copied without a Null
                     ' check.
                     dr("TotalTerminationsAllEmps") = dr1("Terminated_Total")
                     dr("TotalTerminationsFemales") = dr1("Terminated_Female")
@@ -822,15 +823,23 @@ Public Class ReportExecutiveSummary
 
                     ' For termination, the test-choice threshold is applied to the termination
                     ' employee total.
+                    If IsDBNull(dr1("Termination_Job_Total_Employe")) Then
+                        dr("TerminationSSFemales") = "No"
+                        dr("TerminationSSMen") = "No"
+                        dr("TerminationSSMinorities") = "No"
+                        dr("TerminationSSNonMinorities") = "No"
+                    Else
                     Call calculateSSMostFavored(Standard_deviation_termination_Femlaes, dr("TerminationSSFemales"), Fishers_exact_test_termination_Femlaes, MostFavored_Femlaes_Termination_str, AAP_Functions.femalesName, dr1("Termination_Job_Total_Employe"), AAP_Functions)
                     Call calculateSSMostFavored(Standard_deviation_termination_Males, dr("TerminationSSMen"), Fishers_exact_test_termination_Males, MostFavored_Femlaes_Termination_str, AAP_Functions.malesName, dr1("Termination_Job_Total_Employe"), AAP_Functions)
                     Call calculateSSMostFavored(Standard_deviation_termination_minorities, dr("TerminationSSMinorities"), Fishers_exact_test_termination_minorities, MostFavored_Minorities_Termination_str, AAP_Functions.minoritiesName, dr1("Termination_Job_Total_Employe"), AAP_Functions)
                     Call calculateSSMostFavored(Standard_deviation_termination_nonminorities, dr("TerminationSSNonMinorities"), Fishers_exact_test_termination_nonminorities, MostFavored_Minorities_Termination_str, AAP_Functions.nonMinoritiesName, dr1("Termination_Job_Total_Employe"), AAP_Functions)
+                    End If
 
                     dt.Rows.Add(dr)
                 Next
             End If
             ds = New DataSet
+            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             ds.Tables.Add(dt)
             log.Debug("<<")
             Return ds
@@ -983,6 +992,7 @@ Public Class ReportExecutiveSummary
     ''' </summary>
     Private Sub Create_Table()
         log.Debug(">>")
+        dt.Clear()
         dt.Columns.Clear()
         Dim col1 As New DataColumn("JobGroup")
         col1.DataType = Type.GetType("System.String")
