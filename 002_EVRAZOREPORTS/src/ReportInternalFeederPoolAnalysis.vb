@@ -126,13 +126,15 @@ Public Class ReportInternalFeederPoolAnalysis
 
             ds = New DataSet()
             ds.Clear()
-            ds.Tables.Add(dt)
+            ds.Tables.Add(dt.Copy())
             aap.InsertImageDataSet(ds)
             log.Debug("<<")
             Return ds
         Catch ex As Exception
             log.Error("", ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
+        Finally
+            If dtr_Item IsNot Nothing AndAlso Not dtr_Item.IsClosed Then dtr_Item.Close()
         End Try
         log.Debug("<<")
 
