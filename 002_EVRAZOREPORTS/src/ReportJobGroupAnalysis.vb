@@ -6,9 +6,8 @@ Public Class ReportJobGroupAnalysis
     Dim Period_Id As Integer
     Dim DB_LOCATION As String
     ''' <summary>
-    ''' The table is a field, so a second call on the same instance rebuilds its columns on the same
-    ''' object. It then adds it to a second DataSet, which a DataTable cannot belong to. Use one
-    ''' instance per report.
+    ''' Generate_ReportJobGroupAnalysis puts a fresh table here on each call, so a second call on
+    ''' the same instance does not add a table that already belongs to the first call's DataSet.
     ''' </summary>
     Dim dt As New DataTable("Tbl_Temp")
     Dim dr As DataRow
@@ -46,6 +45,7 @@ Public Class ReportJobGroupAnalysis
             totalemp = objFunction.Total_Employee
             '----- Distinct JobCodeGroup  -----
 
+            dt = New DataTable("Tbl_Temp")
             Create_Table()
 
             ' This guard keeps the total row from dividing by zero. With no employees, the table
@@ -149,15 +149,15 @@ Public Class ReportJobGroupAnalysis
                     dr = dt.NewRow()
                     jobcode = arraListGroupCode(i).ToString
                     ' Single quotes are doubled so the code stays one string literal inside the
-                    ' Select filter expressions below. The doubled form is also what lands in the
-                    ' JobGroupCode column. For example, O'X is stored as O''X.
+                    ' Select filter expressions below. The JobGroupCode column keeps the original
+                    ' code. For example, O'X is stored as O'X.
                     jobcode = jobcode.Replace("'", "''")
 
                     'count of employee in each group code
                     totalemp = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' ").Length
 
                     '----- JobGroupCode  -----
-                    dr(index_totalemp_JOBGROUPCD) = jobcode
+                    dr(index_totalemp_JOBGROUPCD) = arraListGroupCode(i).ToString
                     dr(index_totalemp) = totalemp
                     dr(index_totalemp_FemaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Gender] = 'F'").Length
                     dr(index_totalemp_FemaleP) = CInt((dr(index_totalemp_FemaleN) * 100) / totalemp) & "%"
@@ -226,7 +226,7 @@ Public Class ReportJobGroupAnalysis
 
         '1.Add DeptCodeDesc coulmn
         Dim DeptCodeDesc As New DataColumn("JobGroupCode")
-        ' Holds either "Total" for the first row or the escaped job group code for a group row.
+        ' Holds either "Total" for the first row or the job group code for a group row.
         DeptCodeDesc.DataType = System.Type.GetType("System.String")
         dt.Columns.Add(DeptCodeDesc)
 
