@@ -52,6 +52,7 @@ Public Class ReportPlacementGoalsSummary
 
             Dim AAPFunctions As EVRAZO.FUNCTIONS.AAP_Functions = New FUNCTIONS.AAP_Functions(Period_Id, DB_LOCATION)
 
+            dt = New DataTable("dtPlacementGoalsSummary")
             Create_Table()
 
             ' Job groups are the distinct employee job group codes, ignoring employees whose
@@ -68,8 +69,8 @@ Public Class ReportPlacementGoalsSummary
                     Dim DT_Source As DataTable = dsTemp.Tables(0)
                     For Each drFromDB As DataRow In DT_Source.Rows
                         Dim DrGoals As DataRow = dt.NewRow()
-                        DrGoals("JobGroup") = IIf(IsDBNull(drFromDB("JCode")), "", CStr(drFromDB("JCode")))
-                        DrGoals("JobGroupName") = IIf(IsDBNull(drFromDB("JobGroupName")), "", CStr(drFromDB("JobGroupName")))
+                        DrGoals("JobGroup") = If(IsDBNull(drFromDB("JCode")), "", CStr(drFromDB("JCode")))
+                        DrGoals("JobGroupName") = If(IsDBNull(drFromDB("JobGroupName")), "", CStr(drFromDB("JobGroupName")))
                         Dim numTotalJobGroup As Double = IIf(IsDBNull(drFromDB("TotalEmp")), 1.0, CDbl(drFromDB("TotalEmp")))
                         DrGoals("TotalEmp") = numTotalJobGroup
                         DrGoals("Females") = IIf(IsDBNull(drFromDB("TotalFem")), 0.0, CDbl(drFromDB("TotalFem")))
