@@ -38,6 +38,7 @@ Public Class ReportStep10
 
             ' The columns must exist before the first NewRow, because a new row takes the table's
             ' columns as they are at that moment.
+            DT_Action_Plan_ = New DataTable()
             Create_table_Action_Oriented_Plan()
 
             DS_Action_Plan = New DataSet
@@ -67,7 +68,7 @@ Public Class ReportStep10
                     DT_Action_Plan_Row("JobGrpCode") = dtr_JobCode("JCode")
                     DT_Action_Plan_Row("ProtectedGrp_W") = "Women"
                     DT_Action_Plan_Row("PlacementTrgt_W") = "None"
-                    DT_Action_Plan_Row("ProtectedGrp_M") = "Minorities"
+                    DT_Action_Plan_Row("ProtectedGrp_M") = "Minority"
                     DT_Action_Plan_Row("PlacementTrgt_M") = "None"
                     DT_Action_Plan_Row("Action_Plan_W") = ""
                     DT_Action_Plan_Row("Action_Plan_M") = ""
