@@ -37,6 +37,7 @@ Public Class ReportStep13
             hasdata = False
             Dim objFunction As New AAP_Functions(Period_id, DB_LOCATION)
             DS_Action_Plan = New DataSet
+            DT_Action_Plan_ = New DataTable
             Create_table_Action_Oriented_Plan()
 
             ' This step has no job group rows. The blank row keeps the first table non-empty and
@@ -54,12 +55,14 @@ Public Class ReportStep13
 
             DS_Action_Plan.Tables.Add(DT_Action_Plan_)
 
+            DT_Protected_Veterans_ = New DataTable
             Create_table_Protected_Veterans_()
             DT_Protected_Veterans_Row = DT_Protected_Veterans_.NewRow
             ' Without company info or a readable record, the row gets defaults. Unlike step 14,
             ' Procenthiresveterans defaults to "0%" here, not "N/A".
             If objFunction.Get_TblCompanyInfo_Count <> 0 Then
                 Dim dtr_Protected_Veterans As OleDbDataReader = objFunction.Get_TBlCompanyInfo_TblNarativies_Record()
+                Try
 
 
                 If dtr_Protected_Veterans.Read Then
@@ -115,7 +118,8 @@ Public Class ReportStep13
                     Catch ex As Exception
                         DT_Protected_Veterans_Row("ActionItem") = "N/A"
                     End Try
-                    ' Closed only on this path, after every field has been read from the record.
+                    ' Closed here after every field has been read from the record. The Finally
+                    ' below also closes it on every other path.
                     dtr_Protected_Veterans.Close()
                 Else
                     DT_Protected_Veterans_Row("date") = "N/A"
@@ -128,6 +132,9 @@ Public Class ReportStep13
                     DT_Protected_Veterans_Row("Result") = "N/A"
                     DT_Protected_Veterans_Row("ActionItem") = "N/A"
                 End If
+                Finally
+                    dtr_Protected_Veterans.Close()
+                End Try
             Else
                 DT_Protected_Veterans_Row("date") = "N/A"
                 DT_Protected_Veterans_Row("totalapplicants") = "0"
