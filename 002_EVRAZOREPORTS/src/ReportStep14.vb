@@ -41,6 +41,7 @@ Public Class ReportStep14
             Dim objFunction As New AAP_Functions(Period_id, DB_LOCATION)
             DS_Action_Plan = New DataSet
             Dim Dtr_ As OleDbDataReader
+            DT_Action_Plan_ = New DataTable
             Create_table_Action_Oriented_Plan()
             Dim Jobctr As Integer = 0
 
@@ -88,12 +89,13 @@ Public Class ReportStep14
 
             DS_Action_Plan.Tables.Add(DT_Action_Plan_)
 
+            DT_Protected_Veterans_ = New DataTable
             Create_table_Protected_Veterans_()
             DT_Protected_Veterans_Row = DT_Protected_Veterans_.NewRow
             ' With no company info, or no record to read, the row gets fixed defaults: counts "0",
             ' benchmark "0%", everything else "N/A".
             If objFunction.Get_TblCompanyInfo_Count <> 0 Then
-                Dim dtr_Protected_Veterans As OleDbDataReader = objFunction.Get_TBlCompanyInfo_TblNarativies_Record()
+                Using dtr_Protected_Veterans As OleDbDataReader = objFunction.Get_TBlCompanyInfo_TblNarativies_Record()
                 If dtr_Protected_Veterans.Read Then
 
                     DT_Protected_Veterans_Row("date") = dtr_Protected_Veterans("CurrentYear")
@@ -134,6 +136,7 @@ Public Class ReportStep14
                     DT_Protected_Veterans_Row("Result") = "N/A"
                     DT_Protected_Veterans_Row("ActionItem") = "N/A"
                 End If
+                End Using
             Else
 
                 DT_Protected_Veterans_Row("date") = "N/A"
