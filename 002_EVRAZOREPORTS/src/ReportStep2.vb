@@ -31,8 +31,8 @@ Public Class ReportStep2
                 ObjAccessConnection.command_text(Command_text, True)
                 Dim dataset = ObjAccessConnection.execute_dataset("temp")
             For Each row As DataRow In dataset.Tables.Item(0).Rows
-                ' If a date cannot be parsed, that row keeps its unpacked Emp_CorporateInit and
-                ' the loop continues.
+                ' If a date cannot be parsed, the row keeps both dates as stored, packed the
+                ' same way, and the loop continues.
                 Try
                     If IsDBNull(row("Emp_CorporateInit")) Then
                         ' A space keeps the first "%" segment non-empty when the flag is null.
@@ -61,7 +61,8 @@ Public Class ReportStep2
 
 
                 Catch ex As Exception
-
+                    log.Error("", ex)
+                    row("Emp_CorporateInit") = row("Emp_CorporateInit") & "%" & row("Emp_DateofHire").ToString & "%" & row("Emp_Date_CurJob").ToString
                 End Try
             Next
             ' After this, the dates exist only inside Emp_CorporateInit.
