@@ -7,8 +7,7 @@ Imports log4net
 
 ''' <summary>
 ''' Report step that turns census availability data into a printable dataset, grouped by job
-''' group and census area. All working state lives in class fields. One instance is meant for
-''' one call of Generate_ReportStep4.
+''' group and census area. All working state lives in class fields.
 ''' </summary>
 Public Class ReportStep4
     Dim Period_Id As Integer
@@ -72,9 +71,6 @@ Public Class ReportStep4
             Dim AAPFunctionobj As New AAP_Functions(Period_Id, DB_LOCATION)
             'Report data creating 
             dtr = AAPFunctionobj.distinct_empjobgroupcode()
-            ' Columns are added on every call, and Clear removes only rows. A second call on
-            ' the same instance therefore fails with a duplicate column name. In practice
-            ' Generate_ReportStep4 can run only once per instance.
             Create_table_Census()
             ' A fresh dataset per call, so earlier results are not merged twice.
             DS_Census = New DataSet
@@ -644,6 +640,12 @@ Public Class ReportStep4
             ' The error is logged with its stack, then shown to the user. Execution falls
             ' through to the end, so the function returns Nothing.
             log.Error("", ex)
+            If Per_Data_Table_Census_data IsNot Nothing AndAlso Not Per_Data_Table_Census_data.IsClosed Then
+                Per_Data_Table_Census_data.Close()
+            End If
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then
+                dtr.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
         End Try
         log.Debug("<<")
@@ -652,9 +654,10 @@ Public Class ReportStep4
     Public Sub Create_table_Census()
 
         log.Debug(">>")
-        ' Clear empties rows only. The columns below are appended to whatever columns the
-        ' table already has.
+        ' Rows and columns are both cleared, so a second call on the same instance rebuilds
+        ' the same columns.
         Per_Data_table.Clear()
+        Per_Data_table.Columns.Clear()
 
         ' Every column is a string because cells hold preformatted text such as "12.3%" or
         ' labels. Row writes address columns by these exact names, and a missing name throws
