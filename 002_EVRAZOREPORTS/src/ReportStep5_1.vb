@@ -56,8 +56,9 @@ Public Class ReportStep5_1
             Dim indexI As Integer = 0
             Dim aapfunc As New EVRAZO.FUNCTIONS.AAP_Functions(Period_Id, DB_LOCATION)
 
-            ' dt is a field that is reused on every call, so its columns are rebuilt here and the
-            ' rows from a previous run are removed.
+            ' dt is a field that gets a fresh table on every call, so its columns are rebuilt here
+            ' and no rows from a previous run remain.
+            dt = New DataTable("temptable")
             Create_Table()
 
             dt.Clear()
