@@ -547,6 +547,7 @@ Public Class ReportStep5_2
             If dtr_Item.IsClosed = False Then dtr_Item.Close()
 
             ' A fresh DataSet for each call. The table is added to it only after all rows are in.
+            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             DS = New DataSet
             DS.Clear()
 
@@ -558,6 +559,7 @@ Public Class ReportStep5_2
             Return DS
 
         Catch ex As Exception
+            If dtr_Item IsNot Nothing AndAlso dtr_Item.IsClosed = False Then dtr_Item.Close()
             log.Error("", ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
         End Try
@@ -577,6 +579,7 @@ Public Class ReportStep5_2
     ''' </summary>
     Private Sub Create_Table()
         'clear the table
+        dt.Rows.Clear()
         dt.Columns.Clear()
 
         'create the columns
