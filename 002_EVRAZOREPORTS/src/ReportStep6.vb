@@ -26,6 +26,7 @@ Public Class ReportStep6
         Try
             Dim objAAPFUNCTIONS As New EVRAZO.FUNCTIONS.AAP_Functions(Period_ID, DB_LOCATION)
             Dim strSql As String = String.Empty
+            dt = New DataTable("temptable")
             Create_Table()
             Dim dtTemp As DataTable
             ' A job group appears only if it is used by an employee whose corporate initial is not
