@@ -8,7 +8,7 @@ Imports EVRAZO_CONNECTION
 ''' </summary>
 Public Class ReportStep7
     ''' <summary>
-    ''' Both report methods fill this one table after rebuilding its columns. Its name identifies it
+    ''' Each report method puts a new table here and builds its columns. Its name identifies it
     ''' inside the returned DataSet.
     ''' </summary>
     Dim ImpctAnaly_Data_table As New DataTable("HiringAnalysisStep7")
@@ -39,6 +39,7 @@ Public Class ReportStep7
         log.Debug(">>")
         Try
             Dim AAPFunctions As New AAP_Functions(Period_ID, DB_LOCATION)
+            ImpctAnaly_Data_table = New DataTable("HiringAnalysisStep7")
             Create_table_ImpactHiring()
 
             ' All joins are inner, so a job group is listed only if it has a row in
@@ -155,6 +156,7 @@ Public Class ReportStep7
             ' This variant writes MostFavored_ columns, which exist only in this column set.
             ' Writing them into the standard set would raise an ArgumentException for an unknown
             ' column.
+            ImpctAnaly_Data_table = New DataTable("HiringAnalysisStep7")
             Create_table_ImpactHiring_MostFavored()
 
             ' This is the same query as in the standard report, so both variants list the same job
