@@ -5,8 +5,8 @@ Imports log4net
 Public Class ReportStep85
     Private DB_LOCATION As String
     ''' <summary>
-    ''' This single table is shared by both Generate methods and by both Create_Table methods. Each
-    ''' Generate call rebuilds its columns but does not remove rows added by an earlier call.
+    ''' Each Generate call puts a new table here, so no rows from an earlier call carry over, and both
+    ''' Create_Table methods build their columns on it.
     ''' </summary>
     Private dt As New DataTable("HiringPromotionStep8")
     Private Period_Id As Integer
@@ -36,6 +36,7 @@ Public Class ReportStep85
         Try
 
             Dim A As New AAP_Functions(Period_Id, DB_LOCATION)
+            dt = New DataTable("HiringPromotionStep8")
             Me.Create_Table()
             Dim dr As DataRow
             Dim TABLE As DataTable
@@ -142,6 +143,7 @@ Public Class ReportStep85
         Try
 
             Dim A As New AAP_Functions(Period_Id, DB_LOCATION)
+            dt = New DataTable("HiringPromotionStep8")
             ' Create_Table_MostFavored defines the same columns in the same order as Create_Table.
             ' The report can bind to either variant, but a column added to one must be added to
             ' the other.
