@@ -177,7 +177,7 @@ Public Class ReportWorkForceAnalysis
                                 ' Finds the row for this title in this department, searching the
                                 ' whole table.
                                 For x As Integer = 0 To dt.Rows.Count - 1 'this is use for getting the min and total salary of the same job
-                                    If dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") And dt.Rows(x)("Dept") = dtr("Department") Then
+                                    If (dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") Or dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") & "*") And dt.Rows(x)("Dept") = dtr("Department") Then
                                         dt.Rows(x)("SalMin") = decSalMin
                                         dt.Rows(x)("SalTotal") += decTemp
                                         If Not IsDBNull(dtr_Analysis_Data("Emp_PayGrade")) Then
@@ -197,7 +197,7 @@ Public Class ReportWorkForceAnalysis
                                 Next
                             Else
                                 For x As Integer = 0 To dt.Rows.Count - 1 'this is use for getting the min and total salary of the same job
-                                    If dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") And dt.Rows(x)("Dept") = dtr("Department") Then
+                                    If (dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") Or dt.Rows(x)("JobTitle") = dtr_Analysis_Data("Emp_JobTitle") & "*") And dt.Rows(x)("Dept") = dtr("Department") Then
                                         dt.Rows(x)("SalTotal") += decTemp
                                     End If
                                 Next
@@ -238,11 +238,13 @@ Public Class ReportWorkForceAnalysis
                             Else
                                 strJobLevel = "None"
                             End If
+                        Else
+                            decSalMin = Decimal.MaxValue
                         End If
                         dr("SalMin") = decSalMin
                         ' The first employee's rate starts both the minimum and the running total
                         ' for the new job.
-                        dr("SalTotal") = decSalMin
+                        dr("SalTotal") = If(IsDBNull(dtr_Analysis_Data("Emp_HourlyRate")), 0D, decSalMin)
                         dr("Dept") = dtr("Department")
                         dr("JobGrpCode") = dtr_Analysis_Data("Emp_JobGroupCode")
                         If Not IsDBNull(dtr_Analysis_Data("Emp_CorporateInit")) Then
@@ -471,6 +473,13 @@ Public Class ReportWorkForceAnalysis
             ' Nothing, since this path has no Return.
             log.Error("", ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Exception")
+        Finally
+            If dtr_Analysis_Data IsNot Nothing AndAlso Not dtr_Analysis_Data.IsClosed Then
+                dtr_Analysis_Data.Close()
+            End If
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then
+                dtr.Close()
+            End If
         End Try
         log.Debug("<<")
     End Function
