@@ -51,6 +51,7 @@ Public Class Report_WeightedPercentage
                 incCounter = 0
                 ' One census reader per job group. It is read to the end before the padding for
                 ' that group runs.
+                If Per_Data_Table_Census_data IsNot Nothing AndAlso Not Per_Data_Table_Census_data.IsClosed Then Per_Data_Table_Census_data.Close()
                 Per_Data_Table_Census_data = AAPObj.get_CensusInfo_N_Data_For_Report(dtr("JCode"))
 
                 F_Total = 0
@@ -288,7 +289,7 @@ Public Class Report_WeightedPercentage
                 Total_white = 0
                 Total_Weight = 0
             End While
-            If Not Per_Data_Table_Census_data.IsClosed Then Per_Data_Table_Census_data.Close()
+            If Per_Data_Table_Census_data IsNot Nothing AndAlso Not Per_Data_Table_Census_data.IsClosed Then Per_Data_Table_Census_data.Close()
             If Not dtr.IsClosed Then dtr.Close()
             DS_Census.Merge(Per_Data_table)
             ' The image column is added only after the merge, to DS_Census.Tables(0), so every row
@@ -318,6 +319,9 @@ Public Class Report_WeightedPercentage
             ' returns Nothing.
             log.Error("", ex)
             MsgBox(ex.Message, , "Exception")
+        Finally
+            If Per_Data_Table_Census_data IsNot Nothing AndAlso Not Per_Data_Table_Census_data.IsClosed Then Per_Data_Table_Census_data.Close()
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then dtr.Close()
         End Try
 
         log.Debug("<<")
@@ -327,7 +331,7 @@ Public Class Report_WeightedPercentage
         log.Debug(">>")
         ' Every value column is a string, because percentages are stored preformatted, such as
         ' "12.5%", and the summary rows also hold heading text.
-        Per_Data_table.Clear()
+        Per_Data_table = New DataTable
         Dim col_Jobgroup As DataColumn = New DataColumn("Job Group")
         col_Jobgroup.DataType = System.Type.GetType("System.String")
         Per_Data_table.Columns.Add(col_Jobgroup)
@@ -371,6 +375,10 @@ Public Class Report_WeightedPercentage
         Dim col_Other As DataColumn = New DataColumn("W_Other")
         col_Other.DataType = System.Type.GetType("System.String")
         Per_Data_table.Columns.Add(col_Other)
+
+        Dim col_Weight As DataColumn = New DataColumn("Weight")
+        col_Weight.DataType = System.Type.GetType("System.String")
+        Per_Data_table.Columns.Add(col_Weight)
         log.Debug("<<")
     End Sub
 End Class
