@@ -27,6 +27,7 @@ Public Class Report_WorkFlow_Bar
             Dim AAPObj As AAP_Functions
             Dim Ds_Temp As DataSet
             AAPObj = New AAP_Functions(Period_ID, DB_LOCATION)
+            dt = New DataTable("Tbl_Temp_bar")
             Create_Table()
             dtr = AAPObj.distinct_empjobgroupcode
             While dtr.Read
@@ -93,6 +94,8 @@ Public Class Report_WorkFlow_Bar
             ' returns Nothing.
             log.Error("", ex)
             MsgBox(ex.Message, , "Exception")
+        Finally
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then dtr.Close()
         End Try
 
         log.Debug("<<")
