@@ -8,13 +8,13 @@ Imports EVRAZO_CONNECTION
 ''' least one external hire. It holds the raw applicant and hire counts plus the pool shares, hire
 ''' rates, impact ratios, two-standard-deviation tests and Fisher exact tests computed from them.
 ''' There are two reports, a standard one and a most-favored-group one, and each builds its own
-''' column set on the same table.
+''' column set on a new table held in the same field.
 ''' </summary>
 Public Class Step7_RacialGroups
 
     ''' <summary>
-    ''' Both report methods share this table. Each call rebuilds its columns first, and the table
-    ''' keeps this name whichever report fills it.
+    ''' Both report methods use this field. Each call replaces it with a new table and builds its
+    ''' columns first, and the table keeps this name whichever report fills it.
     ''' </summary>
     Dim ImpctAnaly_Data_table As New DataTable("HiringAnalysisStep1_RacialGroups")
     ''' <summary>
@@ -472,9 +472,9 @@ Public Class Step7_RacialGroups
     ''' External_Hires_Female, are part of that match.
     ''' </summary>
     Public Sub Create_table_ImpactHiring_MostFavored()
-        ' The columns are cleared first because the table is shared with the standard report and
-        ' may still carry that report's column set from an earlier call.
-        ImpctAnaly_Data_table.Columns.Clear()
+        ' A new table is made first, so no rows or columns from an earlier call of either report,
+        ' and no dataset an earlier caller holds, carry over.
+        ImpctAnaly_Data_table = New DataTable("HiringAnalysisStep1_RacialGroups")
 
 
         ' Every column is typed System.String, so counts and results are stored as text. A
@@ -757,9 +757,9 @@ Public Class Step7_RacialGroups
     ''' Percentage_Pool_Females and External_Hires_Males.
     ''' </summary>
     Public Sub Create_table_ImpactHiring()
-        ' The columns are cleared first because the table is shared with the most-favored report,
-        ' whose set includes extra columns this report never fills.
-        ImpctAnaly_Data_table.Columns.Clear()
+        ' A new table is made first, so no rows or columns from an earlier call of either report,
+        ' including the most-favored report's extra columns, carry over.
+        ImpctAnaly_Data_table = New DataTable("HiringAnalysisStep1_RacialGroups")
 
 
         ' As in the most-favored set, every column is System.String, so numbers are kept as text.
