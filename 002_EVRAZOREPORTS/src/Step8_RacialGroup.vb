@@ -43,6 +43,7 @@ Public Class Step8_RacialGroup
 
             ' Columns must exist before any row is created. dr("name") throws for a name that is
             ' not in the table.
+            dt.Rows.Clear()
             Create_Table()
 
             Dim dr As DataRow
@@ -202,10 +203,10 @@ Public Class Step8_RacialGroup
             End If
 
 
-            ' A DataTable can belong to only one DataSet. From here on, dt is owned by the DataSet
-            ' returned to the caller.
+            ' A DataTable can belong to only one DataSet, so the DataSet returned to the caller
+            ' gets a copy of dt and dt stays free for the next call.
             ds = New DataSet
-            ds.Tables.Add(dt)
+            ds.Tables.Add(dt.Copy())
             ' The header image goes in after dt so the returned DataSet holds both the rows and
             ' the picture the report viewer expects.
             FUNCS.InsertImageDataSet(ds)
@@ -219,8 +220,8 @@ Public Class Step8_RacialGroup
     ''' <summary>
     ''' Most-favored layout: each comparison is made against whichever group the helper finds most
     ''' favored, not always the nonminority group. It adds Whites columns and three MostFavored_
-    ''' text columns. It rebuilds dt's columns first, so it must not share a dt with a
-    ''' standard-layout run.
+    ''' text columns. It clears dt's rows and rebuilds its columns first, so an earlier
+    ''' standard-layout run on the same instance leaves nothing behind.
     ''' </summary>
     Public Function Generate_ReportStep8_RacialGroups_MostFavored() As DataSet
         Try
@@ -229,6 +230,7 @@ Public Class Step8_RacialGroup
 
             ' Switches dt to the wider column set. The Whites and MostFavored_ fields written
             ' below exist only in this layout.
+            dt.Rows.Clear()
             Create_Table_MostFavored()
 
             Dim dr As DataRow
@@ -310,10 +312,9 @@ Public Class Step8_RacialGroup
                         ' while the minority result is passed through a long-name conversion
                         ' first.
                         dr("MostFavored_Female") = FUNCS.MostFavored(JG("maleemployee"), JG("femaleemployee"), JG("malepromotion"), JG("femalepromotion"), True)
-                        ' Here the minority counts come from the query row's own minorityemployee
-                        ' and minoritypromotion columns. They are not the six-group sums stored in
-                        ' dr above, so these tests see whatever the table holds.
-                        dr("MostFavored_Minorities") = FUNCS.MostFavoredNonMinMinToLongNames(FUNCS.MostFavored(JG("nonminorityemployee"), JG("minorityemployee"), JG("nonminoritypromotion"), JG("minoritypromotion"), False))
+                        ' Here the minority counts are the six-group sums stored in dr above, the
+                        ' same values shown in the minority columns.
+                        dr("MostFavored_Minorities") = FUNCS.MostFavoredNonMinMinToLongNames(FUNCS.MostFavored(JG("nonminorityemployee"), dr("minorityemployee"), JG("nonminoritypromotion"), dr("minoritypromotion"), False))
                         ' The seven employee pools come first and then the seven promotion counts,
                         ' both in the order W, B, H, A, I, N, T. WFemale and WMale are passed
                         ' along with them.
@@ -326,9 +327,8 @@ Public Class Step8_RacialGroup
                         ' a flag in place of a fixed reference group: True for gender, False for
                         ' minority.
                         dr("impactratio1") = FUNCS.ImpactRatioMostFavored(JG("maleemployee"), JG("femaleemployee"), JG("malepromotion"), JG("femalepromotion"), True)
-                        ' Same as the line above: the minority counts come from the query row, not
-                        ' the sums built in dr.
-                        dr("impactratio2") = FUNCS.ImpactRatioMostFavored(JG("nonminorityemployee"), JG("minorityemployee"), JG("nonminoritypromotion"), JG("minoritypromotion"), False)
+                        ' Same as the line above: the minority counts are the sums built in dr.
+                        dr("impactratio2") = FUNCS.ImpactRatioMostFavored(JG("nonminorityemployee"), dr("minorityemployee"), JG("nonminoritypromotion"), dr("minoritypromotion"), False)
                         ' One call yields all seven race ratios against the most favored group.
                         ' Its arguments are in the same order as MostFavoredWBHAPNT's.
                         Dim groupD As EVRAZO.FUNCTIONS.Group = FUNCS.ImpactRatioMostFavoredWBHAPNT(JG("nonminorityemployee"), JG("Promotion_BlackorAfricanAmerican_B_2"), JG("Promotion_HispanicorLatino_H_2"), JG("Promotion_AsianPacificIslander_A_2"), JG("Promotion_NativeHawaiian_I_2"), JG("Promotion_AmericanIndian_AlaskanNative_N_2"), JG("Promotion_TwoorMoreRaces_T_2"), JG("nonminoritypromotion"), JG("Promoted_BlackorAfricanAmerican_B_2"), JG("Promoted_HispanicorLatino_H_2"), JG("Promoted_AsianPacificIslander_A_2"), JG("Promoted_NativeHawaiian_I_2"), JG("Promoted_AmericanIndian_AlaskanNative_N_2"), JG("Promoted_TwoorMoreRaces_T_2"))
@@ -345,7 +345,7 @@ Public Class Step8_RacialGroup
                         ' The gender and minority std-dev tests both use the whole job group
                         ' totals as their first and fourth arguments. The True/False flag picks
                         ' the gender comparison.
-                        dr("standarddeviation2") = FUNCS.TwoStandardDeviationTestMostFavored(JG("totalemployee"), JG("nonminorityemployee"), JG("minorityemployee"), JG("totalpromotion"), JG("nonminoritypromotion"), JG("minoritypromotion"), False)
+                        dr("standarddeviation2") = FUNCS.TwoStandardDeviationTestMostFavored(JG("totalemployee"), JG("nonminorityemployee"), dr("minorityemployee"), JG("totalpromotion"), JG("nonminoritypromotion"), dr("minoritypromotion"), False)
                         ' Unlike the standard layout, each race here is tested with the whole job
                         ' group's totals in the first and fourth slots. WFemale and WMale fill the
                         ' comparison group's slots. Whites are tested the same way as the other
@@ -360,9 +360,8 @@ Public Class Step8_RacialGroup
                         ' These two read impactratio1/2 and standarddeviation1/2 from dr, so they
                         ' must stay after the lines that fill those cells.
                         dr("FishersExactTest_Women") = FUNCS.FisherExactProbabilityTest(JG("totalemployee"), JG("maleemployee"), JG("femaleemployee"), JG("malepromotion"), JG("femalepromotion"), dr("impactratio1"), dr("standarddeviation1"), True)
-                        ' The minority counts here come from dr, the six-group sums, while the
-                        ' ratio and std-dev it receives were computed from the query row's
-                        ' minority columns.
+                        ' The minority counts here come from dr, the six-group sums, the same
+                        ' values the ratio and std-dev it receives were computed from.
                         dr("FishersExactTest_Minorities") = FUNCS.FisherExactProbabilityTest(JG("totalemployee"), JG("nonminorityemployee"), dr("minorityemployee"), JG("nonminoritypromotion"), dr("minoritypromotion"), dr("impactratio2"), dr("standarddeviation2"), False)
 
 
@@ -394,10 +393,10 @@ Public Class Step8_RacialGroup
             End If
 
 
-            ' As in the standard method, dt becomes owned by this new DataSet, because a DataTable
+            ' As in the standard method, this new DataSet gets a copy of dt, because a DataTable
             ' can sit in only one DataSet.
             ds = New DataSet
-            ds.Tables.Add(dt)
+            ds.Tables.Add(dt.Copy())
             FUNCS.InsertImageDataSet(ds)
             Return ds
         Catch ex As Exception
