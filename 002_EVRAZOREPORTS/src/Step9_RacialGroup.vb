@@ -9,8 +9,8 @@ Imports EVRAZO_CONNECTION
 Public Class Step9_RacialGroup
     Dim DB_LOCATION As String
     ''' <summary>
-    ''' The same table object is shared by both report methods; only the column-building method
-    ''' called first decides its schema.
+    ''' Each column-building method puts a new table here, so each report call starts with its own
+    ''' schema and no rows.
     ''' </summary>
     Dim ImpctAnaly_Data_table As New DataTable("TerminationStep9_RacialGroup")
     Dim DS_ImpactTermination As New DataSet
@@ -195,9 +195,9 @@ Public Class Step9_RacialGroup
                 End If
             End If
             ' The table is attached even when the query returned nothing, so an empty report comes
-            ' back as a dataset with a table and no rows. The table and dataset are instance
-            ' fields, and a DataTable can belong to only one DataSet. Use each instance for a
-            ' single report call.
+            ' back as a dataset with a table and no rows. A DataTable can belong to only one
+            ' DataSet, so each call attaches its new table to a new dataset.
+            DS_ImpactTermination = New DataSet
             DS_ImpactTermination.Tables.Add(ImpctAnaly_Data_table)
             ' This runs on the finished dataset after the report table is attached, so it sees the
             ' complete table.
@@ -315,10 +315,9 @@ Public Class Step9_RacialGroup
                         ' True marks the male/female pair, and False marks the
                         ' non-minority/minority pair on the next line.
                         ImpactTermination_row.Item("MostFavored_Female") = AAPF.MostFavoredTermination(DR_Job.Item("Termination_Job_Male_Employee"), DR_Job.Item("Termination_Job_Female_Employee"), DR_Job.Item("Terminated_Males"), DR_Job.Item("Terminated_Female"), True)
-                        ' This line reads the minority counts straight from the query's own
-                        ' columns. Every other minority calculation in this method uses the
-                        ' six-race sums stored in the row above.
-                        ImpactTermination_row.Item("MostFavored_Minorities") = AAPF.MostFavoredNonMinMinToLongNames(AAPF.MostFavoredTermination(DR_Job.Item("Termination_Job_NonMinorities_Employee"), DR_Job.Item("Termination_Job_Minorities_Employee"), DR_Job("Terminated_NonMinorities"), DR_Job("Terminated_Minorities"), False))
+                        ' Like every other minority calculation in this method, this line uses
+                        ' the six-race sums stored in the row above.
+                        ImpactTermination_row.Item("MostFavored_Minorities") = AAPF.MostFavoredNonMinMinToLongNames(AAPF.MostFavoredTermination(DR_Job.Item("Termination_Job_NonMinorities_Employee"), ImpactTermination_row.Item("Termination_Job_Minorities_Employee"), DR_Job("Terminated_NonMinorities"), ImpactTermination_row.Item("Terminated_Minorities"), False))
                         ' The returned code string is kept short here because the Fisher setup
                         ' further down needs it in this form. Only the long-name version goes into
                         ' the report column. Max_Whites and Max_Minorities are handed to this
@@ -402,8 +401,9 @@ Public Class Step9_RacialGroup
                     Next
                 End If
             End If
-            ' The empty table is attached even when no job groups qualify. As above, each instance
-            ' supports one report call because the table and dataset are fields.
+            ' The empty table is attached even when no job groups qualify. As above, the new table
+            ' goes into a new dataset.
+            DS_ImpactTermination = New DataSet
             DS_ImpactTermination.Tables.Add(ImpctAnaly_Data_table)
             ' This runs on the finished dataset after the report table is attached, so it sees the
             ' complete table.
@@ -424,9 +424,9 @@ Public Class Step9_RacialGroup
     Sub Create_table_ImpactHiring_MostFavored()
 
 
-        ' Clear removes rows only. The columns added below stay on the table, so this method adds
-        ' columns to a table that is expected to have none yet.
-        ImpctAnaly_Data_table.Clear()
+        ' A new table is made first, so no rows or columns from an earlier call of either report,
+        ' and no dataset an earlier caller holds, carry over.
+        ImpctAnaly_Data_table = New DataTable("TerminationStep9_RacialGroup")
         Dim Data_column As New DataColumn("JobGroupCode")
         Data_column.DataType = Type.GetType("System.String")
         ImpctAnaly_Data_table.Columns.Add(Data_column)
@@ -679,9 +679,9 @@ Public Class Step9_RacialGroup
     Sub Create_table_ImpactHiring()
 
 
-        ' Clear removes rows only. The columns added below stay on the table, so this method adds
-        ' columns to a table that is expected to have none yet.
-        ImpctAnaly_Data_table.Clear()
+        ' A new table is made first, so no rows or columns from an earlier call of either report,
+        ' and no dataset an earlier caller holds, carry over.
+        ImpctAnaly_Data_table = New DataTable("TerminationStep9_RacialGroup")
         Dim Data_column As New DataColumn("JobGroupCode")
         Data_column.DataType = Type.GetType("System.String")
         ImpctAnaly_Data_table.Columns.Add(Data_column)
