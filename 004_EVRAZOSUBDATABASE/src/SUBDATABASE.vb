@@ -399,6 +399,7 @@ Public Class SUBDATABASE
                             text = dat1("WorkFootnote")
                             dat1.Close()
                         Else
+                            dat1.Close()
                             ' When tblWorkFootnote has no row, text is empty. The Update below
                             ' then runs but changes no row, because Update never inserts.
                             text = String.Empty
@@ -585,11 +586,11 @@ Public Class SUBDATABASE
                     End If
 
                     If Major = 1 And Minor = 0 And Revision <= 13 Then
-                        ' Appends Action_Plan_M to Action_Plan_W with two Environment.NewLine
+                        ' Appends a non-Null Action_Plan_M to Action_Plan_W with two Environment.NewLine
                         ' pairs embedded in the SQL literal between them. Action_Plan_M is left
                         ' unchanged. The text is appended again each time this step runs, so its
                         ' version update must follow it directly.
-                        v.command_text("Update tblActionOrientedPrg set Action_Plan_W = Action_Plan_W +'" & Environment.NewLine & Environment.NewLine & "'+ Action_Plan_M", True)
+                        v.command_text("Update tblActionOrientedPrg set Action_Plan_W = Action_Plan_W +'" & Environment.NewLine & Environment.NewLine & "'+ Action_Plan_M Where Action_Plan_M Is Not Null", True)
                         v.execute_non_query()
 
                         v.command_text("Update _Version Set Revision=" & 14 & "  Where Major=" & 1 & " And Minor=" & 0, True)
