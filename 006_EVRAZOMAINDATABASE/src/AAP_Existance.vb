@@ -138,6 +138,7 @@ Public Class AAP_Existance
                      WorkFootnote = CStr(dr1("WorkFootnote"))
                      dr1.Close()
                   Else
+                     dr1.Close()
                      WorkFootnote = String.Empty
                   End If
                   If WorkFootnote.Trim = String.Empty Then
@@ -321,10 +322,11 @@ Public Class AAP_Existance
 
                If Major = 1 And Minor = 0 And Revision <= 13 Then
 
-                  ' Appends two line breaks and Action_Plan_M to Action_Plan_W in every row.
+                  ' Appends two line breaks and Action_Plan_M to Action_Plan_W in every row
+                  ' whose Action_Plan_M is not Null.
                   ' Running it twice would append Action_Plan_M again, so it depends on the
                   ' version advance to run only once.
-                  connUk.command_text("Update tblActionOrientedPrg set Action_Plan_W = Action_Plan_W +'" + Environment.NewLine + Environment.NewLine + "'+ Action_Plan_M", True)
+                  connUk.command_text("Update tblActionOrientedPrg set Action_Plan_W = Action_Plan_W +'" + Environment.NewLine + Environment.NewLine + "'+ Action_Plan_M Where Action_Plan_M Is Not Null", True)
                   connUk.execute_non_query()
 
                   connUk.command_text("Update _Version Set Revision=" & 14 & "  Where Major=" & 1 & " And Minor=" & 0, True)
