@@ -12,7 +12,7 @@ Public Class AAP_FIRST_RUN
                Try
                    System.IO.Directory.CreateDirectory(APPLICATION_PATH & "\Database\")
                Catch ex As Exception
-
+                   Throw
                End Try
 
            End If
@@ -48,7 +48,7 @@ Public Class AAP_FIRST_RUN
    Public Function Update_Tbl_User_Login(newpassword As String) As Boolean
        Dim update_con As New DB_CONNECTION(APPLICATION_PATH & "\Database\AAP_Maker_Main.aap")
        update_con.command_text("update `tblUserLogin` set `Password`='" & Replace(newpassword, "'", "''") & "'", True)
-       update_con.execute_non_query()
+       Return update_con.execute_non_query()
 
    End Function
    Function Get_Main_Record_Count() As Integer
