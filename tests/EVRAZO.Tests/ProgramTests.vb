@@ -315,4 +315,20 @@ Public Class ProgramTests
             Assert.Equal(3, map.Rows.Cast(Of DataRow).Count(Function(r) CStr(r("SourceColumns")) = CStr(r("COLDISPLAY"))))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Save_as_onto_another_plan_answered_No_keeps_the_open_plan()
+        Dim plan() As String = Registered("Plan A", "Plan B")
+        EVRAZO.Frm_MDI.Period_id = 1
+        EVRAZO.Frm_MDI.DB_LOCATION = plan(0)
+        Dim mdi As New EVRAZO.Frm_MDI()
+        forms.Add(mdi)
+        Bar(mdi).GetItem("menu_SaveAAP").Enabled = True
+        Using boxes As New MsgBoxes(DialogResult.No)
+            Browse(plan(1), Sub() CType(mdi.MainMenuStrip.Items("menu_File"), ToolStripMenuItem).DropDownItems("menu_SaveAAP").PerformClick())
+            Assert.Contains("A file already exists with the same name. Are you sure you want to replace it with the new one.", boxes.Texts)
+        End Using
+        Assert.Equal(plan(0), EVRAZO.Frm_MDI.DB_LOCATION)
+        Assert.Equal("Plan B", New EVRAZO.FUNCTIONS.AAP_Functions(1, plan(1)).Get_AAPName())
+    End Sub
 End Class
