@@ -80,4 +80,27 @@ Public Class EmployeeDatabaseTests
         End Using
         Assert.Equal(0, Employees().Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub Step2_import_adds_a_new_job_group_under_the_code_its_employees_carry()
+        Exec("INSERT INTO tblCompanyInfo (Company_Name, LastAAPYearStarted, LastAAPYearEnded, PeriodID) VALUES ('Acme', '01/01/2020', '12/31/2020', 1)")
+        Dim source As New DataTable()
+        For Each column As String In {"Name", "Gender", "Race", "Title", "JobGroup"}
+            source.Columns.Add(column)
+        Next
+        source.Rows.Add("E300", "F", "W", "Clerk", "O'B")
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportProgress()
+            frm.tblSource = source
+            frm.intMatches = {0, 1, 2, 3, 4, -1, -1, -1, -1, -1, -1}
+            frm.strSourceEmpName = "Name" : frm.strSourceJobColName = "Title" : frm.strSourceJGColName = "JobGroup"
+            frm.Show()
+            Dim deadline As Date = Date.Now.AddSeconds(60)
+            While Not frm.IsDisposed AndAlso Date.Now < deadline
+                Application.DoEvents()
+            End While
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("O'B", Scalar("SELECT Emp_JobGroupCode FROM tblEmployee"))
+        Assert.Equal("O'B", Scalar("SELECT JobGroupCode FROM tblJobGroups"))
+    End Sub
 End Class
