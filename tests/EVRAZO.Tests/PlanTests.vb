@@ -145,4 +145,20 @@ Public Class PlanTests
         menu.Init_array()
         Assert.True(AAP_MENU_ARRAY.Menu_Array.Item(4))
     End Sub
+
+    <Fact>
+    Public Sub Feeder_picker_checks_every_stored_feeder_still_listed()
+        Add_Employee("1", "M", "W", "1A", "")
+        Add_Employee("2", "F", "B", "2A", "")
+        Add_Employee("3", "F", "B", "3C", "")
+        ' 2B has no employee left, so the picker does not list it.
+        For Each feeder As String In {"2A", "2B", "3C"}
+            Exec("INSERT INTO tblFeederJobs (JobGroupCode, Feedergroup, PeriodID) VALUES ('1A',?,1)", feeder)
+        Next
+        Using frm As New EVRAZO.Frm_FeederDatabase()
+            RunHandler(frm, "Frm_FeederDatabase_Load")
+            Run(frm, "Rad_Select_Check_Changed", frm.Controls.Find("Rad0", True).Single(), EventArgs.Empty)
+            Assert.Equal({"2A", "3C"}, CType(frm.Controls.Find("chk_jobcode", True).Single(), CheckedListBox).CheckedItems.Cast(Of Object).Select(Function(i) i.ToString()))
+        End Using
+    End Sub
 End Class
