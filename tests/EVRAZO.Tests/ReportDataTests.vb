@@ -107,4 +107,17 @@ Public Class ReportDataTests
         Assert.Equal("a. Confidentiality and Preliminary Statement", toc.Rows(1)("Description").ToString().Trim())
     End Sub
 
+    <Fact>
+    Public Sub Availability_and_placement_goal_summaries_list_job_groups_that_have_no_name()
+        ' The plan has employees in 1A and 2A but no job group names.
+        Using boxes As New MsgBoxes()
+            Dim utilization As DataTable = New EVRAZO.REPORTS.ReportAvailabilityandUtilizationSummery(1, plan).GenerateAvailabilityandUtilization().Tables(0)
+            Dim goals As DataTable = New EVRAZO.REPORTS.ReportPlacementGoalsSummary(1, plan).GeneratePlacementGoalsSummary().Tables(0)
+            Assert.Empty(boxes.Texts)
+            For Each t As DataTable In {utilization, goals}
+                Assert.Equal({"1A|", "2A|"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("JobGroup").ToString() & "|" & r("JobGroupName").ToString()))
+            Next
+        End Using
+    End Sub
+
 End Class
