@@ -120,4 +120,13 @@ Public Class ReportDataTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Most_favored_executive_summary_builds_for_job_groups_without_a_termination_analysis()
+        Using boxes As New MsgBoxes()
+            Dim summary As DataTable = New EVRAZO.REPORTS.ReportExecutiveSummary(1, plan).Generate_ReportReportExecutiveSummary_MostFavored().Tables(0)
+            Assert.Empty(boxes.Texts)
+            Assert.Equal({"No", "No"}, summary.Rows.Cast(Of DataRow).Select(Function(r) r("TerminationSSFemales").ToString()))
+        End Using
+    End Sub
+
 End Class
