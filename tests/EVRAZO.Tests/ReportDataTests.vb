@@ -129,4 +129,19 @@ Public Class ReportDataTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Workforce_analysis_averages_the_rates_of_a_job_led_by_a_blank_rate_or_a_corporate_employee()
+        ' Aide's first employee has no rate; Clerk's first is a corporate initiative, so the row is "Clerk*".
+        For Each e As Object() In {New Object() {"10", "F", "W", "Aide", DBNull.Value, ""}, New Object() {"11", "M", "W", "Aide", 12D, ""},
+                                   New Object() {"12", "F", "B", "Clerk", 10D, "X"}, New Object() {"13", "M", "H", "Clerk", 20D, ""}}
+            Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobTitle, Emp_HourlyRate, Emp_CorporateInit, Emp_Department, Emp_JobGroupCode, PeriodID) VALUES (?,?,?,?,?,?,'Mill','2A',1)", e)
+        Next
+        Using boxes As New MsgBoxes()
+            Dim rows = New EVRAZO.REPORTS.ReportWorkForceAnalysis(1, plan).Generate_ReportWorkForceAnalysis().Tables(0).Rows.Cast(Of DataRow)
+            Assert.Empty(boxes.Texts)
+            Assert.Equal("6.00", rows.Single(Function(r) r("JobTitle").ToString() = "Aide")("Job_Level"))
+            Assert.Equal("15.00", rows.Single(Function(r) r("JobTitle").ToString() = "Clerk*")("Job_Level"))
+        End Using
+    End Sub
+
 End Class
