@@ -74,6 +74,20 @@ Public Class ImpactAnalysisHiringPromotionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Step8_most_favored_report_names_the_favored_minority_group_from_the_race_counts()
+        ' Imported totals say 1 minority employee and no minority promotion; the race counts say 2 Blacks, both promoted.
+        Exec("INSERT INTO tblImpactAnalysisPromotion (JobGroupCode, PeriodID, totalemployee, maleemployee, femaleemployee, nonminorityemployee, minorityemployee, " &
+             "totalpromotion, malepromotion, femalepromotion, nonminoritypromotion, minoritypromotion, Promotion_BlackorAfricanAmerican_B_2, Promotion_HispanicorLatino_H_2, " &
+             "Promotion_AsianPacificIslander_A_2, Promotion_NativeHawaiian_I_2, Promotion_AmericanIndian_AlaskanNative_N_2, Promotion_TwoorMoreRaces_T_2, Promoted_BlackorAfricanAmerican_B_2, " &
+             "Promoted_HispanicorLatino_H_2, Promoted_AsianPacificIslander_A_2, Promoted_NativeHawaiian_I_2, Promoted_AmericanIndian_AlaskanNative_N_2, Promoted_TwoorMoreRaces_T_2) " &
+             "VALUES ('1A',1,6,4,2,4,1,3,2,1,1,0,2,0,0,0,0,0,2,0,0,0,0,0)")
+        Dim row As DataRow = Assert.Single(New EVRAZO.REPORTS.Step8_RacialGroup(1, plan).Generate_ReportStep8_RacialGroups_MostFavored().Tables(0).Rows.Cast(Of DataRow))
+        ' Minorities 2 of 2 promoted against non-minorities 1 of 4.
+        Assert.Equal("2", row("minorityemployee"))
+        Assert.Equal("Minorities", row("MostFavored_Minorities"))
+    End Sub
+
 End Class
 
 ''' <summary>A plan whose job group 1A holds 3 white men, 1 white woman, 1 black woman and 1 hispanic man; boxes are answered Yes.</summary>
