@@ -73,4 +73,21 @@ Public Class MainDatabaseTests
         aap._Check_Insert_Period_ID()
         Assert.Equal(20, aap.Bind_TOC_Data().Tables(0).Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub Upgrade_from_revision_13_keeps_the_womens_action_plan()
+        For Each upgrade In New Func(Of String, Boolean)() {AddressOf New AAP_Existance(folder).Verify_Version, AddressOf New EVRAZO.SUBDATABASE.SUBDATABASE(mainDb).Verify_Version}
+            Dim plan As String = New_Plan("Plan" & Guid.NewGuid().ToString("N"))
+            Dim conn As New DB_CONNECTION(plan)
+            conn.command_text("INSERT INTO tblActionOrientedPrg (JobGroupCode, Action_Plan_W, Action_Plan_M, PeriodID) VALUES ('1', 'Mentoring', NULL, 1), ('2', 'Outreach', 'Training', 1)", True)
+            conn.execute_non_query()
+            conn.command_text("UPDATE _Version SET Revision=13", True)
+            conn.execute_non_query()
+            Assert.True(upgrade(plan))
+            conn.command_text("SELECT Action_Plan_W FROM tblActionOrientedPrg ORDER BY JobGroupCode", True)
+            Dim rows As DataRowCollection = conn.execute_dataset("t").Tables(0).Rows
+            Assert.Equal("Mentoring", rows(0)(0).ToString())
+            Assert.Equal("Outreach" & Environment.NewLine & Environment.NewLine & "Training", rows(1)(0).ToString())
+        Next
+    End Sub
 End Class
