@@ -100,8 +100,8 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
     End Sub
 
     Private Sub SaveData()
-        Impact_Promotion = False
         IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
+        Impact_Promotion = False
         ' Steps 8 and 9 share the employee counts.
         AAPFunctions.UpadateFirstRowtblImpactAnalysisTermination()
     End Sub
