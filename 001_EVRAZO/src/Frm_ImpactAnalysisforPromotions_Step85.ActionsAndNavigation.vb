@@ -85,9 +85,9 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
         ' Taking focus first makes the field being edited leave, so its Leave handling runs before
         ' the table is written.
         pictureBoxSave.Focus()
-        Impact_Promotion = False
         ' Only Tables(0) is written; any other table in the DataSet is not saved by this button.
         IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
+        Impact_Promotion = False
         MsgBox("Your work has been saved.", MsgBoxStyle.OkOnly, Nothing)
         log.Debug("<<")
     End Sub
