@@ -146,10 +146,10 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
         ' Moving focus to the save button raises Leave on the box being edited before the table is
         ' written.
         pictureBoxSave.Focus()
-        Impact_Promotion = False
         ' Only Tables(0) is written. It holds one row per job group with both pool and promotion
         ' columns.
         IPromotionDataConnection.UPDATE_DATASET(DSPromotionData.Tables(0))
+        Impact_Promotion = False
         MsgBox("Your work has been saved.")
         log.Debug("<<")
     End Sub
