@@ -168,6 +168,16 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
         txt_Native_noofemployee.Text = NTotal
         txt_TwoorMore_noofemployee.Text = TTotal
 
+        txt_total_termination.Text = totalTerminated
+        txt_female_termination.Text = femaleTerminated
+        txt_minority_termination.Text = minorityTerminated
+        txt_Blacks_nooftermination.Text = Terminated_BlackorAfricanAmerican_B_3
+        txt_Hisp_nooftermination.Text = Terminated_HispanicorLatino_H_3
+        txt_AsianPI_nooftermination.Text = Terminated_AsianPacificIslander_A_3
+        txt_NativeHawaiian_nooftermination.Text = Terminated_NativeHawaiian_I_3
+        txt_Native_nooftermination.Text = Terminated_AmericanIndian_AlaskanNative_N_3
+        txt_TwoorMore_nooftermination.Text = Terminated_TwoorMoreRaces_T_3
+
         ' The male count passed in is always replaced here by total minus female, using the text
         ' already in the boxes. For example, total 40 and female 15 give male 25. Strings are
         ' subtracted through late-bound conversion to Double, so an empty or non-numeric box
@@ -175,10 +185,10 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
         txt_male_noofemployee.Text = txt_total_noofemployee.Text - txt_female_noofemployee.Text
         txt_nonminority_noofemployee.Text = txt_total_noofemployee.Text - txt_minority_noofemployee.Text
 
-        ' Male and non-minority terminations are derived from the totals already typed into the
-        ' panel, not from the termination arguments. For example, 6 total and 2 female give 4
-        ' male. These lines must run before any rate or ratio step reads the male or non-minority
-        ' boxes.
+        ' Male and non-minority terminations are derived from the total, female and minority
+        ' terminations written above, not from their own arguments. For example, 6 total and 2
+        ' female give 4 male. These lines must run before any rate or ratio step reads the male or
+        ' non-minority boxes.
         txt_male_termination.Text = txt_total_termination.Text - txt_female_termination.Text
         txt_nonminority_termination.Text = txt_total_termination.Text - txt_minority_termination.Text
 
