@@ -318,8 +318,8 @@ Partial Public Class Frm_ImpactAnalysisTermination
 
                     jobGroupCode = dataRowMain.Item("JobGroupCode")
                     ' Single quotes are doubled so the code can sit inside the quoted
-                    ' DataTable.Select filter. The escaped form is also what FillValueInControl
-                    ' receives.
+                    ' DataTable.Select filter. FillValueInControl escapes on its own, so it
+                    ' receives the code as stored.
                     jobGroupCode = Replace(jobGroupCode, "'", "''")
 
                     ' The job group list comes from SELECT DISTINCT, so at most one row matches
@@ -358,7 +358,7 @@ Partial Public Class Frm_ImpactAnalysisTermination
 
                         ' dsCtr is the position of dataRowMain in DSTerminations, not a count of
                         ' matched groups.
-                        FillValueInControl(jobGroupCode, dsCtr, JTotal, MalTot, FemTot, NMITot, MinTot, BTot, HTot, ATot, ITot, NTot, TTot, TermTot, TermFem, TermMal, TermMin, TermNMin, TermBlack, TermHisp, TermAsian, TermNHaw, TermAIAN, TermTOR)
+                        FillValueInControl(dataRowMain.Item("JobGroupCode"), dsCtr, JTotal, MalTot, FemTot, NMITot, MinTot, BTot, HTot, ATot, ITot, NTot, TTot, TermTot, TermFem, TermMal, TermMin, TermNMin, TermBlack, TermHisp, TermAsian, TermNHaw, TermAIAN, TermTOR)
                     End If
 
                     ' The counter still advances when no job group matches, so later rows keep
