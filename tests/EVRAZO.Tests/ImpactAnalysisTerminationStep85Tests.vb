@@ -100,4 +100,17 @@ Public Class ImpactAnalysisTerminationStep85Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Step85_save_that_cannot_reach_the_plan_still_offers_to_save_the_changes()
+        Using frm As New EVRAZO.Frm_ImpactAnalysisforPromotions_Step85()
+            frm.Initialization()
+            TypeInto(Tab(frm), "totalemployee", "10")
+            System.IO.File.Move(Plan, Plan & ".away")
+            Assert.ThrowsAny(Of Exception)(Sub() Run(frm, "pictureBoxSave_Click", frm, EventArgs.Empty))
+            System.IO.File.Move(Plan & ".away", Plan)
+            Run(frm, "IsTimeToSaveData")
+            Assert.Equal(10.0, CDbl(Stored("tblImpactAnalysisPromotion85", "totalemployee")))
+        End Using
+    End Sub
+
 End Class
