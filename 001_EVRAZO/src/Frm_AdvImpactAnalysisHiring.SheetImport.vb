@@ -226,11 +226,10 @@ Partial Public Class Frm_AdvImpactAnalysisHiring
                         End If
                         dataReader.Close()
                     Else
-                        ' Without a reader both arrays are zeroed, including the imported counts,
-                        ' and the group is inserted as new.
+                        ' Without a reader only the array the sheet did not fill is zeroed, and
+                        ' the group is inserted as new.
                         For ij = 0 To 13
-                            ia_HiredNumbers(ij) = 0
-                            ia_HiredNumbersRemaining(ij) = 0
+                            If bApplicant Then ia_HiredNumbersRemaining(ij) = 0 Else ia_HiredNumbers(ij) = 0
                         Next
                     End If
 
