@@ -285,11 +285,10 @@ Partial Public Class Frm_AdvImpactAnalysisHiringStep7
 							rsTemp.Close()
 						Else
 
-                            ' Without a reader, neither side has a stored value, so both arrays
-                            ' are zeroed and the row is inserted.
+                            ' Without a reader, neither side has a stored value, so the side not
+                            ' taken from the sheet is zeroed and the row is inserted.
                             For k = 0 To 13
-                                totals(k) = 0
-                                appsHir(k) = 0
+                                If bApplicant Then appsHir(k) = 0 Else totals(k) = 0
                             Next
 						End If
 
