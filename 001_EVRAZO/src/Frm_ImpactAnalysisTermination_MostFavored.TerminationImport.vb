@@ -191,11 +191,10 @@ Partial Public Class Frm_ImpactAnalysisTermination_MostFavored
                             End If
                             drSelectJGData.Close()
                         Else 'if it's a new JG
-                            ' When no reader comes back, both arrays are reset to zero before the
-                            ' insert.
+                            ' When no reader comes back, the array not taken from the sheet is reset
+                            ' to zero before the insert.
                             For atmp = 0 To 11
-                                TotalEmployee(atmp) = 0
-                                TotalTermination(atmp) = 0
+                                If bTermination Then TotalEmployee(atmp) = 0 Else TotalTermination(atmp) = 0
                             Next
                         End If
 
