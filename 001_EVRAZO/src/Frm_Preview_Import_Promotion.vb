@@ -82,15 +82,18 @@ Public Class Frm_Preview_Import_Promotion
     End Sub
 
     ''' <summary>
-    ''' Codes are prepended, so reading A then B gives 'B','A','' with a trailing empty entry, and
-    ''' no rows gives ''.
+    ''' Codes are prepended, so reading A then B gives 'B','A', and no rows gives ''.
     ''' </summary>
     Public Function JobGroupCodeString() As String
         log.Debug(">>")
         Dtr = AAPFunctions.distinct_empjobgroupcode
 
         Do While Dtr.Read
-            JobGroupCodeString = Dtr("JCode") & "','" & JobGroupCodeString
+            If JobGroupCodeString = "" Then
+                JobGroupCodeString = Dtr("JCode")
+            Else
+                JobGroupCodeString = Dtr("JCode") & "','" & JobGroupCodeString
+            End If
         Loop
 
         JobGroupCodeString = "'" + JobGroupCodeString + "'"
