@@ -88,8 +88,8 @@ Public Class Frm_ImportPreviousYearGoal
     Private Sub OpenFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         log.Debug(">>")
         Dim fileArr() As String = Split(OpenFileDialog1.FileName, ".")
-        ' Only the text after the last dot is checked, and it must equal "aap" exactly.
-        If fileArr(fileArr.Length - 1) = "aap" Then
+        ' Only the text after the last dot is checked, and it must equal "aap" ignoring case.
+        If String.Equals(fileArr(fileArr.Length - 1), "aap", StringComparison.OrdinalIgnoreCase) Then
             If AAPSUBDB.Check_Db_File(Trim(OpenFileDialog1.FileName)) IsNot Nothing Then
                 If CHECK_VALIDATE_PREVIOUS_AAP(Trim(OpenFileDialog1.FileName), CURRENTYEAR, True) = True Then
                     Dim frmimportprevious As New Frm_ImportPreviousYearGoalValue(Trim(OpenFileDialog1.FileName))
