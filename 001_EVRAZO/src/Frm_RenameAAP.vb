@@ -20,7 +20,7 @@ Public Class Frm_RenameAAP
             ' Read before the update on the next lines, because the sub-database record is found
             ' by the old name.
             oldAAPName = AAPFunctions.Get_AAPName()
-            If txt_NewAAPName.Text.Length > 0 Then
+            If txt_NewAAPName.Text.Length > 0 AndAlso txt_NewAAPName.Text.IndexOfAny(IO.Path.GetInvalidFileNameChars()) < 0 AndAlso Not txt_NewAAPName.Text.Contains("\") Then
                 ' The folder part keeps everything up to and including the last "\" or "/", e.g.
                 ' "dir\old.aap" gives "dir\".
                 If Not IO.File.Exists(Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap") Then
@@ -57,7 +57,7 @@ Public Class Frm_RenameAAP
                     MsgBox("You Cannot rename this AAP because a AAP with this name is already present. ", MsgBoxStyle.Critical, "EVRAZO")
                 End If
             Else
-                MsgBox("Please provide a name for the AAP.", MsgBoxStyle.Information, "EVRAZO")
+                MsgBox("Please provide a valid name for the AAP.", MsgBoxStyle.Information, "EVRAZO")
                 txt_NewAAPName.Focus()
             End If
         Catch ex As Security.SecurityException
