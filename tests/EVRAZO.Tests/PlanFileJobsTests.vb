@@ -89,4 +89,18 @@ Public Class PlanFileJobsTests
             Assert.Equal(2, box.LineCount)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Rename_to_a_name_not_allowed_in_file_names_is_refused_and_renames_nothing()
+        EVRAZO.Frm_MDI.Period_id = 1
+        Dim open As String = Plan(folder, "Old")
+        EVRAZO.Frm_MDI.DB_LOCATION = open
+        Using frm As New EVRAZO.Frm_RenameAAP(), boxes As New MsgBoxes()
+            Find(Of TextBox)(frm, "txt_NewAAPName").Text = "New\Plan"
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(Of Button)(frm, "btn_Rename"), {EventArgs.Empty})
+            Assert.Equal({"Please provide a valid name for the AAP."}, boxes.Texts)
+        End Using
+        Assert.Equal(open, EVRAZO.Frm_MDI.DB_LOCATION)
+        Assert.Equal("Old", New EVRAZO.FUNCTIONS.AAP_Functions(1, open).Get_AAPName())
+    End Sub
 End Class
