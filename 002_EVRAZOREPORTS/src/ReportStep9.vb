@@ -5,10 +5,8 @@ Imports System.Data.SqlClient
 
 
 ''' <summary>
-''' Builds the termination impact table for one period. The table and dataset are fields, and
-''' Clear removes rows but not columns. Each instance therefore serves a single call of one
-''' Generate method; a second call would add columns whose names already exist and throw
-''' DuplicateNameException.
+''' Builds the termination impact table for one period. Each Generate call makes a new table
+''' and a new dataset, so an instance can be called again.
 ''' </summary>
 Public Class ReportStep9
 
@@ -144,6 +142,7 @@ Public Class ReportStep9
             End If
 
             ' The table is attached once after the loop, whether or not any rows were added.
+            DS_ImpactTermination = New DataSet
             DS_ImpactTermination.Tables.Add(ImpctAnaly_Data_table)
 
             aap_fun.InsertImageDataSet(DS_ImpactTermination)
@@ -246,6 +245,7 @@ Public Class ReportStep9
 
             End If
 
+            DS_ImpactTermination = New DataSet
             DS_ImpactTermination.Tables.Add(ImpctAnaly_Data_table)
 
             ' InsertImageDataSet receives the dataset only after the table has been attached.
@@ -269,9 +269,7 @@ Public Class ReportStep9
     Public Sub Create_table_ImpactHiring_MostFavored()
         log.Debug(">>")
 
-        ' Clear drops rows only. Columns already present remain, and adding the same names
-        ' again would throw.
-        ImpctAnaly_Data_table.Clear()
+        ImpctAnaly_Data_table = New DataTable("TerminationStep9")
 
         Dim Dtcol2 As New DataColumn("JobGroupCode")
         ' Counts, percentages, ratios and test results all share this String type, so values
@@ -402,7 +400,7 @@ Public Class ReportStep9
     Public Sub Create_table_ImpactHiring()
         log.Debug(">>")
 
-        ImpctAnaly_Data_table.Clear()
+        ImpctAnaly_Data_table = New DataTable("TerminationStep9")
 
         Dim Dtcol2 As New DataColumn("JobGroupCode")
         Dtcol2.DataType = System.Type.GetType("System.String")
