@@ -13,8 +13,8 @@ Imports EVRAZO_CONNECTION
 Public Class Step85_RacialGroup
 
     ''' <summary>
-    ''' Both report variants fill this one table under this name. Each Generate call redefines its
-    ''' columns through Create_Table or Create_Table_MostFavored first.
+    ''' Both report variants fill a table under this name. Each Generate call puts a new one here
+    ''' through Create_Table or Create_Table_MostFavored first.
     ''' </summary>
     Dim dt As New DataTable("PromotionAnalysisStep3_RacialGroups")
     Dim ImpactHiring_row As DataRow
@@ -190,10 +190,6 @@ Public Class Step85_RacialGroup
 
 
             ds = New DataSet
-            ' Use a new instance for each report. dt is a field, and a DataTable can belong to
-            ' only one DataSet. A second call of either Generate method on the same instance
-            ' therefore throws here, the catch shows the message, and the function returns
-            ' Nothing.
             ds.Tables.Add(dt)
             obj_AAp_Functions.InsertImageDataSet(ds)
 
@@ -385,8 +381,6 @@ Public Class Step85_RacialGroup
 
 
             ds = New DataSet
-            ' The same one-report-per-instance rule as at 128 applies here, because the same dt is
-            ' added to a second new DataSet.
             ds.Tables.Add(dt)
             obj_AAp_Functions.InsertImageDataSet(ds)
 
@@ -407,8 +401,8 @@ Public Class Step85_RacialGroup
     ''' </summary>
     Public Sub Create_Table()
 
-        ' The columns are cleared first because the same dt also carries the most-favored layout.
-        dt.Columns.Clear()
+        ' A new table, so no rows, columns or DataSet of an earlier call carry over.
+        dt = New DataTable("PromotionAnalysisStep3_RacialGroups")
 
         Dim Col_JobGroup As New DataColumn("JobGroup")
         Col_JobGroup.DataType = System.Type.GetType("System.String")
@@ -695,8 +689,8 @@ Public Class Step85_RacialGroup
     ''' </summary>
     Public Sub Create_Table_MostFavored()
 
-        ' As at 276, the columns are cleared so this layout replaces whichever one dt had before.
-        dt.Columns.Clear()
+        ' As in Create_Table, a new table replaces whichever one dt had before.
+        dt = New DataTable("PromotionAnalysisStep3_RacialGroups")
 
         Dim Col_JobGroup As New DataColumn("JobGroup")
         Col_JobGroup.DataType = System.Type.GetType("System.String")
