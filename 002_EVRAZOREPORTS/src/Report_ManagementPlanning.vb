@@ -67,10 +67,10 @@ Public Class Report_ManagementPlanning
 
                         dr = dt.NewRow()
                         'Job Group
-                        dr("JobGroup") = IIf(IsDBNull(row("JCode")), "", CType(row("JCode"), String))
+                        dr("JobGroup") = If(IsDBNull(row("JCode")), "", CType(row("JCode"), String))
 
                         'Job Group Name
-                        dr("JobGroupName") = IIf(IsDBNull(row("JobGroupName")), "", CType(row("JobGroupName"), String))
+                        dr("JobGroupName") = If(IsDBNull(row("JobGroupName")), "", CType(row("JobGroupName"), String))
 
                         'Total Employees
                         TotalEmp = IIf(IsDBNull(row("TotalEmp")), 1.0, CType(row("TotalEmp"), Double))
@@ -246,7 +246,7 @@ Public Class Report_ManagementPlanning
     Private Sub Create_Table()
         log.Debug(">>")
 
-        dt.Columns.Clear()
+        dt = New DataTable("ManagementPlaning")
 
         Dim Col_JobGroup As DataColumn
         Col_JobGroup = New DataColumn("JobGroup")
