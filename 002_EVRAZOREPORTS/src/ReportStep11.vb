@@ -50,8 +50,7 @@ Public Class ReportStep11
                 TOC_Data_table.Rows.Add(TOC_Row)
             Next
 
-            ' The table and DataSet are fields, so use one instance per call. A second call
-            ' re-adds the columns and the table, which throws and returns Nothing.
+            DS_Toc = New DataSet
             DS_Toc.Tables.Add(TOC_Data_table)
             log.Debug("<<")
             Return DS_Toc
@@ -64,8 +63,7 @@ Public Class ReportStep11
     End Function
 
     Public Sub Create_table_TOC()
-        ' Clear removes rows only; the columns stay.
-        TOC_Data_table.Clear()
+        TOC_Data_table = New DataTable
         Dim MySearchCriteriaColumn1 As DataColumn = New DataColumn("ContentID")
         MySearchCriteriaColumn1.DataType = System.Type.GetType("System.String")
         TOC_Data_table.Columns.Add(MySearchCriteriaColumn1)
