@@ -113,8 +113,9 @@ Public Class ReportDataTests
         Using boxes As New MsgBoxes()
             Dim utilization As DataTable = New EVRAZO.REPORTS.ReportAvailabilityandUtilizationSummery(1, plan).GenerateAvailabilityandUtilization().Tables(0)
             Dim goals As DataTable = New EVRAZO.REPORTS.ReportPlacementGoalsSummary(1, plan).GeneratePlacementGoalsSummary().Tables(0)
+            Dim planning As DataTable = CType(New EVRAZO.REPORTS.Report_ManagementPlanning(1, plan).Generate_ReportManagementPlanning(), DataSet).Tables(0)
             Assert.Empty(boxes.Texts)
-            For Each t As DataTable In {utilization, goals}
+            For Each t As DataTable In {utilization, goals, planning}
                 Assert.Equal({"1A|", "2A|"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("JobGroup").ToString() & "|" & r("JobGroupName").ToString()))
             Next
         End Using
