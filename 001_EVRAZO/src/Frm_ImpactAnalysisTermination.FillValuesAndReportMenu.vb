@@ -36,24 +36,24 @@ Partial Public Class Frm_ImpactAnalysisTermination
         Dim JobGroupfemaleTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(13)
         Dim JobGroupNonMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(14)
         Dim JobGroupminorityTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(15)
-        Dim JobGroupBlackorAfricanAmericanTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(16)
-        Dim JobGroupHispanicorLatinoTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(17)
-        Dim JobGroupAsianPacificIslanderTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(18)
-        Dim JobGroupNativeHawaiianTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(19)
-        Dim JobGroupAmericanIndianAlaskaTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(20)
-        Dim JobGroupTwoorMoreRacesTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(21)
+        Dim JobGroupTerminatedTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(16)
+        Dim JobGroupTerminatedMale As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(17)
+        Dim JobGroupTerminatedFemale As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(18)
+        Dim JobGroupTerminatedNonMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(19)
+        Dim JobGroupTerminatedMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(20)
+        Dim JobGroupPool_Male As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(21)
 
-        Dim JobGroupTotalTerminated As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(22)
-        Dim JobGroupTerminatedMale As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(23)
-        Dim JobGroupTerminatedFemale As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(24)
-        Dim JobGroupTerminatedMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(25)
-        Dim JobGroupTerminatedNonMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(26)
-        Dim JobGroupTerminatedBlackorAfricanAmerican As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(27)
-        Dim JobGroupTerminatedHispanicorLatino As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(28)
-        Dim JobGroupTerminatedAsianPacificIslander As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(29)
-        Dim JobGroupTerminatedNativeHawaiian As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(30)
-        Dim JobGroupTerminatedAmericanIndianAlaskaNative As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(31)
-        Dim JobGroupTerminatedTwoorMoreRaces As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(32)
+        Dim JobGroupPool_Female As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(22)
+        Dim JobGroupPool_NonMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(23)
+        Dim JobGroupPool_Minority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(24)
+        Dim JobGroupRate_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(25)
+        Dim JobGroupRate_Male As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(26)
+        Dim JobGroupRate_Female As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(27)
+        Dim JobGroupRate_NonMinority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(28)
+        Dim JobGroupRate_Minority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(29)
+        Dim JobGroupFourByFive_Gender As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(30)
+        Dim JobGroupFourByFive_Minority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(31)
+        Dim JobGroup_SdTerm_Gender As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(32)
         Dim JobGroup_SdTerm_Minority As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(33)
 
         Dim JobGroupFisherExctProab_Gender As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(36)
@@ -62,64 +62,63 @@ Partial Public Class Frm_ImpactAnalysisTermination
         ' The race section is laid out in blocks of seven. Each block starts with a race total at
         ' 45 + 7k, for k = 0 to 5: 45, 52, 59, 66, 73, 80. The Dim lines below take the later
         ' slots in turn. For example, offset +1 gives 46, 53, 60, 67, 74 and 81.
-        Dim JobGroupTerminatedBlackorAfricanAmerican_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(45)
-        Dim JobGroupTerminatedHispanicorLatino_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(52)
-        Dim JobGroupTerminatedAsianPacificIslander_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(59)
-        Dim JobGroupTerminatedNativeHawaiian_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(66)
-        Dim JobGroupTerminatedAmericanIndianAlaskaNative_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(73)
-        Dim JobGroupTerminatedTwoorMoreRaces_Total As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(80)
+        Dim JobGroupBlackorAfricanAmericanTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(45)
+        Dim JobGroupHispanicorLatinoTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(52)
+        Dim JobGroupAsianPacificIslanderTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(59)
+        Dim JobGroupNativeHawaiianTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(66)
+        Dim JobGroupAmericanIndianAlaskaTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(73)
+        Dim JobGroupTwoorMoreRacesTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(80)
 
 
         '*******************************************************************************************
         'Impact Analysis of  terminations involuntary by race
 
-        Dim JobGroup_BtoH_Under_4_5_Rule_B_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(46)
-        Dim JobGroup_SdTerm_B_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(53)
-        Dim JobGroup_Bto_H_FourByFiveRule_Racial_B_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(60)
+        Dim JobGroupTerminated_B_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(46)
+        Dim JobGroupTerminated_H_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(53)
+        Dim JobGroupTerminated_A_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(60)
         Dim JobGroupTerminated_I_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(67)
         Dim JobGroupTerminated_N_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(74)
         Dim JobGroupTerminated_T_Count As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(81)
 
 
-        Dim JobGroupBtToA_Under_4_5_Rule_B_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(47)
-        Dim JobGroup_SdTerm_B_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(54)
-        Dim JobGroup_Bto_A_FourByFiveRule_Racial_B_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(61)
+        Dim JobGroupPool_B As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(47)
+        Dim JobGroupPool_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(54)
+        Dim JobGroupPool_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(61)
         Dim JobGroupPool_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(68)
         Dim JobGroupPool_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(75)
         Dim JobGroupPool_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(82)
 
-        Dim JobGroup_BtoI_Under_5_9_Rule_B_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(48)
-        Dim JobGroup_SdTerm_B_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(55)
-        Dim JobGroup_Bto_I_FourByFiveRule_Racial_B_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(62)
+        Dim JobGroupRate_B As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(48)
+        Dim JobGroupRate_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(55)
+        Dim JobGroupRate_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(62)
         Dim JobGroupRate_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(69)
         Dim JobGroupRate_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(76)
         Dim JobGroupRate_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(83)
 
-        Dim JobGroupBtToN_Under_9_Rule_B_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(49)
-        Dim JobGroup_SdTerm_B_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(56)
-        Dim JobGroup_Bto_N_FourByFiveRule_Racial_B_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(63)
+        Dim JobGroupFourByFive_B As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(49)
+        Dim JobGroupFourByFive_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(56)
+        Dim JobGroupFourByFive_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(63)
         Dim JobGroupFourByFive_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(70)
         Dim JobGroupFourByFive_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(77)
         Dim JobGroupFourByFive_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(84)
 
-        Dim JobGroupBtToT_Under_4_5_Rule_B_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(50)
-        Dim JobGroup_SdTerm_B_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(57)
-        Dim JobGroup_Bto_T_FourByFiveRule_Racial_B_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(64)
+        Dim JobGroupSd_B As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(50)
+        Dim JobGroupSd_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(57)
+        Dim JobGroupSd_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(64)
         Dim JobGroupSd_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(71)
         Dim JobGroupSd_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(78)
         Dim JobGroupSd_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(85)
 
         ' Offset +6 (51, 58, 65, 72, 79, 86) holds the race-level Fisher results written at the
-        ' end of this method. Whatever these controls are named, they take their value from those
-        ' calls.
-        Dim JobGroupTotal As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(51)
-        Dim JobGroup_SdTerm_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(58)
+        ' end of this method.
+        Dim JobGroupFisherExctProab_B As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(51)
+        Dim JobGroupFisherExctProab_H As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(58)
 
-        Dim JobGroupHtoI_Under_5_9_Rule_H_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(65)
+        Dim JobGroupFisherExctProab_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(65)
 
-        Dim JobGroupHtoA_Under_4_5_Rule_H_A As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(72)
-        Dim JobGroupHtoN_Under_9_Rule_H_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(79)
-        Dim JobGroupHtoT_Under_4_5_Rule_H_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(86)
+        Dim JobGroupFisherExctProab_I As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(72)
+        Dim JobGroupFisherExctProab_N As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(79)
+        Dim JobGroupFisherExctProab_T As Control = pnlMain.Controls.Item(inc).Controls(0).Controls(86)
         '*******************************************************************************************
 
 
@@ -132,22 +131,22 @@ Partial Public Class Frm_ImpactAnalysisTermination
 
         ' These six race totals are the block heads (45 to 80). The calculation steps and the
         ' Fisher tests below read them from Text, so they have to be written before those calls.
-        JobGroupTerminatedBlackorAfricanAmerican_Total.Text = BTotal
-        JobGroupTerminatedHispanicorLatino_Total.Text = HTotal
-        JobGroupTerminatedAsianPacificIslander_Total.Text = ATotal
-        JobGroupTerminatedNativeHawaiian_Total.Text = ITotal
-        JobGroupTerminatedAmericanIndianAlaskaNative_Total.Text = NTotal
-        JobGroupTerminatedTwoorMoreRaces_Total.Text = TTotal
+        JobGroupBlackorAfricanAmericanTotal.Text = BTotal
+        JobGroupHispanicorLatinoTotal.Text = HTotal
+        JobGroupAsianPacificIslanderTotal.Text = ATotal
+        JobGroupNativeHawaiianTotal.Text = ITotal
+        JobGroupAmericanIndianAlaskaTotal.Text = NTotal
+        JobGroupTwoorMoreRacesTotal.Text = TTotal
 
-        JobGroupBlackorAfricanAmericanTotal.Text = totalTerminated
-        JobGroupHispanicorLatinoTotal.Text = maleTerminated
-        JobGroupAsianPacificIslanderTotal.Text = femaleTerminated
-        JobGroupNativeHawaiianTotal.Text = nonminorityTerminated
-        JobGroupAmericanIndianAlaskaTotal.Text = minorityTerminated
+        JobGroupTerminatedTotal.Text = totalTerminated
+        JobGroupTerminatedMale.Text = maleTerminated
+        JobGroupTerminatedFemale.Text = femaleTerminated
+        JobGroupTerminatedNonMinority.Text = nonminorityTerminated
+        JobGroupTerminatedMinority.Text = minorityTerminated
 
-        JobGroup_BtoH_Under_4_5_Rule_B_H.Text = Terminated_BlackorAfricanAmerican_B_3
-        JobGroup_SdTerm_B_H.Text = Terminated_HispanicorLatino_H_3
-        JobGroup_Bto_H_FourByFiveRule_Racial_B_H.Text = Terminated_AsianPacificIslander_A_3
+        JobGroupTerminated_B_Count.Text = Terminated_BlackorAfricanAmerican_B_3
+        JobGroupTerminated_H_Count.Text = Terminated_HispanicorLatino_H_3
+        JobGroupTerminated_A_Count.Text = Terminated_AsianPacificIslander_A_3
         JobGroupTerminated_I_Count.Text = Terminated_NativeHawaiian_I_3
         JobGroupTerminated_N_Count.Text = Terminated_AmericanIndian_AlaskanNative_N_3
         JobGroupTerminated_T_Count.Text = Terminated_TwoorMoreRaces_T_3
@@ -161,8 +160,8 @@ Partial Public Class Frm_ImpactAnalysisTermination
         JobGroupNonMinority.Text = JobGroupTotalEmployee.Text - JobGroupminorityTotal.Text
 
 
-        JobGroupHispanicorLatinoTotal.Text = JobGroupBlackorAfricanAmericanTotal.Text - JobGroupAsianPacificIslanderTotal.Text
-        JobGroupNativeHawaiianTotal.Text = JobGroupBlackorAfricanAmericanTotal.Text - JobGroupAmericanIndianAlaskaTotal.Text
+        JobGroupTerminatedMale.Text = JobGroupTerminatedTotal.Text - JobGroupTerminatedFemale.Text
+        JobGroupTerminatedNonMinority.Text = JobGroupTerminatedTotal.Text - JobGroupTerminatedMinority.Text
 
 
         ' The four calculation steps, Update_row and the Fisher tests share many of the same
@@ -170,100 +169,100 @@ Partial Public Class Frm_ImpactAnalysisTermination
         ' a step changes which values the later steps see.
         Calculate_Percentage_of_Termition_Pool(JobGroupTotalEmployee, JobGroupmaleemployee, JobGroupfemaleTotal,
                                                JobGroupNonMinority, JobGroupminorityTotal,
-                                               JobGroupBlackorAfricanAmericanTotal, JobGroupTwoorMoreRacesTotal,
-                                               JobGroupTotalTerminated,
-                                               JobGroupTerminatedMale, JobGroupTerminatedFemale,
-                                               JobGroupBtToA_Under_4_5_Rule_B_A, JobGroup_SdTerm_B_A,
-                                               JobGroup_Bto_A_FourByFiveRule_Racial_B_A,
+                                               JobGroupTerminatedTotal, JobGroupPool_Male,
+                                               JobGroupPool_Female,
+                                               JobGroupPool_NonMinority, JobGroupPool_Minority,
+                                               JobGroupPool_B, JobGroupPool_H,
+                                               JobGroupPool_A,
                                                JobGroupPool_I, JobGroupPool_N, JobGroupPool_T,
-                                               JobGroupTerminatedBlackorAfricanAmerican_Total, JobGroupTerminatedHispanicorLatino_Total,
-                                               JobGroupTerminatedAsianPacificIslander_Total,
-                                               JobGroupTerminatedNativeHawaiian_Total, JobGroupTerminatedAmericanIndianAlaskaNative_Total,
-                                               JobGroupTerminatedTwoorMoreRaces_Total)
+                                               JobGroupBlackorAfricanAmericanTotal, JobGroupHispanicorLatinoTotal,
+                                               JobGroupAsianPacificIslanderTotal,
+                                               JobGroupNativeHawaiianTotal, JobGroupAmericanIndianAlaskaTotal,
+                                               JobGroupTwoorMoreRacesTotal)
 
         Clalculate_Rate_OF_Termination(JobGroupTotalEmployee, JobGroupmaleemployee,
                                        JobGroupfemaleTotal, JobGroupNonMinority,
                                        JobGroupminorityTotal,
-                                       JobGroupBlackorAfricanAmericanTotal,
-                                       JobGroupHispanicorLatinoTotal, JobGroupAsianPacificIslanderTotal,
-                                       JobGroupNativeHawaiianTotal,
-                                       JobGroupAmericanIndianAlaskaTotal,
-                                       JobGroupTerminatedMinority,
+                                       JobGroupTerminatedTotal,
+                                       JobGroupTerminatedMale, JobGroupTerminatedFemale,
                                        JobGroupTerminatedNonMinority,
-                                       JobGroupTerminatedBlackorAfricanAmerican,
-                                       JobGroupTerminatedHispanicorLatino,
-                                       JobGroupTerminatedAsianPacificIslander,
-                                       JobGroupTerminatedBlackorAfricanAmerican_Total,
-                                       JobGroup_BtoH_Under_4_5_Rule_B_H,
-                                       JobGroup_BtoI_Under_5_9_Rule_B_I,
-                                       JobGroupTerminatedHispanicorLatino_Total,
-                                       JobGroup_SdTerm_B_H,
-                                       JobGroup_SdTerm_B_I,
-                                       JobGroupTerminatedAsianPacificIslander_Total,
-                                       JobGroup_Bto_H_FourByFiveRule_Racial_B_H,
-                                       JobGroup_Bto_I_FourByFiveRule_Racial_B_I,
-                                       JobGroupTerminatedNativeHawaiian_Total,
+                                       JobGroupTerminatedMinority,
+                                       JobGroupRate_Total,
+                                       JobGroupRate_Male,
+                                       JobGroupRate_Female,
+                                       JobGroupRate_NonMinority,
+                                       JobGroupRate_Minority,
+                                       JobGroupBlackorAfricanAmericanTotal,
+                                       JobGroupTerminated_B_Count,
+                                       JobGroupRate_B,
+                                       JobGroupHispanicorLatinoTotal,
+                                       JobGroupTerminated_H_Count,
+                                       JobGroupRate_H,
+                                       JobGroupAsianPacificIslanderTotal,
+                                       JobGroupTerminated_A_Count,
+                                       JobGroupRate_A,
+                                       JobGroupNativeHawaiianTotal,
                                        JobGroupTerminated_I_Count,
                                        JobGroupRate_I,
-                                       JobGroupTerminatedAmericanIndianAlaskaNative_Total,
+                                       JobGroupAmericanIndianAlaskaTotal,
                                        JobGroupTerminated_N_Count,
                                        JobGroupRate_N,
-                                       JobGroupTerminatedTwoorMoreRaces_Total,
+                                       JobGroupTwoorMoreRacesTotal,
                                        JobGroupTerminated_T_Count,
                                        JobGroupRate_T)
 
-        Calculate_Four_By_Five_Ratio(JobGroupTerminatedNativeHawaiian, JobGroupTerminatedAmericanIndianAlaskaNative,
+        Calculate_Four_By_Five_Ratio(JobGroupFourByFive_Gender, JobGroupFourByFive_Minority,
                                      JobGroupmaleemployee, JobGroupfemaleTotal,
                                      JobGroupNonMinority, JobGroupminorityTotal,
-                                     JobGroupHispanicorLatinoTotal, JobGroupAsianPacificIslanderTotal,
-                                     JobGroupNativeHawaiianTotal, JobGroupAmericanIndianAlaskaTotal,
-                                     JobGroupTerminatedBlackorAfricanAmerican_Total, JobGroupTerminatedHispanicorLatino_Total,
-                                     JobGroupTerminatedAsianPacificIslander_Total, JobGroupTerminatedNativeHawaiian_Total,
-                                     JobGroupTerminatedAmericanIndianAlaskaNative_Total, JobGroupTerminatedTwoorMoreRaces_Total,
-                                     JobGroup_BtoH_Under_4_5_Rule_B_H, JobGroup_SdTerm_B_H,
-                                     JobGroup_Bto_H_FourByFiveRule_Racial_B_H,
+                                     JobGroupTerminatedMale, JobGroupTerminatedFemale,
+                                     JobGroupTerminatedNonMinority, JobGroupTerminatedMinority,
+                                     JobGroupBlackorAfricanAmericanTotal, JobGroupHispanicorLatinoTotal,
+                                     JobGroupAsianPacificIslanderTotal, JobGroupNativeHawaiianTotal,
+                                     JobGroupAmericanIndianAlaskaTotal, JobGroupTwoorMoreRacesTotal,
+                                     JobGroupTerminated_B_Count, JobGroupTerminated_H_Count,
+                                     JobGroupTerminated_A_Count,
                                      JobGroupTerminated_I_Count, JobGroupTerminated_N_Count, JobGroupTerminated_T_Count,
-                                     JobGroupBtToN_Under_9_Rule_B_N, JobGroup_SdTerm_B_N,
-                                     JobGroup_Bto_N_FourByFiveRule_Racial_B_N,
+                                     JobGroupFourByFive_B, JobGroupFourByFive_H,
+                                     JobGroupFourByFive_A,
                                      JobGroupFourByFive_I, JobGroupFourByFive_N, JobGroupFourByFive_T)
         Calculate_Standard_deviation(JobGroupTotalEmployee, JobGroupmaleemployee, JobGroupfemaleTotal,
                                      JobGroupNonMinority, JobGroupminorityTotal,
-                                     JobGroupBlackorAfricanAmericanTotal, JobGroupHispanicorLatinoTotal,
-                                     JobGroupAsianPacificIslanderTotal, JobGroupNativeHawaiianTotal,
-                                     JobGroupAmericanIndianAlaskaTotal,
-                                     JobGroupTerminatedTwoorMoreRaces, JobGroup_SdTerm_Minority,
-                                     JobGroupTerminatedBlackorAfricanAmerican_Total, JobGroup_BtoH_Under_4_5_Rule_B_H,
-                                     JobGroupBtToT_Under_4_5_Rule_B_T,
-                                     JobGroupTerminatedHispanicorLatino_Total, JobGroup_SdTerm_B_H,
-                                     JobGroup_SdTerm_B_T,
-                                     JobGroupTerminatedAsianPacificIslander_Total, JobGroup_Bto_H_FourByFiveRule_Racial_B_H,
-                                     JobGroup_Bto_T_FourByFiveRule_Racial_B_T,
-                                     JobGroupTerminatedNativeHawaiian_Total, JobGroupTerminated_I_Count,
+                                     JobGroupTerminatedTotal, JobGroupTerminatedMale,
+                                     JobGroupTerminatedFemale, JobGroupTerminatedNonMinority,
+                                     JobGroupTerminatedMinority,
+                                     JobGroup_SdTerm_Gender, JobGroup_SdTerm_Minority,
+                                     JobGroupBlackorAfricanAmericanTotal, JobGroupTerminated_B_Count,
+                                     JobGroupSd_B,
+                                     JobGroupHispanicorLatinoTotal, JobGroupTerminated_H_Count,
+                                     JobGroupSd_H,
+                                     JobGroupAsianPacificIslanderTotal, JobGroupTerminated_A_Count,
+                                     JobGroupSd_A,
+                                     JobGroupNativeHawaiianTotal, JobGroupTerminated_I_Count,
                                      JobGroupSd_I,
-                                     JobGroupTerminatedAmericanIndianAlaskaNative_Total, JobGroupTerminated_N_Count,
+                                     JobGroupAmericanIndianAlaskaTotal, JobGroupTerminated_N_Count,
                                      JobGroupSd_N,
-                                     JobGroupTerminatedTwoorMoreRaces_Total, JobGroupTerminated_T_Count,
+                                     JobGroupTwoorMoreRacesTotal, JobGroupTerminated_T_Count,
                                      JobGroupSd_T)
 
 
         'update the particular row of the ddataset.
         Update_row(JobGroupCode, JobGroupTotalEmployee, JobGroupmaleemployee,
                    JobGroupfemaleTotal, JobGroupNonMinority,
-                   JobGroupminorityTotal, JobGroupBlackorAfricanAmericanTotal,
-                   JobGroupHispanicorLatinoTotal, JobGroupAsianPacificIslanderTotal,
-                   JobGroupNativeHawaiianTotal, JobGroupAmericanIndianAlaskaTotal, JobGroupTwoorMoreRacesTotal,
-                   JobGroupTotalTerminated, JobGroupTerminatedMale, JobGroupTerminatedFemale,
-                   JobGroupTerminatedMinority, JobGroupTerminatedNonMinority,
-                   JobGroupTerminatedBlackorAfricanAmerican,
-                   JobGroupTerminatedHispanicorLatino, JobGroupTerminatedAsianPacificIslander,
-                   JobGroupTerminatedNativeHawaiian,
-                   JobGroupTerminatedAmericanIndianAlaskaNative, JobGroupTerminatedTwoorMoreRaces,
+                   JobGroupminorityTotal, JobGroupTerminatedTotal,
+                   JobGroupTerminatedMale, JobGroupTerminatedFemale,
+                   JobGroupTerminatedNonMinority, JobGroupTerminatedMinority, JobGroupPool_Male,
+                   JobGroupPool_Female, JobGroupPool_NonMinority, JobGroupPool_Minority,
+                   JobGroupRate_Total, JobGroupRate_Male,
+                   JobGroupRate_Female,
+                   JobGroupRate_NonMinority, JobGroupRate_Minority,
+                   JobGroupFourByFive_Gender,
+                   JobGroupFourByFive_Minority, JobGroup_SdTerm_Gender,
                    JobGroup_SdTerm_Minority,
-                   JobGroupTerminatedBlackorAfricanAmerican_Total, JobGroupTerminatedHispanicorLatino_Total,
-                   JobGroupTerminatedAsianPacificIslander_Total, JobGroupTerminatedNativeHawaiian_Total,
-                   JobGroupTerminatedAmericanIndianAlaskaNative_Total, JobGroupTerminatedTwoorMoreRaces_Total,
-                   JobGroup_BtoH_Under_4_5_Rule_B_H, JobGroup_SdTerm_B_H,
-                   JobGroup_Bto_H_FourByFiveRule_Racial_B_H,
+                   JobGroupBlackorAfricanAmericanTotal, JobGroupHispanicorLatinoTotal,
+                   JobGroupAsianPacificIslanderTotal, JobGroupNativeHawaiianTotal,
+                   JobGroupAmericanIndianAlaskaTotal, JobGroupTwoorMoreRacesTotal,
+                   JobGroupTerminated_B_Count, JobGroupTerminated_H_Count,
+                   JobGroupTerminated_A_Count,
                    JobGroupTerminated_I_Count, JobGroupTerminated_N_Count, JobGroupTerminated_T_Count)
 
 
@@ -271,40 +270,40 @@ Partial Public Class Frm_ImpactAnalysisTermination
         ' to Text. These Fisher results are produced after Update_row has run, and none of the
         ' controls they fill is passed to that call.
         JobGroupFisherExctProab_Gender.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupmaleemployee.Text,
-                                                                                    JobGroupfemaleTotal.Text, JobGroupHispanicorLatinoTotal.Text,
-                                                                                    JobGroupAsianPacificIslanderTotal.Text, JobGroupTerminatedNativeHawaiian.Text)
+                                                                                    JobGroupfemaleTotal.Text, JobGroupTerminatedMale.Text,
+                                                                                    JobGroupTerminatedFemale.Text, JobGroupFourByFive_Gender.Text)
 
         JobGroupFisherExctProab_Minority.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                    JobGroupminorityTotal.Text, JobGroupNativeHawaiianTotal.Text,
-                                                                                    JobGroupAmericanIndianAlaskaTotal.Text, JobGroupTerminatedAmericanIndianAlaskaNative.Text)
+                                                                                    JobGroupminorityTotal.Text, JobGroupTerminatedNonMinority.Text,
+                                                                                    JobGroupTerminatedMinority.Text, JobGroupFourByFive_Minority.Text)
 
         ' Each race-level test passes the same first two arguments as the minority test: total
         ' employees and non-minority count. The race-specific arguments change from one call to
         ' the next. Keep the argument order when adding a race, because each call is matched to
         ' its target control by position only.
-        JobGroupTotal.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                JobGroupTerminatedBlackorAfricanAmerican_Total.Text, JobGroupNativeHawaiianTotal.Text,
-                                                                                JobGroup_BtoH_Under_4_5_Rule_B_H.Text, JobGroupBtToN_Under_9_Rule_B_N.Text)
+        JobGroupFisherExctProab_B.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                JobGroupBlackorAfricanAmericanTotal.Text, JobGroupTerminatedNonMinority.Text,
+                                                                                JobGroupTerminated_B_Count.Text, JobGroupFourByFive_B.Text)
 
-        JobGroup_SdTerm_H.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                    JobGroupTerminatedHispanicorLatino_Total.Text, JobGroupNativeHawaiianTotal.Text,
-                                                                                    JobGroup_SdTerm_B_H.Text, JobGroup_SdTerm_B_N.Text)
+        JobGroupFisherExctProab_H.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                    JobGroupHispanicorLatinoTotal.Text, JobGroupTerminatedNonMinority.Text,
+                                                                                    JobGroupTerminated_H_Count.Text, JobGroupFourByFive_H.Text)
 
-        JobGroupHtoI_Under_5_9_Rule_H_I.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                     JobGroupTerminatedAsianPacificIslander_Total.Text, JobGroupNativeHawaiianTotal.Text,
-                                                                                     JobGroup_Bto_H_FourByFiveRule_Racial_B_H.Text, JobGroup_Bto_N_FourByFiveRule_Racial_B_N.Text)
+        JobGroupFisherExctProab_A.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                     JobGroupAsianPacificIslanderTotal.Text, JobGroupTerminatedNonMinority.Text,
+                                                                                     JobGroupTerminated_A_Count.Text, JobGroupFourByFive_A.Text)
 
-        JobGroupHtoA_Under_4_5_Rule_H_A.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                     JobGroupTerminatedNativeHawaiian_Total.Text, JobGroupNativeHawaiianTotal.Text,
+        JobGroupFisherExctProab_I.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                     JobGroupNativeHawaiianTotal.Text, JobGroupTerminatedNonMinority.Text,
                                                                                      JobGroupTerminated_I_Count.Text, JobGroupFourByFive_I.Text)
 
-        JobGroupHtoN_Under_9_Rule_H_N.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                     JobGroupTerminatedAmericanIndianAlaskaNative_Total.Text, JobGroupNativeHawaiianTotal.Text,
+        JobGroupFisherExctProab_N.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                     JobGroupAmericanIndianAlaskaTotal.Text, JobGroupTerminatedNonMinority.Text,
                                                                                      JobGroupTerminated_N_Count.Text, JobGroupFourByFive_N.Text)
 
 
-        JobGroupHtoT_Under_4_5_Rule_H_T.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
-                                                                                    JobGroupTerminatedTwoorMoreRaces_Total.Text, JobGroupNativeHawaiianTotal.Text,
+        JobGroupFisherExctProab_T.Text = AAPFunctions.FisherExactProbabilityTestTermination(JobGroupTotalEmployee.Text, JobGroupNonMinority.Text,
+                                                                                    JobGroupTwoorMoreRacesTotal.Text, JobGroupTerminatedNonMinority.Text,
                                                                                     JobGroupTerminated_T_Count.Text, JobGroupFourByFive_T.Text)
 
 
