@@ -177,7 +177,7 @@ Public Class ReportAvailabilityandUtilizationSummery
             End If
 
             Dim ds1 = New DataSet
-            ds1.Tables.Add(dt.Copy())
+            ds1.Tables.Add(dt)
             aap.InsertImageDataSet(ds1)
             log.Debug("<<")
             Return ds1
@@ -200,13 +200,12 @@ Public Class ReportAvailabilityandUtilizationSummery
     End Function
 
     ''' <summary>
-    ''' Clearing the rows and columns first lets the table be rebuilt on a reused instance without duplicate
+    ''' A new table on each call lets it be rebuilt on a reused instance without duplicate
     ''' column names. Every column is String, so numbers are stored as text and read back with CDbl.
     ''' </summary>
     Private Sub Create_Table()
         log.Debug(">>")
-        dt.Rows.Clear()
-        dt.Columns.Clear()
+        dt = New DataTable("temp_avaliability_utilization")
         ' With As New, each variable in this list gets its own DataColumn.
         Dim dc_section1, dc1_2, dc2_3, dc3_4, dc4_5, dc5_6, dc6_7, dc7_8, dc8_9, dc9_10, dc10_11, dc11_12 As New DataColumn()
         dc_section1.DataType = System.Type.GetType("System.String")

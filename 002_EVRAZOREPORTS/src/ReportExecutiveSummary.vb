@@ -483,7 +483,6 @@ Public Class ReportExecutiveSummary
                 Next
             End If
             ds = New DataSet
-            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             ds.Tables.Add(dt)
             log.Debug("<<")
             Return ds
@@ -839,7 +838,6 @@ Public Class ReportExecutiveSummary
                 Next
             End If
             ds = New DataSet
-            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             ds.Tables.Add(dt)
             log.Debug("<<")
             Return ds
@@ -987,13 +985,12 @@ Public Class ReportExecutiveSummary
     End Function
     ''' <summary>
     ''' Defines every column of both report variants, all typed as strings, so numbers copied from
-    ''' the query are stored as text. The columns are cleared first because adding a second column
-    ''' with an existing name throws a DuplicateNameException.
+    ''' the query are stored as text. A new table is made first because adding a second column
+    ''' with an existing name throws a DuplicateNameException, and a table sits in one DataSet only.
     ''' </summary>
     Private Sub Create_Table()
         log.Debug(">>")
-        dt.Clear()
-        dt.Columns.Clear()
+        dt = New DataTable("ExecutiveSummary")
         Dim col1 As New DataColumn("JobGroup")
         col1.DataType = Type.GetType("System.String")
         dt.Columns.Add(col1)

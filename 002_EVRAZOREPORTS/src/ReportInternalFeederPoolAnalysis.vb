@@ -36,9 +36,6 @@ Public Class ReportInternalFeederPoolAnalysis
             Dim aap As AAP_Functions = New AAP_Functions(Period_Id, DB_LOCATION)
             Create_Table()
 
-            ' Removes rows left from an earlier call on the same instance, since dt is a field.
-            dt.Clear()
-
             ' The reader stays open for the whole loop and is closed after it.
             dtr_Item = aap.distinct_empjobgroupcode
 
@@ -126,7 +123,7 @@ Public Class ReportInternalFeederPoolAnalysis
 
             ds = New DataSet()
             ds.Clear()
-            ds.Tables.Add(dt.Copy())
+            ds.Tables.Add(dt)
             aap.InsertImageDataSet(ds)
             log.Debug("<<")
             Return ds
@@ -140,12 +137,12 @@ Public Class ReportInternalFeederPoolAnalysis
 
     End Function
     ''' <summary>
-    ''' Clearing the columns first lets repeated calls rebuild the schema without duplicate names.
+    ''' A new table on each call lets repeated calls rebuild the schema without duplicate names.
     ''' Every column is String.
     ''' </summary>
     Private Sub Create_Table()
         log.Debug(">>")
-        dt.Columns.Clear()
+        dt = New DataTable("temptable")
         Dim section1, section2, section3, section4, section5, section6, section7, section8, section9, section10, section11, section12, section13, section14, section15, section16, section17 As New DataColumn()
         section1.DataType = System.Type.GetType("System.String")
         section1.ColumnName = "JobGroup"

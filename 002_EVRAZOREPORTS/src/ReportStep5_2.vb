@@ -547,7 +547,6 @@ Public Class ReportStep5_2
             If dtr_Item.IsClosed = False Then dtr_Item.Close()
 
             ' A fresh DataSet for each call. The table is added to it only after all rows are in.
-            If dt.DataSet IsNot Nothing Then dt.DataSet.Tables.Remove(dt)
             DS = New DataSet
             DS.Clear()
 
@@ -572,15 +571,14 @@ Public Class ReportStep5_2
 #Region "create table"
 
     ''' <summary>
-    ''' Removes the existing columns and recreates the 34 columns in report order.
+    ''' Makes a new table with the 34 columns in report order.
     ''' Generate_ReportStep5_2 looks up every column by name, so a name changed here must change
     ''' there too (case aside). All columns are String so that cells can carry formatted text with
     ''' "%".
     ''' </summary>
     Private Sub Create_Table()
-        'clear the table
-        dt.Rows.Clear()
-        dt.Columns.Clear()
+        'start a new table
+        dt = New DataTable("temptable")
 
         'create the columns
 

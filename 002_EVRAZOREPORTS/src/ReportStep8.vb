@@ -110,11 +110,11 @@ Public Class ReportStep8
                     Next
                 End If
             End If
-            ' A new DataSet is made on each call and replaces the ds field. A copy of dt is added
-            ' after all rows are filled.
+            ' A new DataSet is made on each call and replaces the ds field. dt is added after all
+            ' rows are filled.
             ds = New DataSet
-            ds.Tables.Add(dt.Copy())
-            ' Runs after the table is already in ds.
+            ds.Tables.Add(dt)
+            ' Runs after dt is already in ds.
             NewFunctions.InsertImageDataSet(ds)
             log.Debug("<<")
             Return ds
@@ -197,7 +197,7 @@ Public Class ReportStep8
                 End If
             End If
             ds = New DataSet
-            ds.Tables.Add(dt.Copy())
+            ds.Tables.Add(dt)
             NewFunctions.InsertImageDataSet(ds)
             log.Debug("<<")
             Return ds
@@ -211,10 +211,9 @@ Public Class ReportStep8
 
     Public Sub Create_Table_MostFavored()
         log.Debug(">>")
-        ' dt is shared with Create_Table, so the old columns are cleared before this layout is
-        ' defined.
-        dt.Rows.Clear()
-        dt.Columns.Clear()
+        ' dt is shared with Create_Table, so a new table replaces the old layout before this one
+        ' is defined.
+        dt = New DataTable("HiringPromotionStep8")
         Dim PColumn_JobGroup As New DataColumn("JobGroup")
         ' Every column is String, so counts and computed figures are stored as text. Sorting or
         ' comparing these columns is textual, so "10" sorts before "9".
@@ -342,9 +341,8 @@ Public Class ReportStep8
 
     Public Sub Create_Table()
         log.Debug(">>")
-        ' Clears whatever layout the most-favored variant left on the shared dt.
-        dt.Rows.Clear()
-        dt.Columns.Clear()
+        ' Replaces whatever layout the most-favored variant left on the shared dt.
+        dt = New DataTable("HiringPromotionStep8")
         Dim PColumn_JobGroup As New DataColumn("JobGroup")
         PColumn_JobGroup.DataType = System.Type.GetType("System.String")
         dt.Columns.Add(PColumn_JobGroup)

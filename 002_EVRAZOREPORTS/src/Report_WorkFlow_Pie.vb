@@ -71,7 +71,6 @@ Public Class Report_WorkFlow_Pie
         ' Starting from a fresh, empty table keeps a repeat call from adding a second
         ' "JobGroupCode" column, which would throw, or reusing a table owned by an earlier DataSet.
         dt = New DataTable("Tbl_Temp_pie")
-        dt.Columns.Clear()
 
         Dim dc As DataColumn
 

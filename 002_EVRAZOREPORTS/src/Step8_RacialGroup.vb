@@ -43,7 +43,6 @@ Public Class Step8_RacialGroup
 
             ' Columns must exist before any row is created. dr("name") throws for a name that is
             ' not in the table.
-            dt.Rows.Clear()
             Create_Table()
 
             Dim dr As DataRow
@@ -203,10 +202,10 @@ Public Class Step8_RacialGroup
             End If
 
 
-            ' A DataTable can belong to only one DataSet, so the DataSet returned to the caller
-            ' gets a copy of dt and dt stays free for the next call.
+            ' A DataTable can belong to only one DataSet. dt is owned by the DataSet returned to
+            ' the caller; the next call builds a new one.
             ds = New DataSet
-            ds.Tables.Add(dt.Copy())
+            ds.Tables.Add(dt)
             ' The header image goes in after dt so the returned DataSet holds both the rows and
             ' the picture the report viewer expects.
             FUNCS.InsertImageDataSet(ds)
@@ -220,7 +219,7 @@ Public Class Step8_RacialGroup
     ''' <summary>
     ''' Most-favored layout: each comparison is made against whichever group the helper finds most
     ''' favored, not always the nonminority group. It adds Whites columns and three MostFavored_
-    ''' text columns. It clears dt's rows and rebuilds its columns first, so an earlier
+    ''' text columns. It builds a new dt first, so an earlier
     ''' standard-layout run on the same instance leaves nothing behind.
     ''' </summary>
     Public Function Generate_ReportStep8_RacialGroups_MostFavored() As DataSet
@@ -230,7 +229,6 @@ Public Class Step8_RacialGroup
 
             ' Switches dt to the wider column set. The Whites and MostFavored_ fields written
             ' below exist only in this layout.
-            dt.Rows.Clear()
             Create_Table_MostFavored()
 
             Dim dr As DataRow
@@ -393,10 +391,10 @@ Public Class Step8_RacialGroup
             End If
 
 
-            ' As in the standard method, this new DataSet gets a copy of dt, because a DataTable
+            ' As in the standard method, dt becomes owned by this new DataSet, because a DataTable
             ' can sit in only one DataSet.
             ds = New DataSet
-            ds.Tables.Add(dt.Copy())
+            ds.Tables.Add(dt)
             FUNCS.InsertImageDataSet(ds)
             Return ds
         Catch ex As Exception
@@ -413,9 +411,9 @@ Public Class Step8_RacialGroup
     ''' columns. Names must match both the dr("...") keys above and the report's fields exactly.
     ''' </summary>
     Public Sub Create_Table_MostFavored()
-        ' Clearing lets the one class-level dt switch between the two layouts. Only the columns
-        ' are cleared here; nothing in this method removes rows.
-        dt.Columns.Clear()
+        ' A new table lets the one class-level dt switch between the two layouts, with no rows
+        ' from an earlier call.
+        dt = New DataTable("PromotionAnalysisStep3_RacialGroups")
 
         Dim dtcolJobGroup As New DataColumn("JobGroup")
         ' Every column is String, including counts and test results. Numbers written into a row
@@ -747,9 +745,9 @@ Public Class Step8_RacialGroup
     ''' each call their own builder.
     ''' </summary>
     Public Sub Create_Table()
-        ' Same clearing as in the most-favored builder: columns only, so dt can take this layout
-        ' whatever the previous call built.
-        dt.Columns.Clear()
+        ' A new table, as in the most-favored builder, so dt can take this layout whatever the
+        ' previous call built.
+        dt = New DataTable("PromotionAnalysisStep3_RacialGroups")
 
         Dim dtcolJobGroup As New DataColumn("JobGroup")
         ' All columns here are String too, so the report receives every count, rate and test
