@@ -108,7 +108,7 @@ Public Class ReportDataTests
     End Sub
 
     <Fact>
-    Public Sub Availability_and_placement_goal_summaries_list_job_groups_that_have_no_name()
+    Public Sub Availability_placement_goal_and_management_planning_summaries_list_job_groups_that_have_no_name()
         ' The plan has employees in 1A and 2A but no job group names.
         Using boxes As New MsgBoxes()
             Dim utilization As DataTable = New EVRAZO.REPORTS.ReportAvailabilityandUtilizationSummery(1, plan).GenerateAvailabilityandUtilization().Tables(0)
