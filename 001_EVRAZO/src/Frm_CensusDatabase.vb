@@ -1035,6 +1035,7 @@ Public Class Frm_CensusDatabase
                 cCurWeight.BackColor = Control.DefaultBackColor
             End If
 
+            Check_DataChanged = True
             Dim workRow As DataRow
             For Each workRow In dt.Rows
                 ' Matches the dt row by the rowNumber held in the area panel's Text.
@@ -1243,6 +1244,7 @@ Public Class Frm_CensusDatabase
             'The data rows keep the values of the controls when leaving the RACE textbox
             Dim cCurrControlCensusArea As Control
             j = 0
+            Check_DataChanged = True
 
             ' All 24 values of the area are copied into the dt row whose rowNumber equals the
             ' panel's Text. Control names double as column names, so renaming a control would

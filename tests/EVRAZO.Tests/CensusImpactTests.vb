@@ -139,4 +139,25 @@ Public Class CensusImpactTests
         aap.UpadateFirstRowtblImpactAnalysisTermination()
         Assert.Equal(New Object() {10.0, 3.0, 1.0, 0.0}, Read(aap.GetTerminationsJGInfo("1A"), "Termination_Job_Total_Employee", "Termination_Job_Minorities_Employee", "Termination_BlackorAfricanAmerican_B_3", "Terminated_Total"))
     End Sub
+
+    <Fact>
+    Public Sub Census_race_value_or_area_name_left_then_the_previous_step_asks_to_save_the_edit()
+        Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
+        Assert.True(aap.InsertCensusInfo(1, "1A", "North", "ACS", True))
+        For Each sex As String In {"M", "F", "T"}
+            aap.InsertCensusData({"1", sex, "50", "20", "5", "6", "1", "4", "80", "4", "100"})
+        Next
+        For Each edit As String() In {({"txtMBlackVal", "7", "LeaveRaceTextbox"}), ({"txtCensusArea", "South", "LeaveCensusAreaTextbox"})}
+            Using frm As New EVRAZO.Frm_CensusDatabase()
+                frm.Show()
+                Run(frm, "btnShowHideAreas_Click", frm.Controls.Find("btnShowHideAreas", True).Single(), EventArgs.Empty)
+                Dim box As Control = frm.Controls.Find(edit(0), True).Single()
+                box.Text = edit(1)
+                Run(frm, edit(2), box, EventArgs.Empty)
+                Assert.Contains("You have made changes to your AAP. Do you want to save them?", RunHandler(frm, "PictureBox5_Click"))
+            End Using
+            Application.OpenForms.OfType(Of EVRAZO.Frm_FeederDatabase)().Single().Dispose()
+        Next
+    End Sub
+
 End Class
