@@ -29,7 +29,7 @@ Public Class frmImportCensus
     ''' TreeNode.Index. The tree must be rebuilt together with this array and never sorted or
     ''' reordered.
     ''' </summary>
-    Private VirtualTree() As NodesChecking
+    Private VirtualTree(-1) As NodesChecking
     Private CaseSelect() As Integer
     Public bImported As Boolean
     Private log As ILog = LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)

@@ -160,4 +160,13 @@ Public Class CensusImpactTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub Census_import_opens_on_a_period_without_job_groups()
+        Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportCensus()
+            frm.Show()
+            ' A Load that throws leaves the form disposed, never shown.
+            Assert.True(frm.Visible)
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
 End Class
