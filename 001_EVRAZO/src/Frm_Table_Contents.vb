@@ -50,7 +50,8 @@ Public Class Frm_Table_Contents
     End Sub
 
     ''' <summary>
-    ''' Copies the Description of the given row into the text box. The variable refers to the bound
+    ''' Copies the Description of the given row into the text box. The index is the grid's row, so it
+    ''' is read through the table's view, which the grid sorts. The variable refers to the bound
     ''' table itself, not a copy. An empty table leaves the text box unchanged.
     ''' </summary>
     Public Function LoadVal(ByVal rowindex As Integer, ByVal table As DataTable)
@@ -60,7 +61,7 @@ Public Class Frm_Table_Contents
 
         If duplicatedatatable.Rows.Count > 0 Then
             Dim DRow As DataRow
-            DRow = duplicatedatatable.Rows(rowindex)
+            DRow = duplicatedatatable.DefaultView(rowindex).Row
             txt_toc.Text = DRow.Item("Description")
         End If
         grid_TOC.Invalidate()

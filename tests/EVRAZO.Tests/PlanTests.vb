@@ -48,6 +48,18 @@ Public Class PlanTests
     End Sub
 
     <Fact>
+    Public Sub Table_of_contents_row_clicked_in_the_sorted_grid_shows_its_own_text()
+        Using frm As New EVRAZO.Frm_Table_Contents()
+            frm.Show()
+            Dim grid As DataGridView = CType(frm.Controls.Find("grid_TOC", True).Single(), DataGridView)
+            grid.Sort(grid.Columns("Description"), System.ComponentModel.ListSortDirection.Descending)
+            grid.CurrentCell = grid.Rows(0).Cells("Description")
+            Run(frm, "grid_TOC_MouseUp", grid, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Assert.Equal(grid.Rows(0).Cells("Description").Value, frm.Controls.Find("txt_toc", True).Single().Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Plan_name_is_read_and_renamed()
         Assert.Equal("Plan A", aap.Get_AAPName())
         aap.UpdateAAPNAME("Plan B")
