@@ -11,8 +11,8 @@ Public Class Frm_RenameAAP
     End Sub
 
     ''' <summary>
-    ''' Renames the open plan. Both databases are updated before the file on disk is renamed, so a
-    ''' failed rename below leaves them holding the new name and path.
+    ''' Renames the open plan. Both databases are updated before the file on disk is renamed; a
+    ''' failed rename below puts them back to the old name and path.
     ''' </summary>
     Private Sub btn_Rename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Rename.Click
         log.Debug(">>")
@@ -41,10 +41,14 @@ Public Class Frm_RenameAAP
                     Else
 
                         Try
-                            ' A failed rename is only logged; the flow still goes on.
+                            ' A failed rename is shown, both databases are put back and the plan stays where it is.
                             Rename(Frm_MDI.DB_LOCATION, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap")
                         Catch ex As Exception
                             log.Error("", ex)
+                            MsgBox(ex.Message, MsgBoxStyle.Critical, "EVRAZO")
+                            AAPFunctions.UpdateAAPNAME(oldAAPName)
+                            AAPSUBDB.Update_AAPName_SubAAPLocation(txt_NewAAPName.Text, oldAAPName, Mid(Frm_MDI.DB_LOCATION, 1, Frm_MDI.DB_LOCATION.LastIndexOfAny("\/".ToCharArray()) + 1) & txt_NewAAPName.Text & ".aap", Frm_MDI.DB_LOCATION)
+                            Exit Sub
                         End Try
 
                     End If

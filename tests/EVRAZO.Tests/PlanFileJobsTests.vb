@@ -71,6 +71,29 @@ Public Class PlanFileJobsTests
     End Sub
 
     <Fact>
+    Public Sub Rename_that_fails_on_disk_is_shown_and_renames_nothing()
+        EVRAZO.Frm_MDI.Period_id = 1
+        Dim open As String = Plan(folder, "Old")
+        EVRAZO.Frm_MDI.DB_LOCATION = open
+        ' The main database must be there, as the program makes it at start.
+        Dim appPath As String = Application.UserAppDataPath.Replace(Path.DirectorySeparatorChar & Path.GetFileName(Application.UserAppDataPath), "")
+        If Not File.Exists(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap")) Then
+            Call New EVRAZO.MAINDATABASE.AAP_FIRST_RUN(appPath).Create_Main_Database()
+            made.Add(Path.Combine(appPath, "Database", "AAP_Maker_Main.aap"))
+        End If
+        ' A folder holds the target path, so the file cannot be renamed onto it.
+        Directory.CreateDirectory(Path.Combine(folder, "New.aap"))
+        Using frm As New EVRAZO.Frm_RenameAAP(), boxes As New MsgBoxes()
+            Find(Of TextBox)(frm, "txt_NewAAPName").Text = "New"
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(Of Button)(frm, "btn_Rename"), {EventArgs.Empty})
+            Assert.Single(boxes.Texts)
+            Assert.DoesNotContain("Your AAP has been successfully renamed.", boxes.Texts)
+        End Using
+        Assert.Equal(open, EVRAZO.Frm_MDI.DB_LOCATION)
+        Assert.Equal("Old", New EVRAZO.FUNCTIONS.AAP_Functions(1, open).Get_AAPName())
+    End Sub
+
+    <Fact>
     Public Sub Delete_lists_the_plans_of_the_documents_folder_by_name()
         Directory.CreateDirectory(plans)
         Dim name As String = "T" & Guid.NewGuid().ToString("N").Substring(0, 12)
