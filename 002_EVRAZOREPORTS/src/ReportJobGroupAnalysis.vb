@@ -120,11 +120,7 @@ Public Class ReportJobGroupAnalysis
                 dr(index_totalemp_HawainMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'P' And [Emp_Gender] = 'M'").Length
                 dr(index_totalemp_HawainMaleP) = CInt((dr(index_totalemp_HawainMaleN) * 100) / totalemp) & "%"
                 dr(index_totalemp_AsianMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'A' And [Emp_Gender] = 'M'").Length
-                ' This cell holds two percentages back to back: the 'A' male share, then the 'T'
-                ' male share. No 'T' count column exists, so the 'T' share appears only here. For
-                ' example, 4 'A' and 1 'T' out of 40 gives "10%" and "2%" (2.5 rounds half to even
-                ' to 2), stored as "10%2%".
-                dr(index_totalemp_AsianMaleP) = CInt((dr(index_totalemp_AsianMaleN) * 100) / totalemp) & "%" & CInt(((dtg.Tables(0).Select("[Emp_Race] = 'T' And [Emp_Gender] = 'M'").Length * 100) / totalemp)) & "%"
+                dr(index_totalemp_AsianMaleP) = CInt((dr(index_totalemp_AsianMaleN) * 100) / totalemp) & "%"
                 dr(index_totalemp_WhiteFeMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'W' And [Emp_Gender] = 'F'").Length
                 dr(index_totalemp_WhiteFeMaleP) = CInt((dr(index_totalemp_WhiteFeMaleN) * 100) / totalemp) & "%"
                 dr(index_totalemp_BlackFeMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'B' And [Emp_Gender] = 'F'").Length
@@ -136,9 +132,7 @@ Public Class ReportJobGroupAnalysis
                 dr(index_totalemp_HawaiianFeMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'P' And [Emp_Gender] = 'F'").Length
                 dr(index_totalemp_HawaiianFeMaleP) = CInt((dr(index_totalemp_HawaiianFeMaleN) * 100) / totalemp) & "%"
                 dr(index_totalemp_AsianFeMaleN) = dtg.Tables(0).Select("[Emp_Race] = 'A' And [Emp_Gender] = 'F'").Length
-                ' This follows the same two-part layout as the Asian male cell: the 'A' female
-                ' share, then the 'T' female share, in one string.
-                dr(index_totalemp_AsianFeMaleP) = CInt((dr(index_totalemp_AsianFeMaleN) * 100) / totalemp) & "%" & CInt(((dtg.Tables(0).Select("[Emp_Race] = 'T' And [Emp_Gender] = 'F'").Length * 100) / totalemp)) & "%"
+                dr(index_totalemp_AsianFeMaleP) = CInt((dr(index_totalemp_AsianFeMaleN) * 100) / totalemp) & "%"
                 dt.Rows.Add(dr)
                 '******************************************Total*************************************************
 
@@ -174,7 +168,7 @@ Public Class ReportJobGroupAnalysis
                     dr(index_totalemp_HawainMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'P' And [Emp_Gender] = 'M'").Length
                     dr(index_totalemp_HawainMaleP) = CInt((dr(index_totalemp_HawainMaleN) * 100) / totalemp) & "%"
                     dr(index_totalemp_AsianMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'A' And [Emp_Gender] = 'M'").Length
-                    dr(index_totalemp_AsianMaleP) = CInt((dr(index_totalemp_AsianMaleN) * 100) / totalemp) & "%" & CInt(((dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'T' And [Emp_Gender] = 'M'").Length * 100) / totalemp)) & "%"
+                    dr(index_totalemp_AsianMaleP) = CInt((dr(index_totalemp_AsianMaleN) * 100) / totalemp) & "%"
                     dr(index_totalemp_WhiteFeMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'W' And [Emp_Gender] = 'F'").Length
                     dr(index_totalemp_WhiteFeMaleP) = CInt((dr(index_totalemp_WhiteFeMaleN) * 100) / totalemp) & "%"
                     dr(index_totalemp_BlackFeMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'B' And [Emp_Gender] = 'F'").Length
@@ -186,7 +180,7 @@ Public Class ReportJobGroupAnalysis
                     dr(index_totalemp_HawaiianFeMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'P' And [Emp_Gender] = 'F'").Length
                     dr(index_totalemp_HawaiianFeMaleP) = CInt((dr(index_totalemp_HawaiianFeMaleN) * 100) / totalemp) & "%"
                     dr(index_totalemp_AsianFeMaleN) = dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'A' And [Emp_Gender] = 'F'").Length
-                    dr(index_totalemp_AsianFeMaleP) = CInt((dr(index_totalemp_AsianFeMaleN) * 100) / totalemp) & "%" & CInt(((dtg.Tables(0).Select("Emp_JobGroupCode='" & jobcode & "' and [Emp_Race] = 'T' And [Emp_Gender] = 'F'").Length * 100) / totalemp)) & "%"
+                    dr(index_totalemp_AsianFeMaleP) = CInt((dr(index_totalemp_AsianFeMaleN) * 100) / totalemp) & "%"
                     dt.Rows.Add(dr)
                     '----- JobGroupCode  -----
 

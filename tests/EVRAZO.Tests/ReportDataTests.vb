@@ -145,4 +145,15 @@ Public Class ReportDataTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Job_group_analysis_shows_the_asian_share_alone_in_the_asian_percent_cells()
+        ' A man of two or more races ('T') joins 1A beside its Asian man and Native woman.
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_Gender, Emp_Race, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('8','M','T','1A','',1)")
+        Using boxes As New MsgBoxes()
+            Dim rows = CType(New EVRAZO.REPORTS.ReportJobGroupAnalysis(1, plan).Generate_ReportJobGroupAnalysis(), DataSet).Tables(0).Rows.Cast(Of DataRow)
+            Assert.Empty(boxes.Texts)
+            Assert.Equal({"Total|1|14%|0%", "1A|1|33%|0%"}, rows.Take(2).Select(Function(r) r("JobGroupCode") & "|" & r("Asian_MaleN") & "|" & r("Asian_MaleP") & "|" & r("Asian_FeMaleP")))
+        End Using
+    End Sub
+
 End Class
