@@ -191,9 +191,8 @@ namespace EVRAZO_CONNECTION
         }
 
         /// <summary>
-        /// Adapter has no insert, update or delete commands set in this class, so Update only works
-        /// for tables with no pending changes. The return value is a fresh empty DataSet on success
-        /// and null on failure.
+        /// The insert, update and delete commands are built from the select last run by
+        /// execute_dataset. The return value is a fresh empty DataSet on success and null on failure.
         /// </summary>
         public object execute_updatedataset(DataTable datatable)
         {
@@ -201,7 +200,11 @@ namespace EVRAZO_CONNECTION
             try
             {
                 Conn_Open();
-                Adapter.Update(datatable);
+                // Disposing the builder detaches it, so the next call builds from its own select.
+                using (new OleDbCommandBuilder(Adapter))
+                {
+                    Adapter.Update(datatable);
+                }
                 result = new DataSet();
             }
             catch (Exception)

@@ -162,8 +162,8 @@ namespace EVRAZO_CONNECTION
         }
 
         /// <summary>
-        /// No insert, update or delete commands are ever set on Adapter. On success an empty
-        /// DataSet is returned, and on failure null.
+        /// The insert, update and delete commands are built from the select last run by
+        /// execute_dataset. On success an empty DataSet is returned, and on failure null.
         /// </summary>
         public object execute_updatedataset(DataTable datatable)
         {
@@ -171,7 +171,11 @@ namespace EVRAZO_CONNECTION
             try
             {
                 Conn_Open();
-                Adapter.Update(datatable);
+                // Disposing the builder detaches it, so the next call builds from its own select.
+                using (new SQLiteCommandBuilder(Adapter))
+                {
+                    Adapter.Update(datatable);
+                }
                 result = new DataSet();
             }
             catch (Exception)

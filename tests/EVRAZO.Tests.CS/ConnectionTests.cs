@@ -125,6 +125,30 @@ namespace EVRAZO.Tests.CS
         }
 
         [Fact]
+        public void ExecuteUpdateDataset_SavesTheRowsChangedAfterExecuteDataset()
+        {
+            var c = NewPlan();
+            c.command_text("select * from tblJobGroups order by JobGroupCode", true);
+            var t = c.execute_dataset("tblJobGroups").Tables[0];
+            t.Rows[1]["JobGroupName"] = "Sales";
+            Assert.NotNull(c.execute_updatedataset(t));
+            c.command_text("select JobGroupName from tblJobGroups where JobGroupCode='2B'", true);
+            Assert.Equal("Sales", c.execute_scalar());
+
+            var s = new DB_CONNECTIONSQLITE(Path.Combine(dir, "plan.db"), true);
+            s.command_text("create table tblJobGroups (JobGroupCode text primary key, JobGroupName text)");
+            s.execute_non_query();
+            s.command_text("insert into tblJobGroups values ('1A', 'Officials')");
+            s.execute_non_query();
+            s.command_text("select * from tblJobGroups");
+            t = s.execute_dataset("tblJobGroups").Tables[0];
+            t.Rows[0]["JobGroupName"] = "Sales";
+            Assert.NotNull(s.execute_updatedataset(t));
+            s.command_text("select JobGroupName from tblJobGroups");
+            Assert.Equal("Sales", s.execute_scalar());
+        }
+
+        [Fact]
         public void FailingStatements_KeepTheWrapperContracts()
         {
             var c = NewPlan();
