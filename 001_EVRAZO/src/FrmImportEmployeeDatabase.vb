@@ -60,7 +60,7 @@ Public Class FrmImportEmployeeDatabase
                     Case DBType.Excel
                         ' Hdr follows the header checkbox. IMEX=1 makes the provider read
                         ' mixed-type columns as text.
-                        strConn += ";Extended Properties=""Excel 8.0;Hdr=" & _
+                        strConn += ";Extended Properties=""" & IIf(IO.Path.GetExtension(strSourceFile) = ".xlsx", "Excel 12.0 Xml", "Excel 8.0") & ";Hdr=" & _
                             IIf(chkHeader.Checked, "Yes", "No") & _
                             ";IMEX=1;"";Persist Security Info=False"
                     Case DBType.Access

@@ -537,7 +537,7 @@ Public Class frmImportCensus
                 ' ACE handles .xlsx and .accdb, and every other extension uses Jet 4.0. HDR=Yes
                 ' reads the first row as headers, and IMEX=1 reads mixed columns as text.
                 If (extension = ".xlsx" Or extension = ".accdb") Then
-                    oConn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & strSourceFile & ";Extended Properties=""Excel 8.0;Hdr=Yes;IMEX=1;"";Persist Security Info=False;"
+                    oConn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & strSourceFile & ";Extended Properties=""Excel 12.0 Xml;Hdr=Yes;IMEX=1;"";Persist Security Info=False;"
                 Else
                     oConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strSourceFile & ";Extended Properties=""Excel 8.0;Hdr=Yes;IMEX=1;"";Persist Security Info=False;"
                 End If

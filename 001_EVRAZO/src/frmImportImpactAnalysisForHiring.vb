@@ -65,7 +65,7 @@ Public Class frmImportImpactAnalysisForHiring
                     Case DBType.Excel
                         ' Hdr follows the checkbox, so the connection must be rebuilt after it
                         ' changes. IMEX=1 has the driver read mixed-type columns as text.
-                        strConn += ";Extended Properties=""Excel 8.0;Hdr=" & IIf(chkHeader.Checked, "Yes", "No") & ";IMEX=1;"";Persist Security Info=False"
+                        strConn += ";Extended Properties=""" & IIf(ext = ".xlsx", "Excel 12.0 Xml", "Excel 8.0") & ";Hdr=" & IIf(chkHeader.Checked, "Yes", "No") & ";IMEX=1;"";Persist Security Info=False"
 
                     Case DBType.Access
 

@@ -218,7 +218,7 @@ namespace EVRAZO.Tests.CS
                 ("Census", new[] { new object[] { "JGCode", "Total" }, new object[] { "1A", 10 }, new object[] { "2B", 4.5 }, new object[] { "1A", 3 } }),
                 ("My Data", new[] { new object[] { "x" } }));
             // As frmImportCensus opens an .xlsx.
-            var conn = new OleDbConnection { ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + path + ";Extended Properties=\"Excel 8.0;Hdr=Yes;IMEX=1;\";Persist Security Info=False;" };
+            var conn = new OleDbConnection { ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + path + ";Extended Properties=\"Excel 12.0 Xml;Hdr=Yes;IMEX=1;\";Persist Security Info=False;" };
             conn.Open();
             var tables = conn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, new object[] { null, null, null, "TABLE" });
             Assert.Equal(new[] { "'My Data$'", "Census$" }, tables.Rows.Cast<DataRow>().Select(r => (string)r["TABLE_NAME"]));
