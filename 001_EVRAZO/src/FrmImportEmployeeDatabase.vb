@@ -483,9 +483,16 @@ Public Class FrmImportEmployeeDatabase
                 ListTable.Columns.Add("Displayed")
                 Dim row As DataRow
                 Dim str As String
-                ' Only names ending in $ or $' are listed on this path.
+                ' Access tables are listed as named; of Excel sheets only names ending in $ or $'.
                 For Each TableRow As DataRow In ListTableSchema.Rows
                     str = TableRow("TABLE_NAME")
+                    If sourceType = DBType.Access Then
+                        row = ListTable.NewRow
+                        row("Original") = str
+                        row("Displayed") = str
+                        ListTable.Rows.Add(row)
+                        Continue For
+                    End If
                     str = str.Replace("''", "'")
                     If str.EndsWith("$'") Then
                         row = ListTable.NewRow

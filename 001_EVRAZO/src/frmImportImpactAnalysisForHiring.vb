@@ -707,7 +707,13 @@ Public Class frmImportImpactAnalysisForHiring
                     Dim NewRow As DataRow
                     strOutput = strOutput.Replace("''", "'")
 
-                    If strOutput.EndsWith("$'") Then
+                    If sourceType = DBType.Access Then
+                        ' Access table names carry no $ and go between [ ] as listed.
+                        NewRow = myDT.NewRow
+                        NewRow.Item("Original") = dr("TABLE_NAME")
+                        NewRow.Item("Displayed") = dr("TABLE_NAME")
+                        myDT.Rows.Add(NewRow)
+                    ElseIf strOutput.EndsWith("$'") Then
                         NewRow = myDT.NewRow
                         ' Single quotes are doubled again in the value used for the SELECT. The
                         ' displayed name drops the quotes and the trailing $ and is trimmed.
