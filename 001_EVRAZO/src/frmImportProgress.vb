@@ -421,9 +421,6 @@ Public Class frmImportProgress
                 Exit Sub
             End If
 
-            '-----   DELETES EVERYTHING of tblEmployee if on Replace Mode
-            If bReplaceInsert Then AAPFunction.DeleteAllEmployee(Db_Conn)
-
             '-----   Get all the tables: tblEmployee tblJobGroups tblCensusInfo tblFeederJobs tblCensusData
             '-----   ... and History Tables  HistoryJobGroup     HistoryFeederGroup
             '-----   ... and Impact Analysis Tables IPromotionData and ITerminationYearData
@@ -717,6 +714,9 @@ Public Class frmImportProgress
 
             ' Actually updates all the tabls passing a datatable not to a dataset
 
+            '-----   DELETES EVERYTHING of tblEmployee if on Replace Mode, only now that the second pass is done.
+            '-----   The old rows stay Unchanged in rs_tblEmployee, so only the new rows are written.
+            If bReplaceInsert Then AAPFunction.DeleteAllEmployee(Db_Conn)
             tblEmployConnection.UPDATE_DATASET(rs_tblEmployee.Tables(0))
             tblJobGroupsConnection.UPDATE_DATASET(rs_tblJobGroups.Tables(0))
             tblCensusInfoConnection.UPDATE_DATASET(rs_tblCensusInfo.Tables(0))

@@ -103,4 +103,32 @@ Public Class EmployeeDatabaseTests
         Assert.Equal("O'B", Scalar("SELECT Emp_JobGroupCode FROM tblEmployee"))
         Assert.Equal("O'B", Scalar("SELECT JobGroupCode FROM tblJobGroups"))
     End Sub
+
+    <Fact>
+    Public Sub Step2_replace_import_cancelled_in_its_second_pass_keeps_the_employees_and_a_full_one_replaces_them()
+        Exec("INSERT INTO tblCompanyInfo (Company_Name, LastAAPYearStarted, LastAAPYearEnded, PeriodID) VALUES ('Acme', '01/01/2020', '12/31/2020', 1)")
+        Exec("INSERT INTO tblEmployee (EmpID, Emp_JobTitle, Emp_JobGroupCode, PeriodID) VALUES ('E100', 'Clerk', 'JG1', 1)")
+        Dim source As New DataTable()
+        For Each column As String In {"Name", "Gender", "Race", "Title", "JobGroup"}
+            source.Columns.Add(column)
+        Next
+        source.Rows.Add("E300", "F", "W", "Clerk", "JG1")
+        For Each cancel As Boolean In {True, False}
+            Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportProgress()
+                frm.tblSource = source
+                frm.intMatches = {0, 1, 2, 3, 4, -1, -1, -1, -1, -1, -1}
+                frm.strSourceEmpName = "Name" : frm.strSourceJobColName = "Title" : frm.strSourceJGColName = "JobGroup"
+                frm.bInsertUpdate = False : frm.bReplaceInsert = True
+                ' The user presses Close as the second pass starts.
+                If cancel Then AddHandler frm.TextChanged, Sub() If frm.Text = "Import progress - Import data" Then Click(frm, "btnClose")
+                frm.Show()
+                Dim deadline As Date = Date.Now.AddSeconds(60)
+                While Not frm.IsDisposed AndAlso Date.Now < deadline
+                    Application.DoEvents()
+                End While
+                Assert.Equal(If(cancel, {"The import operation has been aborted"}, New String() {}), boxes.Texts)
+            End Using
+            Assert.Equal({If(cancel, "E100", "E300")}, Employees().Rows.Cast(Of DataRow).Select(Function(r) r("EmpID").ToString()))
+        Next
+    End Sub
 End Class
