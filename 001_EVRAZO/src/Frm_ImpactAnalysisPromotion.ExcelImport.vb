@@ -252,24 +252,7 @@ Partial Public Class Frm_ImpactAnalysisPromotion
                                 iPromotionTotal(i) = 0
                                 iPromotionAfterHire(i) = 0
                             Next
-                            getImpactDataReader = AAPFunctions.GetPromotionsJGInfo(sStrJG)
-                            If Not getImpactDataReader Is Nothing Then
-                                If getImpactDataReader.Read Then
-                                    iPromotionTotal(0) = getImpactDataReader("totalpromotion")
-                                    iPromotionTotal(1) = getImpactDataReader("malepromotion")
-                                    iPromotionTotal(2) = getImpactDataReader("femalepromotion")
-                                    iPromotionTotal(3) = getImpactDataReader("nonminoritypromotion")
-                                    iPromotionTotal(4) = getImpactDataReader("minoritypromotion")
-                                    iPromotionTotal(5) = getImpactDataReader("Promoted_White_W_2")
-                                    iPromotionTotal(6) = getImpactDataReader("Promoted_BlackorAfricanAmerican_B_2")
-                                    iPromotionTotal(7) = getImpactDataReader("Promoted_HispanicorLatino_H_2")
-                                    iPromotionTotal(8) = getImpactDataReader("Promoted_AsianPacificIslander_A_2")
-                                    iPromotionTotal(9) = getImpactDataReader("Promoted_NativeHawaiian_I_2")
-                                    iPromotionTotal(10) = getImpactDataReader("Promoted_AmericanIndian_AlaskanNative_N_2")
-                                    iPromotionTotal(11) = getImpactDataReader("Promoted_TwoorMoreRaces_T_2")
-                                End If
-                                getImpactDataReader.Close()
-                            End If
+                            AAPFunctions.ReadStoredPromotions(AAPFunctions.GetPromotionsJGInfo(sStrJG), iPromotionTotal)
                             AAPFunctions.CalculateJGAnalysisForPromotion(iPromotionAfterHire, iPromotionTotal, sJobGroup)
                             AAPFunctions.UpdatePromotionsJGData(sStrJG, iPromotionAfterHire, iPromotionTotal, sJobGroup)
                             frmImportPromotions.bImported = True

@@ -235,24 +235,7 @@ Partial Public Class Frm_ImpactAnalysisPromotionStep8
                                         toInsert1(k) = 0
                                         toInsert(k) = 0
                                     Next
-                                    Dim reader As OleDbDataReader = AAPFunctions.GetPromotionsJGInfo(displayValue)
-                                    If Not reader Is Nothing Then
-                                        If reader.Read Then
-                                            toInsert1(0) = reader.Item("totalpromotion")
-                                            toInsert1(1) = reader.Item("malepromotion")
-                                            toInsert1(2) = reader.Item("femalepromotion")
-                                            toInsert1(3) = reader.Item("nonminoritypromotion")
-                                            toInsert1(4) = reader.Item("minoritypromotion")
-                                            toInsert1(5) = reader.Item("Promoted_White_W_2")
-                                            toInsert1(6) = reader.Item("Promoted_BlackorAfricanAmerican_B_2")
-                                            toInsert1(7) = reader.Item("Promoted_HispanicorLatino_H_2")
-                                            toInsert1(8) = reader.Item("Promoted_AsianPacificIslander_A_2")
-                                            toInsert1(9) = reader.Item("Promoted_NativeHawaiian_I_2")
-                                            toInsert1(10) = reader.Item("Promoted_AmericanIndian_AlaskanNative_N_2")
-                                            toInsert1(11) = reader.Item("Promoted_TwoorMoreRaces_T_2")
-                                        End If
-                                        reader.Close()
-                                    End If
+                                    AAPFunctions.ReadStoredPromotions(AAPFunctions.GetPromotionsJGInfo(displayValue), toInsert1)
                                     AAPFunctions.CalculateJGAnalysisForPromotion(toInsert, toInsert1, strErrorMessage)
                                     AAPFunctions.UpdatePromotionsJGData(displayValue, toInsert, toInsert1, strErrorMessage)
                                     frmImportPromotions.bImported = True

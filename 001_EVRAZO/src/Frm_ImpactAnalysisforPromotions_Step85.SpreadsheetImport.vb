@@ -236,24 +236,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85
                             Next
                             ' An employee import zeroes the employees but keeps the stored
                             ' promotion counts.
-                            dr = AAPFunctions.GetPromotionsJGInfo85(jg)
-                            If Not dr Is Nothing Then
-                                If dr.Read Then
-                                    promotion(0) = dr("totalpromotion")
-                                    promotion(1) = dr("malepromotion")
-                                    promotion(2) = dr("femalepromotion")
-                                    promotion(3) = dr("nonminoritypromotion")
-                                    promotion(4) = dr("minoritypromotion")
-                                    promotion(5) = dr("Promoted_White_W_2")
-                                    promotion(6) = dr("Promoted_BlackorAfricanAmerican_B_2")
-                                    promotion(7) = dr("Promoted_HispanicorLatino_H_2")
-                                    promotion(8) = dr("Promoted_AsianPacificIslander_A_2")
-                                    promotion(9) = dr("Promoted_NativeHawaiian_I_2")
-                                    promotion(10) = dr("Promoted_AmericanIndian_AlaskanNative_N_2")
-                                    promotion(11) = dr("Promoted_TwoorMoreRaces_T_2")
-                                End If
-                                dr.Close()
-                            End If
+                            AAPFunctions.ReadStoredPromotions(AAPFunctions.GetPromotionsJGInfo85(jg), promotion)
                             AAPFunctions.CalculateJGAnalysisForPromotion(race, promotion, validationresults)
                             AAPFunctions.UpdatePromotionsJGData85(jg, race, promotion, validationresults)
                             frmImportPromotions.bImported = True

@@ -232,25 +232,7 @@ Partial Public Class Frm_ImpactAnalysisforPromotions_Step85_MostFavored
                                 head(j) = 0
                                 headpromotion(j) = 0
                             Next j
-                            Dim dataReader As OleDbDataReader
-                            dataReader = AAPFunctions.GetPromotionsJGInfo85(rowJG)
-                            If dataReader IsNot Nothing Then
-                                If dataReader.Read() = True Then
-                                    head(0) = dataReader("totalpromotion")
-                                    head(1) = dataReader("malepromotion")
-                                    head(2) = dataReader("femalepromotion")
-                                    head(3) = dataReader("nonminoritypromotion")
-                                    head(4) = dataReader("minoritypromotion")
-                                    head(5) = dataReader("Promoted_White_W_2")
-                                    head(6) = dataReader("Promoted_BlackorAfricanAmerican_B_2")
-                                    head(7) = dataReader("Promoted_HispanicorLatino_H_2")
-                                    head(8) = dataReader("Promoted_AsianPacificIslander_A_2")
-                                    head(9) = dataReader("Promoted_NativeHawaiian_I_2")
-                                    head(10) = dataReader("Promoted_AmericanIndian_AlaskanNative_N_2")
-                                    head(11) = dataReader("Promoted_TwoorMoreRaces_T_2")
-                                End If
-                                dataReader.Close()
-                            End If
+                            AAPFunctions.ReadStoredPromotions(AAPFunctions.GetPromotionsJGInfo85(rowJG), head)
                             AAPFunctions.CalculateJGAnalysisForPromotion(headpromotion, head, strt)
                             AAPFunctions.UpdatePromotionsJGData85(rowJG, headpromotion, head, strt)
                             frmImportPromotions.bImported = True

@@ -75,6 +75,17 @@ Partial Public Class AAP_Functions
         Return GetImpactRow("tblImpactAnalysisPromotion85", jg)
     End Function
 
+    ''' <summary>Reads the promoted counts of the reader's row (GetPromotionsJGInfo or GetPromotionsJGInfo85) into promotion, which keeps its values when there is no row, and closes the reader.</summary>
+    Public Sub ReadStoredPromotions(ByVal reader As OleDbDataReader, ByVal promotion As Integer())
+        If reader Is Nothing Then Return
+        If reader.Read() Then
+            For i As Integer = 0 To PromotionPromotedColumns.Length - 1
+                promotion(i) = reader(PromotionPromotedColumns(i))
+            Next
+        End If
+        reader.Close()
+    End Sub
+
     Public Sub InsertPromotionsJGData85(ByVal jg As String, ByVal race As Integer(), ByVal promotion As Integer(), ByVal validationresults As String())
         SaveImpactRow("tblImpactAnalysisPromotion85", jg, True, {PromotionEmployeeColumns, PromotionPromotedColumns, PromotionResultColumns}, {race, promotion, validationresults})
     End Sub
