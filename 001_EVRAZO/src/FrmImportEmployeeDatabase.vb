@@ -189,9 +189,10 @@ Public Class FrmImportEmployeeDatabase
                 Next
                 If cmbTables.SelectedIndex < 0 Then Return ComboTable
                 ' On this path the whole workbook is read again on every grid reload, so a change
-                ' to the header checkbox takes effect.
+                ' to the header checkbox takes effect. A failed read moves the form to the OLE DB
+                ' path below, as in browse.
+                If isExcelDataReader = True Then ReadDataWithExcelReader()
                 If isExcelDataReader = True Then  'retrieve the fields
-                    ReadDataWithExcelReader()
                     For Each entry0 As DataColumn In exelDataSet.Tables(cmbTables.SelectedValue).Columns
                         row(0) = entry0.ColumnName
                         ComboTable.Rows.Add(row)
@@ -216,8 +217,10 @@ Public Class FrmImportEmployeeDatabase
                     Next
                 Else
                     ' Reopens the connection so the Hdr setting follows the current checkbox
-                    ' state.
+                    ' state. The command is made here when browse took the reader path.
+                    If objCmdSelect Is Nothing Then objCmdSelect = New OleDbCommand
                     ChangeSourceFile(strSourceFile, sourceType)
+                    objCmdSelect.Connection = oConn
                     ' Brackets quote the sheet name, which can hold $ and spaces.
                     objCmdSelect.CommandText = "SELECT * FROM [" & EVRAZO.FUNCTIONS.AAP_Functions.ReplaceSpecialCaracters(cmbTables.SelectedValue) & "]"
                     objAdapter1.SelectCommand = objCmdSelect
@@ -362,8 +365,8 @@ Public Class FrmImportEmployeeDatabase
 
     ''' <summary>
     ''' Copies every sheet into exelDataSet with every column typed as String. Any failure sets
-    ''' isExcelDataReader to False. The browse handler calls this only while it is True, so from
-    ''' then on the form stays on the OLE DB path.
+    ''' isExcelDataReader to False. Browse and the grid reload call this only while it is True, so
+    ''' from then on the form stays on the OLE DB path.
     ''' </summary>
     Private Sub ReadDataWithExcelReader()
         Try

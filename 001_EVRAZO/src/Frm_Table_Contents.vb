@@ -80,12 +80,13 @@ Public Class Frm_Table_Contents
     End Sub
 
     ''' <summary>
-    ''' Proceeds only when the text box is not empty. The first cell of the current row is the key
-    ''' passed for deletion. The grid is then rebound and the text box cleared.
+    ''' Proceeds only when a row has been clicked (Check_Upd True) and the text box is not empty.
+    ''' The first cell of the current row is the key passed for deletion. The grid is then rebound
+    ''' and the text box cleared.
     ''' </summary>
     Public Function Delete_TOC_Content()
         log.Debug(">>")
-        If txt_toc.Text.Length <> 0 Then
+        If txt_toc.Text.Length <> 0 And Check_Upd Then
             If MsgBox("Are you sure you want to delete this record?", MsgBoxStyle.OkCancel, "EVRAZO") = MsgBoxResult.Ok Then
                 If grid_TOC.CurrentRow.Index <> -1 Then
                     AAPFunctions.Delete_TOC_Description(grid_TOC.Item(0, grid_TOC.CurrentRow.Index).Value)
@@ -174,6 +175,8 @@ Public Class Frm_Table_Contents
             log.Error("", ex)
             If AAP_Functions.CrystalReportesEngineMessageError(ex.Message) Then
                 MsgBox(AAP_Functions.PleaseInstallTheCrystalReports())
+            Else
+                MsgBox(ex.Message)
             End If
         End Try
         log.Debug("<<")

@@ -614,7 +614,7 @@ Public Class frmImportCensus
                             ' The source sheet must have columns headed "Job Group" and "Area".
                             ' Both values are quote-doubled for DataTable filter syntax.
                             dCurrentRows = dtSource.Select("[Job Group]='" & Na & "' and Area = '" & n2.Text.Trim.Replace("'", "''") & "'")
-                            If Not dCurrentRows Is Nothing Then
+                            If dCurrentRows.Length > 0 Then
                                 CensusId = AAP_Functions.GetExistingCensusID(DBJobGroup, n2.Text)
                                 Cens_area_insert = False
 
@@ -638,6 +638,7 @@ Public Class frmImportCensus
                                 ' and area to unscaled.
                                 spd = 100
                                 fld(10) = 0
+                                ReDim fldact(29)
                                 Dim ic As Integer = 0
 
                                 ' get the percentage first

@@ -60,6 +60,24 @@ Public Class PlanTests
     End Sub
 
     <Fact>
+    Public Sub Table_of_contents_deletes_only_a_clicked_row_and_shows_a_failed_toolbar_save()
+        Using frm As New EVRAZO.Frm_Table_Contents()
+            frm.Show()
+            Dim grid As DataGridView = CType(frm.Controls.Find("grid_TOC", True).Single(), DataGridView)
+            Dim text As Control = frm.Controls.Find("txt_toc", True).Single()
+            text.Text = "Appendix"
+            Assert.Equal({"Select content which you want to delete!"}, RunHandler(frm, "pictureBoxDelete_Click"))
+            Assert.Equal(20, aap.Bind_TOC_Data().Tables(0).Rows.Count)
+
+            Run(frm, "grid_TOC_MouseUp", grid, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            text.Text = "Appendix"
+            System.IO.File.WriteAllText(plan, "damaged plan file")
+            Dim bar = CType(frm.GetType().GetProperty("DotNetBarManager1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), DevComponents.DotNetBar.DotNetBarManager)
+            Assert.NotEmpty(Run(frm, "DotNetBarManager1_ItemClick", bar.GetItem("btn_Save"), EventArgs.Empty))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Plan_name_is_read_and_renamed()
         Assert.Equal("Plan A", aap.Get_AAPName())
         aap.UpdateAAPNAME("Plan B")

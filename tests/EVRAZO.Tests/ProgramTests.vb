@@ -273,6 +273,32 @@ Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Census_import_writes_each_area_from_its_own_rows_and_skips_an_area_the_sheet_does_not_match()
+        Using plan As New TestPlan()
+            plan.Exec("INSERT INTO tblJobGroups (JobGroupCode, JobGroupName, PeriodID) VALUES ('1A', 'Officials', 1)")
+            plan.Exec("INSERT INTO tblEmployee (EmpID, Emp_JobGroupCode, Emp_CorporateInit, PeriodID) VALUES ('1', '1A', '', 1)")
+            Dim book As String = Workbook(New KeyValuePair(Of String, Object()())("Census", {
+                New Object() {"Area", "Job Group", "Sex", "Total", "Minority", "Black", "Hispanic", "AmIn", "Asian", "White", "Other"},
+                New Object() {"Austin", "1A", "M", 0.5, 0.2, 0.05, 0.06, 0.01, 0.04, 0.8, 0.04},
+                New Object() {"Austin", "1A", "F", 0.4, 0.3, 0.1, 0.1, 0.05, 0.05, 0.7, 0},
+                New Object() {"Austin", "1A", "T", 0.9, 0.25, 0.07, 0.08, 0.03, 0.04, 0.75, 0.03},
+                New Object() {"Dallas", "1A", "M", 0.6, 0.1, 0.02, 0.03, 0.01, 0.02, 0.9, 0.02},
+                New Object() {" Houston", "1A", "M", 0.7, 0.15, 0.05, 0.05, 0.01, 0.03, 0.85, 0.01}}))
+            Using boxes As New MsgBoxes(), frm As New EVRAZO.frmImportCensus()
+                frm.Show()
+                Find(Of RadioButton)(frm, "RadioButtonFromFile").Checked = True
+                Browse(book, Sub() Click(Find(Of PictureBox)(frm, "pictureBoxBrowse")))
+                Click(Find(Of PictureBox)(frm, "pictureBoxImport"))
+                Assert.Equal({"The import process has completed successfully"}, boxes.Texts)
+            End Using
+            ' Dallas has one row: its F and T blocks stay empty, not Austin's; the tree's trimmed "Houston" matches no row.
+            Assert.Equal("40", plan.Scalar("SELECT Total2 FROM tblCensusDataImport WHERE CensusArea = 'Austin'"))
+            Assert.Equal("empty", plan.Scalar("SELECT IFNULL(Total2, 'empty') FROM tblCensusDataImport WHERE CensusArea = 'Dallas'"))
+            Assert.Equal(-1, New EVRAZO.FUNCTIONS.AAP_Functions(1, plan.Plan).GetExistingCensusID("1A", "Houston"))
+        End Using
+    End Sub
+
     ''' <summary>The employee import form reads DBFields.xml from Application.StartupPath, the test host's folder here.</summary>
     Private Shared Sub ShipDBFields()
         Dim shipped As String = AppDomain.CurrentDomain.BaseDirectory
@@ -297,6 +323,13 @@ Public Class ProgramTests
             Dim map As DataTable = CType(Find(Of DataGrid)(frm, "dgMatch").DataSource, DataTable)
             Assert.Equal({"Employee=Employee", "Job Title=Job Title", "Job Group Code=Job Group Code", "Department=Dept"},
                          map.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("SourceColumns")) <> "- None -").Select(Function(r) $"{r("COLDISPLAY")}={r("SourceColumns")}"))
+
+            ' A workbook that can no longer be read: the reload says so, and the import fails with a message.
+            File.WriteAllText(book, "held by another program")
+            Find(Of CheckBox)(frm, "chkHeader").Checked = Not Find(Of CheckBox)(frm, "chkHeader").Checked
+            Assert.NotEmpty(boxes.Texts)
+            Click(Find(Of PictureBox)(frm, "pictureBoxImport"))
+            Assert.Equal("A fatal error has occurred while loading data from source file", boxes.Texts.Last())
         End Using
     End Sub
 
